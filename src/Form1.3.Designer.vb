@@ -1,0 +1,51 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents 右上ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 右下ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 左下ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 右上ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents クリップボードより張り付けToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents クリップボードへ保存ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 画像操作ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 拡大ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 縮小ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 回転ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 回転ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ピンポイント移動ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 枠付きToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents 左右反転ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 上下反転ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 上下左右反転ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 上書き保存ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 上書き保存ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 線ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ソリドペンToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ブラシToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ハッチブラシToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ハッチブラシToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ブラシToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ブラシToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents クリアToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Line変換ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ソリッドToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ブラシToolStripMenuItem3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 度ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 度ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 度ToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 度ToolStripMenuItem3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 度ToolStripMenuItem4 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 度ToolStripMenuItem5 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 度ToolStripMenuItem6 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 度ToolStripMenuItem7 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 太さを角度指定ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 自由曲線ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 自由曲線変換ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 線に変換ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 太さを変換ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 座標回転ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 時計方向ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 反時計方向ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+End Class

@@ -1,0 +1,53 @@
+Partial Class Form1
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents ColorDialog1 As System.Windows.Forms.ColorDialog
+    Friend WithEvents NumericUpDown1 As System.Windows.Forms.NumericUpDown
+    Friend WithEvents PictureBox5 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox6 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox7 As System.Windows.Forms.PictureBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents ﾌｧｲﾙToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 描画ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SaveToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 画像ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents LoadToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SaveToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents カラーToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents カラーパレットToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents スクリーン上の色取得ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 全体を現在の色に変更ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 最初の色のRBGを取得ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 最後の色のRGBを取得ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 線ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 線の太さ取得ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem4 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem5 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem6 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 最初の太さを取得ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 最後の太さを取得ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 描画データ初期化ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents スクリーン初期化ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 描画ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 通常描画ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 影付き描画ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 影付き描画ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 影付き描画ToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 編集ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 真横ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents センタリングToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 拡大ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 縮小ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 移動ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 右ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 左ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+End Class
