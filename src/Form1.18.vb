@@ -215,7 +215,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub Form1_MouseMove(sender As System.Object, e As System.Windows.Forms.MouseEventArgs)
+    Private Sub Form1_MouseMove(sender As System.Object, e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseMove
         ライセンス確認()
     End Sub
 

@@ -42,12 +42,13 @@ Partial Public Class Form1
     Friend WithEvents 顔面一括作成ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents 凹面一括処理ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Ren1ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Private objMutex As Mutex
 
     Private Sub Form1_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs)
 
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ライセンス = 1
 
@@ -121,7 +122,7 @@ Partial Public Class Form1
     ''' <summary>
     ''' Closes this copy's handle to the single-instance mutex.
     ''' </summary>
-    Private Sub Form1_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs)
+    Private Sub Form1_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
         'Mutexを解放する
         objMutex.Close()
     End Sub

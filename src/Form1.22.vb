@@ -577,7 +577,7 @@ Partial Public Class Form1
         描画タイプ = 0
         描画()
     End Sub
-    Private Sub マニュアル設定ToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub マニュアル設定ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles マニュアル設定ToolStripMenuItem.Click
         Dim ii, wk As Integer
         If MessageBox.Show("ポイントNo " & Label5.Text & " を使用中の色に設定します。(変更は[PgUp ／ PgDown])", "ガイド", MessageBoxButtons.OKCancel, MessageBoxIcon.Information) = Windows.Forms.DialogResult.OK Then
             wk = Val(Label5.Text)

@@ -2,12 +2,6 @@ Imports System.Runtime.InteropServices    'ＤＬＬ用１
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>
-    ''' dwMsg packs a short MIDI message: the status in the low byte, the first data byte in bits
-    ''' 8–15, and the second in bits 16–23.
-    ''' </summary>
-    Public Declare Auto Function midiOutShortMsg Lib "winmm.DLL" Alias _
-"midiOutShortMsg" (ByVal hmidiout As Integer, ByVal dwMsg As UInteger) As Integer
 
     'ＭＩＤＩ用          
     Public 強弱 As String

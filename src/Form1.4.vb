@@ -18,6 +18,9 @@ Partial Public Class Form1
     Public R1, G1, B1, R2, G2, B2 As Single
     Public 太1, 太2, 太さ調整, 赤調整, 緑調整, 青調整 As Single
     Public a, kx, ky As Single
+    Public 太Q, 太W, 太E, 太R, 太T, 太Y, 太U, 太I, 太O, 太P, 切替 As Integer
+    Public Gx, Gy, 移動距離, 入力時色替え, 拡大表示, 指定位置, 開始角度, 描画角度 As Integer
+    Public 的X, 的Y, 点X, 点Y As Single
     Public Sub マウスクリック()
 
         Dim muki As Integer

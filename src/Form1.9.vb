@@ -8,7 +8,7 @@ Partial Public Class Form1
     ''' folder blocks exit for every key that reaches their end, so nothing below them runs in those
     ''' folders.
     ''' </summary>
-    Private Sub PictureBox1_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs)
+    Private Sub PictureBox1_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
 
         ' Neither Ctrl block exits. Ctrl+Back therefore also reaches the plain Back handler
         ' further down, and Ctrl+X the X handler, and both of those call 一つ戻す.
