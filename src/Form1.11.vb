@@ -529,7 +529,7 @@ Partial Public Class Form1
                         data(2, i) = data(2, i) + 0.01
                     End If
                 End If
-                If data(3, i) <> 2 Then
+                If data(3, i) <> 0 Then
                     data(3, i) = data(3, i) - 移動量
                     If data(3, i) = 0 Then
                         data(3, i) = data(3, i) + 0.01
@@ -579,13 +579,13 @@ Partial Public Class Form1
                 If data(3, i) <> 0 Then
                     data(3, i) = data(3, i) + 移動量
                     If data(3, i) = 0 Then
-                        data(3, i) = data(1, i) + 0.01
+                        data(3, i) = data(3, i) + 0.01
                     End If
                 End If
                 If data(4, i) <> 0 Then
                     data(4, i) = data(4, i) - 移動量
                     If data(4, i) = 0 Then
-                        data(4, i) = data(1, i) + 0.01
+                        data(4, i) = data(4, i) + 0.01
                     End If
                 End If
             End If
@@ -626,13 +626,13 @@ Partial Public Class Form1
                 If data(3, i) <> 0 Then
                     data(3, i) = data(3, i) + 移動量
                     If data(3, i) = 0 Then
-                        data(3, i) = data(1, i) + 0.01
+                        data(3, i) = data(3, i) + 0.01
                     End If
                 End If
                 If data(4, i) <> 0 Then
                     data(4, i) = data(4, i) + 移動量
                     If data(4, i) = 0 Then
-                        data(4, i) = data(1, i) + 0.01
+                        data(4, i) = data(4, i) + 0.01
                     End If
                 End If
             End If

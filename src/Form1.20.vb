@@ -594,7 +594,7 @@ Partial Public Class Form1
     ''' </summary>
     Public Sub 連続呼び出し(mei)
         If 拡張設定 = 2 Then
-            ファイル名 = stCurrentDir & "\結合用\ " & mei & ".csv"
+            ファイル名 = stCurrentDir & "\結合用\" & mei & ".csv"
         Else
             ファイル名 = stCurrentDir & "\結合用\" & mei & ".txt"
         End If

@@ -3643,7 +3643,7 @@ Partial Public Class Form1
 
             If e.KeyCode = Keys.NumPad7 And e.Control = False And データ追加 <> 1 And 拡張設定 = 0 Then
 
-                左上移動()
+                上移動()
                 Exit Sub
 
             End If
