@@ -10,7 +10,7 @@ Partial Public Class Form1
     '-----------------------------------------------------
     ' 背景呼出
     '-----------------------------------------------------
-    Private Sub 背景呼出ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 背景呼出ToolStripMenuItem.Click
+    Private Sub 背景呼出ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 背景呼出ToolStripMenuItem.Click, ファイルからToolStripMenuItem.Click
 
         Dim 位置 As Integer
         ' This local i hides the public field in this handler; サイズ調整呼出 uses the field.
@@ -215,7 +215,7 @@ VariableZero:
             If MIDI拡張設定 <> 4 Then
                 Dim img As Image
                 'Bitmap型をImage型のimgに代入（格納）
-                img = Image.FromFile(画像ファイル名)
+                img = Image.FromFile(画像ファイル名.Replace("\"c, System.IO.Path.DirectorySeparatorChar))
                 PictureBox1.Image = img
                 ' Negative when the picture box is smaller than the form.
                 y_max = PictureBox1.Height - Me.Height

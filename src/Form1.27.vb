@@ -36,7 +36,7 @@ Partial Public Class Form1
         全クリア()
         Call M1M2リセット()
         画像ファイル名 = stCurrentDir & "\カレンダー\カレンダー.jpg"
-        Dim img As Image = Image.FromFile(画像ファイル名)
+        Dim img As Image = Image.FromFile(画像ファイル名.Replace("\"c, System.IO.Path.DirectorySeparatorChar))
         PictureBox1.Image = img
 
         ' This gives the scroll range. It is negative when the picture is smaller than the form.
@@ -58,7 +58,7 @@ Partial Public Class Form1
         Call M1M2リセット()
         作業フォルダ = "\卓球"
         画像ファイル名 = stCurrentDir & "\卓球\卓球台.jpg"
-        Dim img As Image = Image.FromFile(画像ファイル名)
+        Dim img As Image = Image.FromFile(画像ファイル名.Replace("\"c, System.IO.Path.DirectorySeparatorChar))
         PictureBox1.Image = img
         x_max = PictureBox1.Width - Me.Width
         y_max = PictureBox1.Height - Me.Height
@@ -92,7 +92,7 @@ Partial Public Class Form1
         Call M1M2リセット()
         作業フォルダ = "\テニス"
         画像ファイル名 = stCurrentDir & "\テニス\テニスコート.jpg"
-        Dim img As Image = Image.FromFile(画像ファイル名)
+        Dim img As Image = Image.FromFile(画像ファイル名.Replace("\"c, System.IO.Path.DirectorySeparatorChar))
         PictureBox1.Image = img
         x_max = PictureBox1.Width - Me.Width
         y_max = PictureBox1.Height - Me.Height
@@ -122,7 +122,7 @@ Partial Public Class Form1
         Call M1M2リセット()
         作業フォルダ = "\バドミントン"
         画像ファイル名 = stCurrentDir & "\バドミントン\バドミントンコート.jpg"
-        Dim img As Image = Image.FromFile(画像ファイル名)
+        Dim img As Image = Image.FromFile(画像ファイル名.Replace("\"c, System.IO.Path.DirectorySeparatorChar))
         PictureBox1.Image = img
         x_max = PictureBox1.Width - Me.Width
         y_max = PictureBox1.Height - Me.Height
@@ -152,7 +152,7 @@ Partial Public Class Form1
         Call M1M2リセット()
         作業フォルダ = "\ユーザー指定"
         画像ファイル名 = stCurrentDir & "\ユーザー指定\ユーザー指定.jpg"
-        Dim img As Image = Image.FromFile(画像ファイル名)
+        Dim img As Image = Image.FromFile(画像ファイル名.Replace("\"c, System.IO.Path.DirectorySeparatorChar))
         PictureBox1.Image = img
         x_max = PictureBox1.Width - Me.Width
         y_max = PictureBox1.Height - Me.Height
@@ -248,7 +248,7 @@ Partial Public Class Form1
         End If
     End Sub
 
-    Private Sub 背景から戻すToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 背景から戻すToolStripMenuItem.Click
+    Private Sub 背景から戻すToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 背景から戻すToolStripMenuItem.Click, 背景からToolStripMenuItem.Click
         Dim n, k1, k2 As Integer
         ' Mode 1 puts the background ahead of the foreground. The other mode appends the
         ' background after the foreground. Both leave the 10000 block empty.

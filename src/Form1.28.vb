@@ -530,9 +530,9 @@ Partial Public Class Form1
         ' The backdrop is chosen by the exact path of the format file. The 5-7-5 format also sets
         ' the right-align width to 18. Any other format gets no backdrop and wraps lines (b = 1),
         ' with a wrap width of 30 when 太さ is at its default of 10.
-        If ファイル名 = stCurrentDir & "\短歌等\フォーマット\５７５７７フォーマット.txt" Then
+        If ファイル名.Replace("\"c, "/"c) = (stCurrentDir & "\短歌等\フォーマット\５７５７７フォーマット.txt").Replace("\"c, "/"c) Then
             画像ファイル名 = stCurrentDir & "\短歌等\台紙\台紙2段.jpg"
-        ElseIf ファイル名 = stCurrentDir & "\短歌等\フォーマット\５７５フォーマット.txt" Then
+        ElseIf ファイル名.Replace("\"c, "/"c) = (stCurrentDir & "\短歌等\フォーマット\５７５フォーマット.txt").Replace("\"c, "/"c) Then
             画像ファイル名 = stCurrentDir & "\短歌等\台紙\台紙3段.jpg"
             Label5.Text = 18
         Else
@@ -545,7 +545,7 @@ Partial Public Class Form1
 
 
         If 画像ファイル名 <> "" Then
-            Image1 = Image.FromFile(画像ファイル名)
+            Image1 = Image.FromFile(画像ファイル名.Replace("\"c, System.IO.Path.DirectorySeparatorChar))
             PictureBox1.Image = Image1
             x_max = PictureBox1.Width - Me.Width
             y_max = PictureBox1.Height - Me.Height

@@ -83,7 +83,7 @@ Partial Public Class Form1
                         .Size = New Size(.Size.Width * (Me.Width / .Width), .Size.Height * (Me.Height / .Height))
                         .SizeMode = PictureBoxSizeMode.Zoom
                     End With
-                    Dim img As Image = Image.FromFile(画像ファイル名)
+                    Dim img As Image = Image.FromFile(画像ファイル名.Replace("\"c, System.IO.Path.DirectorySeparatorChar))
                     PictureBox1.Image = img
                     y_max = PictureBox1.Height - Me.Height
                 End If

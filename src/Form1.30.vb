@@ -525,7 +525,7 @@ Partial Public Class Form1
 
         If MIDI拡張設定 <> 4 And MIDI拡張設定 <> 8 Then
 
-            PictureBox1Bb = Image.FromFile(画像ファイル名)
+            PictureBox1Bb = Image.FromFile(画像ファイル名.Replace("\"c, System.IO.Path.DirectorySeparatorChar))
             PictureBox1.Image = PictureBox1Bb
             x_max = PictureBox1.Width - Me.Width
             y_max = PictureBox1.Height - Me.Height
@@ -586,7 +586,7 @@ Partial Public Class Form1
                 If 拡張設定 <> 1 Then
                     If MIDI拡張設定 <> 6 And 文字(i) <> "" Then
                         画像ファイル名 = stCurrentDir + "\スライドショー\" + 文字(i)
-                        Dim PictureBox1Bb = Image.FromFile(画像ファイル名)
+                        Dim PictureBox1Bb = Image.FromFile(画像ファイル名.Replace("\"c, System.IO.Path.DirectorySeparatorChar))
                         PictureBox1.Image = PictureBox1Bb
                         x_max = PictureBox1.Width - Me.Width
                         y_max = PictureBox1.Height - Me.Height

@@ -230,7 +230,7 @@ Partial Public Class Form1
 
                     ' A missing or unreadable file makes Image.FromFile throw, and nothing in this
                     ' method catches it.
-                    Dim img As Image = Image.FromFile(画像ファイル名)
+                    Dim img As Image = Image.FromFile(画像ファイル名.Replace("\"c, System.IO.Path.DirectorySeparatorChar))
                     PictureBox1.Image = img
                     ' x_max and y_max are the size differences between PictureBox1 and the form,
                     ' and turn negative when the box is smaller.
@@ -255,7 +255,7 @@ p:
                     Else
                         画像ファイル名 = stCurrentDir & 作業フォルダ & "\" & 文字(suu)
 
-                        Dim img2 As Image = Image.FromFile(画像ファイル名)
+                        Dim img2 As Image = Image.FromFile(画像ファイル名.Replace("\"c, System.IO.Path.DirectorySeparatorChar))
 
                         PictureBox1.Image = img2
 

@@ -212,7 +212,7 @@ Partial Public Class Form1
 
         画像ファイル名 = stCurrentDir + "\" & mei & ".jpg"
         ' Throws when the file is missing; the caller relies on that to stop the sequence.
-        Dim a1 As System.Drawing.Image = System.Drawing.Image.FromFile(画像ファイル名)
+        Dim a1 As System.Drawing.Image = System.Drawing.Image.FromFile(画像ファイル名.Replace("\"c, System.IO.Path.DirectorySeparatorChar))
         PictureBox1.Image = a1
         x_max = PictureBox1.Width - Me.Width
         y_max = PictureBox1.Height - Me.Height
