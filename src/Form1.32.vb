@@ -126,4 +126,9 @@ Partial Public Class Form1
         MsgBox("工事中：エラーになります。", MsgBoxStyle.Exclamation, "Error")
     End Sub
 
+    ' Under Mono a form's Refresh does not reach the controls inside Panel1, so the canvas is repainted with it.
+    Private Sub Panel1_Invalidated(sender As Object, e As InvalidateEventArgs) Handles Panel1.Invalidated
+        PictureBox1.Refresh()
+    End Sub
+
 End Class

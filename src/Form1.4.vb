@@ -18,7 +18,10 @@ Partial Public Class Form1
     Public R1, G1, B1, R2, G2, B2 As Single
     Public 太1, 太2, 太さ調整, 赤調整, 緑調整, 青調整 As Single
     Public a, kx, ky As Single
-    Public 太Q, 太W, 太E, 太R, 太T, 太Y, 太U, 太I, 太O, 太P, 切替 As Integer
+    ' The widths Shift+Q..P store and Q..P recall start at the starting width; 太Q and 太P are also the swing limits.
+    Public 太Q As Integer = 10, 太W As Integer = 10, 太E As Integer = 10, 太R As Integer = 10, 太T As Integer = 10,
+           太Y As Integer = 10, 太U As Integer = 10, 太I As Integer = 10, 太O As Integer = 10, 太P As Integer = 10
+    Public 切替 As Integer
     Public Gx, Gy, 移動距離, 入力時色替え, 拡大表示, 指定位置, 開始角度, 描画角度 As Integer
     Public 的X, 的Y, 点X, 点Y As Single
     Public Sub マウスクリック()
