@@ -139,12 +139,16 @@ Public Class 描画Tests
     <Fact>
     Public Sub J7_記憶した太さを呼び出す()
         Dim f = 起動()
+        キー(f, Keys.F2)
+        キー(f, Keys.F2)
         キー(f, Keys.Q Or Keys.Shift)
         キー(f, Keys.F2)
-        キー(f, Keys.F2)
-        Assert.Equal(12, f.太さ)
+        Assert.Equal(13, f.太さ)
         キー(f, Keys.Q)
-        Assert.Equal(10, f.太さ)
+        Assert.Equal(12, f.太さ)
+        Assert.Equal(12D, f.NumericUpDown1.Value)
+        ' A slot never stored gives the starting width, not 0.
+        キー(f, Keys.W)
         Assert.Equal(10D, f.NumericUpDown1.Value)
         f.Close()
     End Sub

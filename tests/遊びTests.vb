@@ -1,0 +1,257 @@
+Public Class 遊びTests
+
+    Private ReadOnly デスク As String = Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory)
+
+    ' What the canvas shows on the screen: these jobs draw there through CreateGraphics, not into its Image.
+    Private Function 画面(f As zalmerix.Form1) As Bitmap
+        Application.DoEvents()
+        Dim r = Rectangle.Intersect(f.PictureBox1.RectangleToScreen(f.PictureBox1.ClientRectangle), Screen.PrimaryScreen.Bounds)
+        Dim b As New Bitmap(r.Width, r.Height)
+        Using g = Graphics.FromImage(b)
+            g.CopyFromScreen(r.Location, Point.Empty, r.Size)
+        End Using
+        Return b
+    End Function
+
+    ' The dark (text or stone) pixels of the screen picture in a rectangle.
+    Private Function 濃い点(b As Bitmap, x As Integer, y As Integer, w As Integer, h As Integer) As Integer
+        For i = x To x + w - 1
+            For j = y To y + h - 1
+                If b.GetPixel(i, j).GetBrightness() < 0.3 Then 濃い点 += 1
+            Next
+        Next
+    End Function
+
+    Private Sub 色(期待 As Color, b As Bitmap, x As Integer, y As Integer)
+        Assert.Equal(期待.ToArgb(), b.GetPixel(x, y).ToArgb())
+    End Sub
+
+    Private Sub 移す(f As zalmerix.Form1, x As Integer, y As Integer)
+        呼ぶ(f.PictureBox1, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, x, y, 0))
+    End Sub
+
+    ' The mode and its two lamps.
+    Private Function ランプ(f As zalmerix.Form1) As Integer()
+        Return {f.拡張設定, f.拡張設定ToolStripMenuItem.BackColor.ToArgb(), f.拡張２設定ToolStripMenuItem.BackColor.ToArgb()}
+    End Function
+
+    ' What the MIDI stand-in writes to the console while the action runs.
+    Private Function 演奏(動作 As Action) As String
+        Dim 元 = Console.Out
+        Dim 記録 As New IO.StringWriter
+        Console.SetOut(記録)
+        Try
+            動作()
+        Finally
+            Console.SetOut(元)
+        End Try
+        Return 記録.ToString()
+    End Function
+
+    ' J35: the calendar picture is loaded; a day written on a line is added again at the mouse by Insert.
+    <Fact>
+    Public Sub J35_カレンダーに日を足す()
+        Dim f = 起動()
+        f.カレンダー呼び出しToolStripMenuItem.PerformClick()
+        Assert.Equal(Image.FromFile(IO.Path.Combine(デスク, "カレンダー", "カレンダー.jpg")).Size, f.PictureBox1.Image.Size)
+        クリック(f, 100, 100)
+        クリック(f, 130, 100)
+        f.TextBox1.Text = "1"
+        呼ぶ(f.TextBox1, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
+        移す(f, 300, 400)
+        キー(f, Keys.Insert)
+        Assert.Equal(4, f.suu)
+        Assert.Equal({50.0F, 300, 400}, {f.data(5, 3), f.data(1, 3), f.data(2, 3)})
+        Assert.Equal("1", f.文字(3))
+        Assert.True(濃い点(画面(f), 300, 400, 30, 30) > 10)
+        f.Close()
+    End Sub
+
+    ' J36: the table tennis court is loaded, clicks record the ball frame by frame and F6 (時間描画) replays them.
+    <Fact>
+    Public Sub J36_卓球のラリーを再生する()
+        Dim ラリー = IO.Path.Combine(IO.Path.GetTempPath(), "ラリー.txt")
+        IO.File.WriteAllText(ラリー, "0" & vbCrLf)
+        Dim f = 起動()
+        答える(ラリー, "OK")
+        f.卓球呼出ToolStripMenuItem.PerformClick()
+        Assert.Equal(Image.FromFile(IO.Path.Combine(デスク, "卓球", "卓球台.jpg")).Size, f.PictureBox1.Image.Size)
+        クリック(f, 100, 100)
+        クリック(f, 300, 200)
+        Assert.Equal({1.0F, 70, 1, 70}, {f.data(5, 1), f.data(5, 3), f.data(5, 4), f.data(5, 6)})
+        Assert.Equal({300.0F, 200}, {f.data(1, 4), f.data(2, 4)})
+        f.PictureBox1.Refresh() ' the clicks' dots wiped off the screen: what shows next is the replay
+        f.時間描画ToolStripMenuItem.PerformClick()
+        Dim b = 画面(f)
+        色(Color.FromArgb(255, 128, 0), b, 100, 100)
+        色(Color.FromArgb(255, 128, 0), b, 300, 200)
+        f.Close()
+    End Sub
+
+    ' J37: the board is laid from 10000; a click puts a stone on the nearest point and writes the move in the list.
+    <Fact>
+    Public Sub J37_碁盤に石を置く()
+        Dim f = 起動()
+        f.碁盤ToolStripMenuItem.PerformClick()
+        Application.DoEvents()
+        Assert.Equal({21.0F, 40}, {f.data(5, 10000), f.data(5, 10002)})
+        クリック(f, 100, 100)
+        ' The move's number is read back, not expected: a repaint of the board sets suu to 1.
+        Dim 手 = f.suu
+        Assert.Equal({90.0F, 94}, {f.data(1, 手), f.data(2, 手)})
+        Assert.EndsWith(" 3/3", f.文字(手))
+        Dim b = 画面(f)
+        色(Color.FromArgb(222, 184, 110), b, 40, 300)
+        色(Color.Black, b, 90, 94)
+        Assert.True(濃い点(b, 670, (手 - 1) * 20 + 1, 90, 20) > 20)
+        f.枠線ToolStripMenuItem.PerformClick()
+        Assert.Equal(3.0F, f.data(1, 10002))
+        f.Close()
+    End Sub
+
+    ' J38: the pistol and the targets are loaded; the gun follows the mouse, and a shot on the small target
+    ' leaves its mark there and its hit on the big one, and plays the shot sound through Class1.
+    <Fact>
+    Public Sub J38_射撃で撃つ()
+        Dim f = 起動()
+        答える("OK", IO.Path.Combine(デスク, "ピストル.mem"))
+        f.射撃呼出ToolStripMenuItem.PerformClick()
+        Application.DoEvents()
+        Assert.Equal(1, f.射撃)
+        Assert.Equal({11.0F, 70, 70, 70, 70, 70}, {f.data(5, 10000), f.data(5, 10028), f.data(5, 10037), f.data(5, 10046), f.data(5, 10055), f.data(5, 10064)})
+        移す(f, 700, 400)
+        Assert.Equal({700.0F, 400}, {f.data(1, 1), f.data(2, 1)})
+        Dim x = CInt(f.的X), y = CInt(f.的Y) + 10
+        クリック(f, x, y)
+        Assert.Equal(0.0F, f.data(5, f.suu + 1))
+        Dim b = 画面(f)
+        色(Color.Red, b, x, y - 10 + 3)
+        色(Color.Red, b, CInt(f.点X - (f.的X - x) * 20), CInt(f.点Y - (f.的Y + 10 - y) * 20))
+        Cursor.Position = Point.Empty
+        f.Close()
+    End Sub
+
+    ' J39: a click ticks an item of Sample.txt; under 拡張設定 1 a click shows that slot's text large.
+    <Fact>
+    Public Sub J39_チェックリストに印を付け拡大する()
+        Dim f = 起動()
+        答える(IO.Path.Combine(デスク, "チェックリスト", "Sample.txt"))
+        f.チェックリスト呼出ToolStripMenuItem.PerformClick()
+        Assert.Equal("郵便を出す", f.文字(3))
+        クリック(f, 50, 30)
+        Assert.Equal({1.0F, 8, 31, 2, 2}, {f.data(5, 11), f.data(1, 11), f.data(2, 11), f.data(5, 12), f.data(5, 13)})
+        Assert.Equal(Color.FromArgb(255, 0, 255).ToArgb(), Color.FromArgb(f.data(7, 12), f.data(8, 12), f.data(9, 12)).ToArgb())
+        f.拡張設定ToolStripMenuItem.PerformClick()
+        クリック(f, 50, 30)
+        Assert.Equal({1, 3}, {f.拡大表示, f.指定位置})
+        Assert.True(濃い点(画面(f), 0, 250, 600, 130) > 2000)
+        f.Close()
+    End Sub
+
+    ' J40: the 5-7-5-7-7 format on its backing paper takes the poem's lines, shown by the slideshow keys.
+    <Fact>
+    Public Sub J40_短歌を台紙に載せる()
+        Dim f = 起動()
+        答える(IO.Path.Combine(デスク, "短歌等", "フォーマット", "５７５７７フォーマット.txt"), IO.Path.Combine(デスク, "短歌等", "短歌.txt"), "OK")
+        f.短歌等ToolStripMenuItem.PerformClick()
+        Assert.Equal(Image.FromFile(IO.Path.Combine(デスク, "短歌等", "台紙", "台紙2段.jpg")).Size, f.PictureBox1.Image.Size)
+        Assert.Equal({"春過ぎて", "天の香具山", "ひさかたの"}, {f.文字(1), f.文字(9), f.文字(12)})
+        Assert.Equal({70.0F, 50}, {f.data(5, 11), f.data(5, 12)})
+        キー(f, Keys.Down)
+        Assert.True(濃い点(画面(f), 60, 180, 120, 30) > 50)
+        f.Close()
+    End Sub
+
+    ' J41: サンプル.txt's three frames (red, green, blue discs) shown one by one by a click, Space, Home,
+    ' Down, Right and Left.
+    <Fact>
+    Public Sub J41_スライドショーをコマ送りする()
+        Dim f = 起動()
+        答える(IO.Path.Combine(デスク, "スライドショー", "サンプル.txt"), "OK")
+        f.スライドショーToolStripMenuItem.PerformClick()
+        Application.DoEvents()
+        Dim 赤 = Color.FromArgb(220, 60, 60), 緑 = Color.FromArgb(60, 160, 60), 青 = Color.FromArgb(60, 90, 220)
+        クリック(f, 400, 500)
+        色(赤, 画面(f), 400, 300)
+        For Each 手 In {(Keys.Space, 緑), (Keys.Space, 青), (Keys.Home, 赤), (Keys.Down, 緑), (Keys.Right, 青), (Keys.Left, 赤)}
+            キー(f, 手.Item1)
+            色(手.Item2, 画面(f), 400, 300)
+        Next
+        f.Close()
+    End Sub
+
+    ' J42: with the keyboard up, keys play their notes (the stand-in logs them) and are recorded from 10000;
+    ' Back takes the last one off and Alt+C clears them while the layout at 20000 stays.
+    <Fact>
+    Public Sub J42_鍵盤で弾いて記録し戻す()
+        Dim ピアノ = IO.Path.Combine(デスク, "MIDI関係", "ピアノ.txt")
+        Dim f = 起動()
+        答える(ピアノ, ピアノ, "OK")
+        f.鍵盤ToolStripMenuItem.PerformClick()
+        Dim 音 = 演奏(Sub()
+                        キー(f, Keys.Z)
+                        キー(f, Keys.X)
+                    End Sub)
+        Assert.Contains("MIDI 144,48,96", 音)
+        Assert.Contains("MIDI 144,50,96", 音)
+        Assert.Equal({100.0F, 48, 100, 50}, {f.data(5, 10001), f.data(1, 10001), f.data(5, 10003), f.data(1, 10003)})
+        キー(f, Keys.Back)
+        Assert.Equal({100.0F, 0, 0}, {f.data(5, 10001), f.data(5, 10002), f.data(5, 10003)})
+        キー(f, Keys.C Or Keys.Alt)
+        Assert.Equal({0.0F, 0, 100}, {f.data(5, 10000), f.data(5, 10001), f.data(5, 20001)})
+        f.Close()
+    End Sub
+
+    ' J42: 楽器呼出 sets both instruments from their files; MIDI plays the recorded notes after the
+    ' program change of the first.
+    <Fact>
+    Public Sub J42_楽器を選んで再生する()
+        Dim ピアノ = IO.Path.Combine(デスク, "MIDI関係", "ピアノ.txt")
+        Dim f = 起動()
+        答える(ピアノ, ピアノ, "OK")
+        f.鍵盤ToolStripMenuItem.PerformClick()
+        演奏(Sub() キー(f, Keys.Z))
+        答える(IO.Path.Combine(デスク, "MIDI関係", "オルガン.txt"), ピアノ)
+        f.楽器呼出ToolStripMenuItem.PerformClick()
+        Assert.Equal({"5056", "192"}, {f.楽器コード1, f.楽器コード2})
+        Dim 音 = 演奏(Sub() f.MIDIToolStripMenuItem.PerformClick())
+        Assert.Contains("MIDI 192,19,0" & vbLf & "MIDI 144,48,96", 音.Replace(vbCr, ""))
+        f.Close()
+    End Sub
+
+    ' J43: 拡張設定 and 拡張２設定 light their lamps (1 gold, then 3 with 拡張２ yellow-green); Ctrl+0 turns both
+    ' off and Ctrl+2 lights the second alone.
+    <Fact>
+    Public Sub J43_拡張設定のランプ()
+        Dim f = 起動()
+        f.拡張設定ToolStripMenuItem.PerformClick()
+        Assert.Equal({1, Color.Gold.ToArgb(), Color.White.ToArgb()}, ランプ(f))
+        f.拡張２設定ToolStripMenuItem.PerformClick()
+        Assert.Equal({3, Color.Gold.ToArgb(), Color.GreenYellow.ToArgb()}, ランプ(f))
+        キー(f, Keys.D0 Or Keys.Control)
+        Assert.Equal({0, Color.White.ToArgb(), Color.White.ToArgb()}, ランプ(f))
+        キー(f, Keys.D2 Or Keys.Control)
+        Assert.Equal({2, Color.White.ToArgb(), Color.Gold.ToArgb()}, ランプ(f))
+        f.Close()
+    End Sub
+
+    ' J43: under a mode Enter toggles the stroke start (ren 1 cross / 2 default); Ren1 sets it back to 1.
+    ' A loader then ends the mode through 拡張設定クリア: both lamps white again.
+    <Fact>
+    Public Sub J43_線の始まりと設定クリア()
+        Dim f = 起動()
+        キー(f, Keys.D5 Or Keys.Control)
+        f.Ren1ToolStripMenuItem.PerformClick()
+        キー(f, Keys.Enter)
+        Assert.Equal(2, f.ren)
+        Assert.Equal(Cursors.Default, f.PictureBox1.Cursor)
+        f.Ren1ToolStripMenuItem.PerformClick()
+        Assert.Equal(1, f.ren)
+        Assert.Equal(Cursors.Cross, f.PictureBox1.Cursor)
+        答える(IO.Path.Combine(デスク, "スライドショー", "サンプル.txt"))
+        f.初回呼び出しToolStripMenuItem.PerformClick()
+        Assert.Equal({0, Color.White.ToArgb(), Color.White.ToArgb()}, ランプ(f))
+        f.Close()
+    End Sub
+
+End Class
