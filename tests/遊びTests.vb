@@ -82,8 +82,9 @@ Public Class 遊びTests
         Assert.Equal({300.0F, 200}, {f.data(1, 4), f.data(2, 4)})
         f.PictureBox1.Refresh() ' the clicks' dots wiped off the screen: what shows next is the replay
         f.時間描画ToolStripMenuItem.PerformClick()
+        ' Each frame's refresh clears the one before: the last ball stays.
         Dim b = 画面(f)
-        色(Color.FromArgb(255, 128, 0), b, 100, 100)
+        Assert.NotEqual(Color.FromArgb(255, 128, 0).ToArgb(), b.GetPixel(100, 100).ToArgb())
         色(Color.FromArgb(255, 128, 0), b, 300, 200)
         f.Close()
     End Sub
