@@ -715,7 +715,7 @@ Partial Public Class Form1
     ''' </summary>
     Public Sub G描画()
         Dim g As System.Drawing.Graphics = Me.PictureBox1.CreateGraphics
-        Dim j As Integer
+        Dim i, j As Integer
         Dim k As Integer
 
         speed1 = 1

@@ -8,7 +8,7 @@ Partial Public Class Form1
     Public im赤 As Integer
     Public im緑 As Integer
     Public im青 As Integer
-    Public 角max As Integer
+    Public 角max As Integer = 300
 
     Private Sub グラフィクス回転2_2()
         Dim cx, cy, x, y As Single
