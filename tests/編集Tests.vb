@@ -1,0 +1,361 @@
+Public Class 編集Tests
+
+    Private ReadOnly 灰 As Integer = Color.FromArgb(225, 225, 225).ToArgb()
+    Private ReadOnly 黒 As Integer = Color.Black.ToArgb()
+    Private ReadOnly 白 As Integer = Color.White.ToArgb()
+
+    ' The drawing goes to the screen through CreateGraphics, so the pixel is read from the screen.
+    Private Function 画素(f As zalmerix.Form1, x As Integer, y As Integer) As Integer
+        Application.DoEvents()
+        Using b As New Bitmap(1, 1)
+            Using g = Graphics.FromImage(b)
+                g.CopyFromScreen(f.PictureBox1.PointToScreen(New Point(x, y)), Point.Empty, New Size(1, 1))
+            End Using
+            Return b.GetPixel(0, 0).ToArgb()
+        End Using
+    End Function
+
+    ' The point a record ends on (columns 3 and 4).
+    Private Function 点(f As zalmerix.Form1, r As Integer) As PointF
+        Return New PointF(f.data(3, r), f.data(4, r))
+    End Function
+
+    Private Function 型(f As zalmerix.Form1, n As Integer) As Integer()
+        Return Enumerable.Range(1, n).Select(Function(r) CInt(f.data(5, r))).ToArray()
+    End Function
+
+    ' J10: each 円1/四角1/線1 item turns the last two points into its shape: its type on the first, 2 on the second.
+    <Fact>
+    Public Sub J10_図形()
+        Dim f = 起動()
+        Dim 画像 = IO.Path.Combine(IO.Path.GetTempPath(), "編集Tests.png")
+        Using b As New Bitmap(8, 8)
+            b.Save(画像)
+        End Using
+        Dim 項目 = {f.塗らないToolStripMenuItem, f.塗りつぶすToolStripMenuItem2, f.ハッチブラシToolStripMenuItem1, f.ブラシToolStripMenuItem1, f.テクスチャーToolStripMenuItem, f.グラデーションToolStripMenuItem2, f.塗らないToolStripMenuItem1, f.塗りつぶすToolStripMenuItem3, f.ハッチブラシToolStripMenuItem, f.ブラシToolStripMenuItem2, f.テクスチャーToolStripMenuItem1, f.グラデーションToolStripMenuItem3, f.ソリドペンToolStripMenuItem, f.ブラシToolStripMenuItem}
+        Dim 種類 = {10, 11, 12, 13, 14, 15, 20, 21, 22, 23, 24, 30, 40, 41}
+        For n = 0 To 13
+            クリック(f, 100, 50)
+            クリック(f, 200, 110)
+            If 項目(n).Text = "テクスチャー" Then 答える(画像)
+            項目(n).PerformClick()
+            Assert.Equal({種類(n), 2}, {CInt(f.data(5, 2 * n + 1)), CInt(f.data(5, 2 * n + 2))})
+            ' The plain ellipse is empty inside, the filled one is not.
+            If n < 2 Then Assert.Equal(If(n = 0, 灰, 黒), 画素(f, 130, 90))
+            If n = 12 Then クリック(f, 5, 5, MouseButtons.Right)
+        Next
+        IO.File.Delete(画像)
+        f.Close()
+    End Sub
+
+    ' J11: 多角形塗りつぶし opens (60) and closes (61) an outline filled in M2; ペイント描画無効 hides the fill;
+    ' ペイント変換 turns a plain line into the same records.
+    <Fact>
+    Public Sub J11_多角形塗りつぶし()
+        Dim f = 起動()
+        答える("OK")
+        f.多角形塗りつぶしToolStripMenuItem.PerformClick()
+        クリック(f, 100, 100)
+        クリック(f, 300, 100)
+        クリック(f, 200, 300)
+        f.多角形塗りつぶしToolStripMenuItem.PerformClick()
+        Assert.Equal({60, 1, 2, 2, 2, 61, 0}, 型(f, 7))
+        Assert.Equal(白, 画素(f, 200, 150))
+        f.ペイント描画無効ToolStripMenuItem.PerformClick()
+        Assert.Equal(灰, 画素(f, 200, 150))
+        f.描画データ初期化()
+        クリック(f, 100, 100)
+        クリック(f, 300, 100)
+        クリック(f, 200, 300)
+        f.ペイント変換ToolStripMenuItem.PerformClick()
+        Assert.Equal({60, 1, 2, 2, 2, 61, 0}, 型(f, 7))
+        f.Close()
+    End Sub
+
+    ' J12: 文字列 with an empty box opens it in font mode, where PgUp picks the style; with text, after the
+    ' FontDialog, the last line becomes a text record (50) with the style and the line's angle. Enter does the same.
+    <Fact>
+    Public Sub J12_文字列()
+        Dim f = 起動()
+        クリック(f, 100, 100)
+        クリック(f, 300, 100)
+        答える("OK")
+        f.文字列ToolStripMenuItem.PerformClick()
+        キー(f, Keys.PageUp)
+        Assert.True(f.TextBox1.Font.Bold)
+        f.TextBox1.Text = "山"
+        答える("OK")
+        f.文字列ToolStripMenuItem.PerformClick()
+        Assert.Equal({50.0F, 1, 360}, {f.data(5, 1), f.data(1, 2), f.data(2, 2)})
+        Assert.Equal("山", f.文字(1))
+        クリック(f, 100, 200)
+        クリック(f, 100, 300)
+        f.TextBox1.Text = "川"
+        呼ぶ(f.TextBox1, "OnKeyPress", New KeyPressEventArgs(ChrW(Keys.Return)))
+        Assert.Equal({50.0F, 90}, {f.data(5, 3), f.data(2, 4)})
+        Assert.Equal("川", f.文字(3))
+        f.Close()
+    End Sub
+
+    ' J16: the drawing moves by Label5 px through the 移動 menu and the arrows (turned by 回転角); ピンポイント移動
+    ' puts its first point on the next click, ピンポイント移動1 makes it follow the mouse until a click drops it.
+    <Fact>
+    Public Sub J16_移動()
+        Dim f = 起動()
+        クリック(f, 100, 100)
+        クリック(f, 150, 120)
+        f.Label5.Text = "10"
+        f.右ToolStripMenuItem.PerformClick()
+        キー(f, Keys.Up)
+        Assert.Equal(New PointF(110, 90), 点(f, 1))
+        f.回転角 = "90"
+        キー(f, Keys.Up)
+        Assert.Equal(New PointF(100, 90), 点(f, 1))
+        f.ピンポイント移動ToolStripMenuItem.PerformClick()
+        クリック(f, 200, 50)
+        Assert.Equal(New PointF(250, 70), 点(f, 2))
+        f.ピンポイント移動ToolStripMenuItem1.PerformClick()
+        クリック(f, 60, 70)
+        呼ぶ(f.PictureBox1, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, 300, 300, 0))
+        Assert.Equal(New PointF(60, 70), 点(f, 1))
+        f.Close()
+    End Sub
+
+    ' J17: センタリング puts the drawing's middle on the canvas' middle; 拡大/縮小 scale it by 1 ± Label5/1000 about
+    ' its first point; 下反転/右反転 mirror it; 下コピー1/右コピー1 add a mirrored copy; 拡大縮小 fits it to the canvas.
+    <Fact>
+    Public Sub J17_センタリング拡大縮小反転コピー()
+        Dim f = 起動()
+        Dim w = f.PictureBox1.Width, h = f.PictureBox1.Height
+        クリック(f, 100, 100)
+        クリック(f, 150, 120)
+        f.センタリングToolStripMenuItem.PerformClick()
+        Assert.Equal(New PointF(w / 2 + 25, h / 2 + 10), 点(f, 2))
+        f.Label5.Text = "100"
+        f.拡大ToolStripMenuItem.PerformClick()
+        Assert.Equal(New PointF(w / 2 + 30, h / 2 + 12), 点(f, 2))
+        f.縮小ToolStripMenuItem.PerformClick()
+        f.下反転ToolStripMenuItem.PerformClick()
+        f.右反転ToolStripMenuItem.PerformClick()
+        Assert.Equal(New PointF(w / 2 - 25, h / 2 - 10), 点(f, 2))
+        f.Label5.Text = "0"
+        f.下コピーToolStripMenuItem1.PerformClick()
+        f.右コピーToolStripMenuItem1.PerformClick()
+        Assert.Equal({1, 2, 1, 2, 1, 2, 1, 2, 0}, 型(f, 9))
+        Assert.Equal({CSng(h), CSng(w)}, {f.data(4, 2) + f.data(4, 4), f.data(3, 2) + f.data(3, 6)})
+        f.拡大縮小ToolStripMenuItem.PerformClick()
+        Assert.Equal(h, CInt(f.data(4, 4) - f.data(4, 2)))
+        f.Close()
+    End Sub
+
+    ' J18: a グラデーション diagonal item copies the last segment Label5 times, each 太さ × 0.6 further on.
+    <Fact>
+    Public Sub J18_グラデーション()
+        Dim f = 起動()
+        クリック(f, 100, 100)
+        クリック(f, 150, 120)
+        f.Label5.Text = "2"
+        f.右上ToolStripMenuItem.PerformClick()
+        Assert.Equal({1, 2, 1, 2, 1, 2, 0}, 型(f, 7))
+        Assert.Equal(New PointF(112, 88), 点(f, 5))
+        Assert.Equal(New PointF(162, 108), 点(f, 6))
+        f.Close()
+    End Sub
+
+    ' J19: 時計方向９０度 turns the records a quarter clockwise; 時計方向/反時計方向 turn them about 10° about the
+    ' first point and back; 90度, 回転 and 太さを角度指定 set the display angle, and the drawing shows turned.
+    <Fact>
+    Public Sub J19_回転()
+        Dim f = 起動()
+        クリック(f, 100, 100)
+        クリック(f, 200, 100)
+        f.時計方向９０度ToolStripMenuItem.PerformClick()
+        Assert.Equal(New PointF(f.data(1, 1), f.data(2, 1) + 100), 点(f, 2))
+        f.時計方向ToolStripMenuItem.PerformClick()
+        Assert.InRange(f.data(3, 2) - f.data(1, 1), -19, -17)
+        f.反時計方向ToolStripMenuItem.PerformClick()
+        Assert.InRange(f.data(3, 2) - f.data(1, 1), -1, 1)
+        f.度ToolStripMenuItem1.PerformClick()
+        Assert.Equal("90", f.回転角)
+        Assert.Equal(黒, 画素(f, -(f.data(2, 1) + f.data(4, 2)) / 2, (f.data(1, 1) + f.data(3, 2)) / 2))
+        f.回転ToolStripMenuItem1.PerformClick()
+        Assert.Equal("1", f.回転角)
+        f.太さを角度指定ToolStripMenuItem.PerformClick()
+        Assert.Equal("10", f.回転角)
+        f.Close()
+    End Sub
+
+    ' J20: after 全体追加 (z 100), the D回転 item 時計方向1 turns the figure about the vertical axis: y stays, the
+    ' x span shrinks, z spreads, and 距離計測 still shows a length of 100.
+    <Fact>
+    Public Sub J20_D回転()
+        Dim f = 起動()
+        クリック(f, 100, 100)
+        クリック(f, 200, 100)
+        答える("OK")
+        f.全体追加ToolStripMenuItem.PerformClick()
+        Assert.Equal({100.0F, 100}, {f.data(10, 1), f.data(10, 2)})
+        f.時計方向ToolStripMenuItem1.PerformClick()
+        Assert.Equal(f.data(2, 1), f.data(4, 2))
+        Assert.InRange(f.data(3, 2) - f.data(1, 1), 98, 99)
+        Assert.InRange(f.data(10, 2) - f.data(10, 1), 17, 20)
+        f.距離計測ToolStripMenuItem.PerformClick()
+        Assert.InRange(Val(f.TextBox1.Text), 99.5, 100.5)
+        f.Close()
+    End Sub
+
+    ' J20: with 個別追加 each click takes Label5 as its z; 距離計測 shows the 3D length and ＺToＸ lays z on x.
+    <Fact>
+    Public Sub J20_個別追加()
+        Dim f = 起動()
+        f.個別追加ToolStripMenuItem.PerformClick()
+        Assert.Equal("Ｚ値=", f.Label1.Text)
+        f.Label5.Text = "30"
+        クリック(f, 100, 100)
+        f.Label5.Text = "70"
+        クリック(f, 130, 100)
+        f.距離計測ToolStripMenuItem.PerformClick()
+        Assert.Equal(50, Val(f.TextBox1.Text))
+        f.ＺToＸToolStripMenuItem.PerformClick()
+        Assert.Equal({40.0F, 30}, {f.data(3, 2) - f.data(1, 1), f.data(10, 2) - f.data(10, 1)})
+        f.Close()
+    End Sub
+
+    ' J21: ソリッド/ブラシ make line starts 40/41 and 戻す gives 1 back; 太さを変換 thins each point by 0.8 of its
+    ' segments' mean length; 前後入れ替え reverses the strokes; 線に変換 joins everything into one line.
+    <Fact>
+    Public Sub J21_Line変換()
+        Dim f = 起動()
+        クリック(f, 100, 100)
+        クリック(f, 110, 100)
+        クリック(f, 110, 110)
+        クリック(f, 5, 5, MouseButtons.Right)
+        クリック(f, 300, 100)
+        クリック(f, 400, 100)
+        f.ソリッドToolStripMenuItem.PerformClick()
+        Assert.Equal({40, 2, 2, 40, 2}, 型(f, 5))
+        f.戻すToolStripMenuItem.PerformClick()
+        f.ブラシToolStripMenuItem3.PerformClick()
+        Assert.Equal({41, 2, 2, 41, 2}, 型(f, 5))
+        f.戻すToolStripMenuItem.PerformClick()
+        f.太さを変換ToolStripMenuItem.PerformClick()
+        Assert.Equal(2, f.data(6, 2), 3)
+        f.前後入れ替えToolStripMenuItem.PerformClick()
+        Assert.Equal({1, 2, 2, 1, 2, 2, 2, 0}, 型(f, 8))
+        Assert.Equal({New PointF(401, 100), New PointF(100, 100)}, {点(f, 1), 点(f, 7)})
+        f.線に変換ToolStripMenuItem.PerformClick()
+        Assert.Equal({1, 2, 2, 2, 2, 2, 2, 0}, 型(f, 8))
+        f.Close()
+    End Sub
+
+    ' J22: every replay item draws the records again after the screen was cleared, and leaves them as they were.
+    <Fact>
+    Public Sub J22_再生()
+        Dim f = 起動()
+        クリック(f, 100, 100)
+        クリック(f, 300, 100)
+        答える("OK", "OK")
+        For Each m In {f.通常描画ToolStripMenuItem, f.時間描画ToolStripMenuItem, f.手書き風描画ToolStripMenuItem, f.コマ送り描画ToolStripMenuItem, f.間隔ToolStripMenuItem7, f.再描画ToolStripMenuItem7, f.影付き描画ToolStripMenuItem, f.影付き描画ToolStripMenuItem1, f.影付き描画ToolStripMenuItem2, f.ポイント描画ToolStripMenuItem}
+            f.Refresh()
+            Assert.Equal(灰, 画素(f, 100, 100))
+            m.PerformClick()
+            Assert.NotEqual(灰, 画素(f, 100, 100))
+        Next
+        Assert.Equal({1, 2, 0}, 型(f, 3))
+        Assert.Equal({New PointF(100, 100), New PointF(300, 100)}, {点(f, 1), 点(f, 2)})
+        f.Close()
+    End Sub
+
+    ' J22: 最終行のみ変換 ends the drawing with a 描画後クリア mark (70); 中間のみ変換 gives the marks before the last
+    ' Label5's wait; コマ送り描画 stops at a mark and goes on after it.
+    <Fact>
+    Public Sub J22_描画後クリア()
+        Dim f = 起動()
+        クリック(f, 100, 100)
+        クリック(f, 200, 100)
+        答える("OK", "OK", "OK", "OK")
+        f.最終行のみ変換ToolStripMenuItem.PerformClick()
+        クリック(f, 5, 5, MouseButtons.Right)
+        クリック(f, 300, 100)
+        クリック(f, 400, 100)
+        f.最終行のみ変換ToolStripMenuItem.PerformClick()
+        Assert.Equal({1, 2, 70, 1, 2, 70, 0}, 型(f, 7))
+        Dim 最後 = f.data(2, 6)
+        f.Label5.Text = "3"
+        f.中間のみ変換ToolStripMenuItem.PerformClick()
+        Assert.Equal({3, 最後}, {f.data(2, 3), f.data(2, 6)})
+        f.コマ送り描画ToolStripMenuItem.PerformClick()
+        Assert.Equal(4, f.開始)
+        f.Close()
+    End Sub
+
+    ' J23: 升目 draws the grid, dark every second line and pale pink between, and takes it away again.
+    <Fact>
+    Public Sub J23_升目()
+        Dim f = 起動()
+        Dim kk = CInt(f.PictureBox1.Width / 40)
+        f.升目ToolStripMenuItem.PerformClick()
+        Assert.Equal({Color.FromArgb(100, 100, 100).ToArgb(), Color.FromArgb(220, 170, 170).ToArgb()}, {画素(f, kk * 2, 5), 画素(f, kk, 5)})
+        f.升目ToolStripMenuItem.PerformClick()
+        Assert.Equal(灰, 画素(f, kk * 2, 5))
+        f.Close()
+    End Sub
+
+    ' Issue 7: 左上移動 moves an x of 2 like any other x; 右上移動 and 右下移動 put a value that lands on 0 at 0.01,
+    ' as every move does (11.vb:380), not at the point's x + 0.01.
+    <Fact>
+    Public Sub 斜め移動で0や2に着く値()
+        Dim f = 起動()
+        f.Label5.Text = "5"
+        クリック(f, 2, 60)
+        f.左上ToolStripMenuItem1.PerformClick()
+        Assert.Equal(New PointF(-3, 55), 点(f, 1))
+        For Each 項目 In {f.右上ToolStripMenuItem1, f.右下ToolStripMenuItem1}
+            Dim y = If(項目 Is f.右上ToolStripMenuItem1, 110, 100)
+            f.描画データ初期化()
+            クリック(f, 100, y)
+            クリック(f, 5, 5, MouseButtons.Right)
+            クリック(f, 300, y)
+            f.Label5.Text = "105"
+            f.左上ToolStripMenuItem1.PerformClick()
+            f.Label5.Text = "5"
+            項目.PerformClick()
+            Assert.Equal({New PointF(0.01, 0.01), New PointF(200, 0.01)}, {点(f, 1), 点(f, 2)})
+        Next
+        f.Close()
+    End Sub
+
+    ' Issue 7: at 回転角 45 the numpad turns one step like the arrows, so NumPad7 moves straight up.
+    <Fact>
+    Public Sub 回転角45のテンキー7は上移動()
+        Dim f = 起動()
+        クリック(f, 100, 100)
+        クリック(f, 150, 120)
+        f.度ToolStripMenuItem.PerformClick()
+        Dim p = 点(f, 1)
+        f.Label5.Text = "10"
+        キー(f, Keys.NumPad7)
+        Assert.Equal(New PointF(p.X, p.Y - 10), 点(f, 1))
+        f.Close()
+    End Sub
+
+    ' Issue 7: with 拡張設定 2 the numbered join of 連続呼び出し reads \結合用\n.csv.
+    <Fact>
+    Public Sub 拡張設定2の連続呼び出しはcsvを結合()
+        Dim f = 起動()
+        Dim 結合用 = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory), "結合用")
+        Dim 新 = Not IO.Directory.Exists(結合用)
+        IO.Directory.CreateDirectory(結合用)
+        IO.File.WriteAllText(IO.Path.Combine(結合用, "99.csv"), "0" & vbCrLf & "1,10,20,10,20,1,5,0,0,0,0" & vbCrLf & "2,0,0,30,40,2,5,0,0,0,0" & vbCrLf)
+        f.拡張２設定ToolStripMenuItem.PerformClick()
+        f.Label5.Text = "99"
+        答える("Yes", "No", "OK")
+        f.連続呼び出しToolStripMenuItem.PerformClick()
+        IO.File.Delete(IO.Path.Combine(結合用, "99.csv"))
+        If 新 Then IO.Directory.Delete(結合用)
+        Assert.Equal({1, 2}, 型(f, 2))
+        Assert.Equal(New PointF(30, 40), 点(f, 2))
+        f.Close()
+    End Sub
+
+End Class
