@@ -1,0 +1,295 @@
+Public Class ファイルTests
+
+    ' A dot and a line, then a text record (山田) with its font record, in the program's format.
+    Private ReadOnly 見本() As String = {"0", "1,100,100,100,100,1,10,0,0,0,0", "2,0,0,300,100,2,10,0,0,0,0",
+        "3,100,200,100,200,50,10,255,0,0,山田", "4,0,0,300,200,2,20,255,0,0,ＭＳ ゴシック"}
+
+    Private Shared ReadOnly SJIS As Text.Encoding = Text.Encoding.GetEncoding("shift-jis")
+
+    Private Shared ReadOnly Property デスクトップ As String
+        Get
+            Return Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory)
+        End Get
+    End Property
+
+    ''' <summary>Writes the lines in Shift-JIS to 名前 (under a temp folder unless it is a full path) and returns the path.</summary>
+    Private Shared Function 書く(名前 As String, ParamArray 行() As String) As String
+        Dim p = IO.Path.Combine(IO.Path.GetTempPath(), "ファイルTests", 名前)
+        IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(p))
+        If IO.File.Exists(p) Then IO.File.Delete(p)
+        If 行.Length > 0 Then IO.File.WriteAllText(p, String.Join(vbCrLf, 行) & vbCrLf, SJIS)
+        Return p
+    End Function
+
+    Private Shared Sub 呼び出す(f As zalmerix.Form1, p As String)
+        答える(p)
+        f.初回呼び出しToolStripMenuItem.PerformClick()
+    End Sub
+
+    ' Records 1 to n as text: rows 1-10, 文字 and フォント.
+    Private Shared Function 記録(f As zalmerix.Form1, n As Integer) As String
+        Dim s = ""
+        For i = 1 To n
+            For r = 1 To 10
+                s &= f.data(r, i) & ","
+            Next
+            s &= f.文字(i) & "," & f.フォント(i) & vbLf
+        Next
+        Return s
+    End Function
+
+    ' J24: Save writes the drawing in the program's format in Shift-JIS, and 初回呼び出し reads back the same
+    ' records, 文字 and フォント (issue 5).
+    <Fact>
+    Public Sub J24_保存して読み戻す()
+        Dim f = 起動()
+        呼び出す(f, 書く("元.txt", 見本))
+        Dim 前 = 記録(f, 5)
+        Dim 先 = 書く("保存.txt")
+        答える(先)
+        f.SaveToolStripMenuItem.PerformClick()
+        Assert.Contains("3,100,200,100,200,50,10,255,0,0,山田" & vbCrLf, SJIS.GetString(IO.File.ReadAllBytes(先)))
+        呼び出す(f, 先)
+        Assert.Equal(前, 記録(f, 5))
+        Assert.Equal("山田", f.文字(3))
+        Assert.Equal("ＭＳ ゴシック", f.フォント(4))
+        f.Close()
+    End Sub
+
+    ' J24: with Label5 <> 0 and Yes, Save splits the drawing at each frame mark (70) into Label5.txt,
+    ' Label5+1.txt... on the Desktop, leaving the mark out, and Label5 goes back to 0.
+    <Fact>
+    Public Sub J24_分割保存()
+        Dim f = 起動()
+        呼び出す(f, 書く("分割.txt", "0", "1,100,100,100,100,1,10,0,0,0,0", "2,0,0,0,0,70,10,0,0,0,0", "3,200,200,200,200,1,10,0,0,0,0"))
+        f.Label5.Text = "51"
+        答える("Yes")
+        f.SaveToolStripMenuItem.PerformClick()
+        Assert.Equal({"0", "1,100,100,100,100,1,10,0,0,0,"}, IO.File.ReadAllLines(IO.Path.Combine(デスクトップ, "51.txt")))
+        Assert.Equal({"0", "3,200,200,200,200,1,10,0,0,0,"}, IO.File.ReadAllLines(IO.Path.Combine(デスクトップ, "52.txt")))
+        Assert.Equal("0", f.Label5.Text)
+        f.Close()
+    End Sub
+
+    ' J25, J27, J34: without a licence 上書き保存, Shift+F9, 背景保存 and 連続作成保存 only show the refusal:
+    ' the open file is not rewritten, no background file is written, the drawing is not cleared.
+    <Fact>
+    Public Sub J25_J27_J34_ライセンスなしでは保存しない()
+        Dim f = 起動()
+        Dim p = 書く("上書.txt", 見本)
+        呼び出す(f, p)
+        クリック(f, 500, 500)
+        Dim 背景 = 書く("背景保存.txt")
+        f.Label5.Text = "2"
+        答える("Yes", "No", 背景, "OK")
+        f.上書き保存ToolStripMenuItem.PerformClick()
+        キー(f, Keys.F9 Or Keys.Shift)
+        f.背景保存ToolStripMenuItem.PerformClick()
+        f.連続作成保存ToolStripMenuItem.PerformClick()
+        Assert.Equal(0, 残りの答え)
+        Assert.Equal(String.Join(vbCrLf, 見本) & vbCrLf, IO.File.ReadAllText(p, SJIS))
+        Assert.False(IO.File.Exists(背景))
+        Assert.Equal(1.0F, f.data(5, 1))
+        f.Close()
+    End Sub
+
+    ' J26: a second 初回呼び出し leaves none of the first file's records (全クリア) and loads its own.
+    <Fact>
+    Public Sub J26_初回呼び出しは前の記録を消す()
+        Dim f = 起動()
+        呼び出す(f, 書く("前.txt", 見本))
+        呼び出す(f, 書く("後.txt", "0", "1,50,60,50,60,1,8,0,0,255,0"))
+        Assert.Equal("50,60,50,60,1,8,0,0,255,0,,", 記録(f, 1).TrimEnd())
+        Assert.Equal(0F, f.data(5, 2))
+        Assert.Equal("", f.文字(3))
+        f.Close()
+    End Sub
+
+    ' J26: 連続呼び出し appends the numbered 結合用 files from Label5 on; 連続呼出描画後クリア also closes each
+    ' file with a frame mark (70).
+    <Fact>
+    Public Sub J26_連続呼び出し()
+        Dim f = 起動()
+        書く(IO.Path.Combine(デスクトップ, "結合用", "61.txt"), "0", "1,100,100,100,100,1,10,0,0,0,0")
+        書く(IO.Path.Combine(デスクトップ, "結合用", "62.txt"), "0", "1,200,200,200,200,1,10,0,0,0,0")
+        f.Label5.Text = "61"
+        答える("Yes", "No", "OK")
+        f.連続呼び出しToolStripMenuItem.PerformClick()
+        Assert.Equal({100.0F, 200.0F, 0F}, {f.data(1, 1), f.data(1, 2), f.data(5, 3)})
+        f.Label5.Text = "61"
+        答える("Yes", "No")
+        f.連続呼出描画後クリアToolStripMenuItem.PerformClick()
+        Assert.Equal({1.0F, 70.0F, 1.0F, 70.0F, 0F}, {f.data(5, 1), f.data(5, 2), f.data(5, 3), f.data(5, 4), f.data(5, 5)})
+        Assert.Equal(200.0F, f.data(1, 3))
+        f.Close()
+    End Sub
+
+    ' J27: 背景に移動 moves the drawing to 10000.., 背景と入替 swaps it with the new strokes, 背景から戻す
+    ' appends the background after the drawing, and 背景呼出 puts a file alone in the background block.
+    <Fact>
+    Public Sub J27_背景の層()
+        Dim f = 起動()
+        Dim p = 書く("背景.txt", 見本)
+        呼び出す(f, p)
+        f.背景に移動ToolStripMenuItem.PerformClick()
+        Assert.Equal({0F, 100.0F, 300.0F}, {f.data(5, 1), f.data(1, 10000), f.data(3, 10001)})
+        Assert.Equal("山田", f.文字(10002))
+        クリック(f, 500, 500)
+        クリック(f, 600, 500)
+        f.背景と入替ToolStripMenuItem.PerformClick()
+        Assert.Equal("山田", f.文字(3))
+        Assert.Equal({300.0F, 0F, 500.0F, 600.0F}, {f.data(3, 2), f.data(5, 5), f.data(3, 10000), f.data(3, 10001)})
+        f.背景から戻すToolStripMenuItem.PerformClick()
+        Assert.Equal({500.0F, 600.0F, 0F, 0F}, {f.data(3, 5), f.data(3, 6), f.data(5, 7), f.data(5, 10000)})
+        答える(p)
+        f.背景呼出ToolStripMenuItem.PerformClick()
+        Assert.Equal({0F, 100.0F, 50.0F}, {f.data(5, 1), f.data(1, 10000), f.data(5, 10002)})
+        f.Close()
+    End Sub
+
+    ' J28: サイズ調整呼び出し scales the file to 90% of the canvas on its tighter side and centres it;
+    ' 手書き風呼び出し fits it the same way, in 手書き風描画.
+    <Fact>
+    Public Sub J28_画面に合わせて呼び出す()
+        Dim f = 起動()
+        Dim p = 書く("小.txt", "0", "1,100,100,100,100,1,10,0,0,0,0", "2,0,0,300,150,2,10,0,0,0,0")
+        答える(p)
+        f.サイズ調整呼び出しToolStripMenuItem.PerformClick()
+        Dim w = f.PictureBox1.Width, h = f.PictureBox1.Height
+        Assert.Equal(0.9, Math.Max((f.data(3, 2) - f.data(3, 1)) / w, (f.data(4, 2) - f.data(4, 1)) / h), 3)
+        Assert.Equal(w / 2, (f.data(3, 1) + f.data(3, 2)) / 2, 0)
+        Assert.Equal(h / 2, (f.data(4, 1) + f.data(4, 2)) / 2, 0)
+        Dim 前 = 記録(f, 3)
+        答える("OK", p)
+        f.手書き風呼び出しToolStripMenuItem.PerformClick()
+        Assert.Equal(前, 記録(f, 3))
+        Assert.Equal("手書き風描画", f.作業フォルダ)
+        f.Close()
+    End Sub
+
+    ' J29: 移動呼出 shifts each frame after a mark (70) right by 太さ more than the one before.
+    <Fact>
+    Public Sub J29_移動呼出()
+        Dim f = 起動()
+        答える(書く("移動.txt", "0", "1,100,100,100,100,1,10,0,0,0,0", "2,0,0,0,0,70,10,0,0,0,0",
+            "3,100,100,100,100,1,10,0,0,0,0", "4,0,0,0,0,70,10,0,0,0,0", "5,100,100,100,100,1,10,0,0,0,0"))
+        f.移動呼出ToolStripMenuItem.PerformClick()
+        Assert.Equal({100.0F, 110.0F, 120.0F}, {f.data(1, 1), f.data(3, 3), f.data(1, 5)})
+        Assert.Equal(100.0F, f.data(2, 5))
+        f.Close()
+    End Sub
+
+    ' J30: 文字入替呼出 gives the text records (50), in order, the lines of a text file; the strokes stay.
+    <Fact>
+    Public Sub J30_文字入替呼出()
+        Dim f = 起動()
+        Dim 行 As New Collections.Generic.List(Of String)(見本)
+        行.AddRange({"5,100,300,100,300,50,10,0,0,255,一郎", "6,0,0,300,300,2,20,0,0,255,ＭＳ ゴシック"})
+        呼び出す(f, 書く("入替.txt", 行.ToArray()))
+        答える("OK", 書く("文字.txt", "花子", "次郎"))
+        f.文字入替呼出ToolStripMenuItem.PerformClick()
+        Assert.Equal({"花子", "次郎"}, {f.文字(3), f.文字(5)})
+        Assert.Equal({100.0F, 300.0F}, {f.data(1, 1), f.data(3, 2)})
+        f.Close()
+    End Sub
+
+    ' J31: 直前のデータを追加 turns append mode on (gold), and a digit key then copies the last Label5
+    ' records to the mouse (行追加5).
+    <Fact>
+    Public Sub J31_直前のデータを追加()
+        Dim f = 起動()
+        クリック(f, 100, 100)
+        クリック(f, 150, 120)
+        クリック(f, 150, 120, MouseButtons.Right)
+        f.直前のデータを追加ToolStripMenuItem.PerformClick()
+        Assert.Equal(Color.Gold.ToArgb(), f.直前のデータを追加ToolStripMenuItem.BackColor.ToArgb())
+        f.Label5.Text = "2"
+        呼ぶ(f.PictureBox1, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, 400, 300, 0))
+        キー(f, Keys.D5)
+        Assert.Equal({400.0F, 300.0F, 1.0F, 450.0F, 320.0F, 2.0F, 0F},
+                     {f.data(1, 3), f.data(2, 3), f.data(5, 3), f.data(3, 4), f.data(4, 4), f.data(5, 4), f.data(5, 5)})
+        f.Close()
+    End Sub
+
+    ' J32: Load1 with Label5 <> 0 shows the numbered pictures Label5.jpg, Label5+1.jpg... in turn; Save1
+    ' hands the picture and records to Form2, which writes an image holding the drawn strokes.
+    <Fact>
+    Public Sub J32_連番画像と画像保存()
+        Dim f = 起動()
+        For Each n In {41, 42}
+            Using b As New Bitmap(300 + n, 200)
+                b.Save(IO.Path.Combine(デスクトップ, n & ".jpg"), Imaging.ImageFormat.Jpeg)
+            End Using
+        Next
+        f.Label5.Text = "41"
+        答える("Yes", "No")
+        f.LoadToolStripMenuItem1.PerformClick()
+        Assert.Equal(New Size(342, 200), f.PictureBox1.Image.Size)
+        ' Mono's file dialog can hang closing while it makes thumbnails of the pictures in its folder.
+        IO.File.Delete(IO.Path.Combine(デスクトップ, "41.jpg"))
+        IO.File.Delete(IO.Path.Combine(デスクトップ, "42.jpg"))
+        f.Label5.Text = "0"
+        f.赤ToolStripMenuItem.PerformClick()
+        クリック(f, 50, 100)
+        クリック(f, 250, 100)
+        Dim p = 書く("絵.png")
+        答える(p, "閉じる")
+        f.SaveToolStripMenuItem1.PerformClick()
+        Using b As New Bitmap(p)
+            Assert.Equal(Color.Red.ToArgb(), b.GetPixel(150, 100).ToArgb())
+            Assert.NotEqual(Color.Red.ToArgb(), b.GetPixel(150, 150).ToArgb())
+        End Using
+        f.Close()
+    End Sub
+
+    ' J33: 左右反転 mirrors the picture, ネガティブイメージ inverts its pixels.
+    <Fact>
+    Public Sub J33_左右反転とネガ()
+        Dim f = 起動()
+        Dim b As New Bitmap(40, 30)
+        b.SetPixel(0, 0, Color.Red)
+        f.PictureBox1.Image = b
+        ' libgdiplus does not flip a picture a Graphics has drawn on, so the flip comes before ネガティブイメージ.
+        f.左右反転ToolStripMenuItem.PerformClick()
+        Assert.Equal(Color.Red.ToArgb(), CType(f.PictureBox1.Image, Bitmap).GetPixel(39, 0).ToArgb())
+        f.ネガティブイメージToolStripMenuItem.PerformClick()
+        Assert.Equal(Color.Cyan.ToArgb(), CType(f.PictureBox1.Image, Bitmap).GetPixel(39, 0).ToArgb())
+        f.Close()
+    End Sub
+
+    ' J33: 画像切取 copies the rectangle between the last two points to the top left of a new picture and
+    ' removes the two points.
+    <Fact>
+    Public Sub J33_画像切取()
+        Dim f = 起動()
+        CType(f.PictureBox1.Image, Bitmap).SetPixel(110, 60, Color.Red)
+        クリック(f, 100, 50)
+        クリック(f, 150, 90)
+        答える("OK")
+        f.画像切取ToolStripMenuItem.PerformClick()
+        Dim b = CType(f.PictureBox1.Image, Bitmap)
+        Assert.Equal(Color.Red.ToArgb(), b.GetPixel(10, 10).ToArgb())
+        Assert.Equal(Color.FromArgb(225, 225, 225).ToArgb(), b.GetPixel(49, 39).ToArgb())
+        Assert.Equal(0, b.GetPixel(50, 10).A)
+        Assert.Equal(0F, f.data(5, 1))
+        f.Close()
+    End Sub
+
+    ' J34: スティックピクチャー呼出 loads the cycles (header 回転角,サイクル), and マニュアル設定 gives point Label5
+    ' of every cycle the current colour.
+    <Fact>
+    Public Sub J34_スティックピクチャー()
+        Dim f = 起動()
+        答える(書く("棒.txt", "0,2", "1,100,100,100,100,1,10,0,0,0,0", "2,0,0,150,150,2,10,0,0,0,0", "3,0,0,0,0,70,10,0,0,0,0",
+            "4,110,100,110,100,1,10,0,0,0,0", "5,0,0,160,150,2,10,0,0,0,0", "6,0,0,0,0,70,10,0,0,0,0"))
+        f.スティックピクチャー呼出ToolStripMenuItem.PerformClick()
+        Assert.Equal(2, f.サイクル)
+        f.赤ToolStripMenuItem.PerformClick()
+        f.Label5.Text = "2"
+        答える("OK")
+        f.マニュアル設定ToolStripMenuItem.PerformClick()
+        Assert.Equal({0F, 255.0F, 0F, 255.0F}, {f.data(7, 1), f.data(7, 2), f.data(7, 4), f.data(7, 5)})
+        f.Close()
+    End Sub
+
+End Class
