@@ -204,7 +204,7 @@ Public Class ファイルTests
         f.直前のデータを追加ToolStripMenuItem.PerformClick()
         Assert.Equal(Color.Gold.ToArgb(), f.直前のデータを追加ToolStripMenuItem.BackColor.ToArgb())
         f.Label5.Text = "2"
-        呼ぶ(f.PictureBox1, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, 400, 300, 0))
+        移る(f, 400, 300)
         キー(f, Keys.D5)
         Assert.Equal({400.0F, 300.0F, 1.0F, 450.0F, 320.0F, 2.0F, 0F},
                      {f.data(1, 3), f.data(2, 3), f.data(5, 3), f.data(3, 4), f.data(4, 4), f.data(5, 4), f.data(5, 5)})

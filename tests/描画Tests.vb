@@ -358,22 +358,9 @@ Public Class 描画Tests
         f.Close()
     End Sub
 
-    Private Sub 移る(f As zalmerix.Form1, x As Integer, y As Integer)
-        呼ぶ(f.PictureBox1, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, x, y, 0))
-    End Sub
-
     ' A record as "type x,y width r,g,b" (rows 5, 3-4, 6, 7-9).
     Private Function 記録(f As zalmerix.Form1, n As Integer) As String
         Return f.data(5, n) & " " & f.data(3, n) & "," & f.data(4, n) & " " & f.data(6, n) & " " & f.data(7, n) & "," & f.data(8, n) & "," & f.data(9, n)
-    End Function
-
-    ' The colour the screen shows at a point of the canvas.
-    Private Function 画素(f As zalmerix.Form1, x As Integer, y As Integer) As Integer
-        Application.DoEvents()
-        Using b As New Bitmap(1, 1), g = Graphics.FromImage(b)
-            g.CopyFromScreen(f.PictureBox1.PointToScreen(New Point(x, y)), Point.Empty, New Size(1, 1))
-            Return b.GetPixel(0, 0).ToArgb()
-        End Using
     End Function
 
     ' The next colour dialog gets c chosen, as a person picks it, and then its OK.

@@ -28,11 +28,24 @@ Public Module 操作
         Application.DoEvents()
     End Sub
 
-    Public Sub クリック(f As zalmerix.Form1, x As Integer, y As Integer, Optional ボタン As MouseButtons = MouseButtons.Left)
+    Public Sub 移る(f As zalmerix.Form1, x As Integer, y As Integer)
         呼ぶ(f.PictureBox1, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, x, y, 0))
+    End Sub
+
+    Public Sub クリック(f As zalmerix.Form1, x As Integer, y As Integer, Optional ボタン As MouseButtons = MouseButtons.Left)
+        移る(f, x, y)
         呼ぶ(f.PictureBox1, "OnMouseClick", New MouseEventArgs(ボタン, 1, x, y, 0))
         Application.DoEvents()
     End Sub
+
+    ''' <summary>The colour the screen shows at a point of the canvas: the program draws there through CreateGraphics.</summary>
+    Public Function 画素(f As zalmerix.Form1, x As Integer, y As Integer) As Integer
+        Application.DoEvents()
+        Using b As New Bitmap(1, 1), g = Graphics.FromImage(b)
+            g.CopyFromScreen(f.PictureBox1.PointToScreen(New Point(x, y)), Point.Empty, New Size(1, 1))
+            Return b.GetPixel(0, 0).ToArgb()
+        End Using
+    End Function
 
     ''' <summary>
     ''' The answers, in order, to the next modal windows: a button's text for a message box, a file name

@@ -4,17 +4,6 @@ Public Class 編集Tests
     Private ReadOnly 黒 As Integer = Color.Black.ToArgb()
     Private ReadOnly 白 As Integer = Color.White.ToArgb()
 
-    ' The drawing goes to the screen through CreateGraphics, so the pixel is read from the screen.
-    Private Function 画素(f As zalmerix.Form1, x As Integer, y As Integer) As Integer
-        Application.DoEvents()
-        Using b As New Bitmap(1, 1)
-            Using g = Graphics.FromImage(b)
-                g.CopyFromScreen(f.PictureBox1.PointToScreen(New Point(x, y)), Point.Empty, New Size(1, 1))
-            End Using
-            Return b.GetPixel(0, 0).ToArgb()
-        End Using
-    End Function
-
     ' The point a record ends on (columns 3 and 4).
     Private Function 点(f As zalmerix.Form1, r As Integer) As PointF
         Return New PointF(f.data(3, r), f.data(4, r))
@@ -116,7 +105,7 @@ Public Class 編集Tests
         Assert.Equal(New PointF(250, 70), 点(f, 2))
         f.ピンポイント移動ToolStripMenuItem1.PerformClick()
         クリック(f, 60, 70)
-        呼ぶ(f.PictureBox1, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, 300, 300, 0))
+        移る(f, 300, 300)
         Assert.Equal(New PointF(60, 70), 点(f, 1))
         f.Close()
     End Sub

@@ -26,10 +26,6 @@ Public Class 遊びTests
         Assert.Equal(期待.ToArgb(), b.GetPixel(x, y).ToArgb())
     End Sub
 
-    Private Sub 移す(f As zalmerix.Form1, x As Integer, y As Integer)
-        呼ぶ(f.PictureBox1, "OnMouseMove", New MouseEventArgs(MouseButtons.None, 0, x, y, 0))
-    End Sub
-
     ' The mode and its two lamps.
     Private Function ランプ(f As zalmerix.Form1) As Integer()
         Return {f.拡張設定, f.拡張設定ToolStripMenuItem.BackColor.ToArgb(), f.拡張２設定ToolStripMenuItem.BackColor.ToArgb()}
@@ -58,7 +54,7 @@ Public Class 遊びTests
         クリック(f, 130, 100)
         f.TextBox1.Text = "1"
         呼ぶ(f.TextBox1, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
-        移す(f, 300, 400)
+        移る(f, 300, 400)
         キー(f, Keys.Insert)
         Assert.Equal(4, f.suu)
         Assert.Equal({50.0F, 300, 400}, {f.data(5, 3), f.data(1, 3), f.data(2, 3)})
@@ -120,7 +116,7 @@ Public Class 遊びTests
         Application.DoEvents()
         Assert.Equal(1, f.射撃)
         Assert.Equal({11.0F, 70, 70, 70, 70, 70}, {f.data(5, 10000), f.data(5, 10028), f.data(5, 10037), f.data(5, 10046), f.data(5, 10055), f.data(5, 10064)})
-        移す(f, 700, 400)
+        移る(f, 700, 400)
         Assert.Equal({700.0F, 400}, {f.data(1, 1), f.data(2, 1)})
         Dim x = CInt(f.的X), y = CInt(f.的Y) + 10
         クリック(f, x, y)
