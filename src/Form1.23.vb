@@ -176,16 +176,15 @@ Partial Public Class Form1
         z1 = 0
         z2 = 0
 
-        ' Starting at 2 keeps the i - 2 look-back inside the array. An empty list leaves the total
+        ' Starting at 2 keeps the i - 1 look-back on a record. An empty list leaves the total
         ' at 0.
         i = 2
 
         Do Until data(5, i) = 0
 
-            ' A segment counts when this point is type 2 and either the previous point is type 1
-            ' or the point two back is type 2. Its 3-D length uses columns 3, 4 and 10, so (0,0,0)
-            ' to (3,4,0) adds 5.
-            If (data(5, i - 1) = 1 Or data(5, i - 2) = 2) AndAlso data(5, i) = 2 Then
+            ' A segment counts when this point is type 2 and the previous point is type 1 or 2.
+            ' Its 3-D length uses columns 3, 4 and 10, so (0,0,0) to (3,4,0) adds 5.
+            If (data(5, i - 1) = 1 Or data(5, i - 1) = 2) AndAlso data(5, i) = 2 Then
 
                 x1 = data(3, i - 1)
                 x2 = data(3, i)

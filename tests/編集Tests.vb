@@ -347,4 +347,16 @@ Public Class 編集Tests
         f.Close()
     End Sub
 
+    ' Issue 13: 距離計測 counts every segment of a stroke: (100,100)-(130,140)-(160,180) is 100, not 50.
+    <Fact>
+    Public Sub 距離計測は線の全区間()
+        Dim f = 起動()
+        クリック(f, 100, 100)
+        クリック(f, 130, 140)
+        クリック(f, 160, 180)
+        f.距離計測ToolStripMenuItem.PerformClick()
+        Assert.Equal(100, Val(f.TextBox1.Text))
+        f.Close()
+    End Sub
+
 End Class
