@@ -461,11 +461,14 @@ kkk:
 
                         ' x and y are absolute distances, and the branches below restore the
                         ' direction. a is the whole-pixel length: (0,0) to (30,40) gives a = 50,
-                        ' xx = 0.6, yy = 0.8. When both points coincide, a, xx and yy keep their
-                        ' values from the last segment.
+                        ' xx = 0.6, yy = 0.8. When both points coincide, a is 1 and xx, yy are 0,
+                        ' so the segment draws just that point.
                         x = Math.Abs(x1 - x2)
                         y = Math.Abs(y1 - y2)
                         If x = 0 And y = 0 Then
+                            a = 1
+                            xx = 0
+                            yy = 0
                         Else
                             a = Int((Math.Sqrt(x ^ 2 + y ^ 2)))
                             xx = x / a
@@ -658,6 +661,9 @@ kkk:
                             x = Math.Abs(x1 - x2)
                             y = Math.Abs(y1 - y2)
                             If x = 0 And y = 0 Then
+                                a = 1
+                                xx = 0
+                                yy = 0
                             Else
                                 a = Int((Math.Sqrt(x ^ 2 + y ^ 2)))
                                 xx = x / a

@@ -359,4 +359,18 @@ Public Class 編集Tests
         f.Close()
     End Sub
 
+    ' Issue 13: 通常描画 draws a segment whose two ends coincide as that point, not as a copy of the one before.
+    <Fact>
+    Public Sub 通常描画は重なる2点を点で()
+        Dim f = 起動()
+        クリック(f, 100, 100)
+        クリック(f, 300, 100)
+        クリック(f, 5, 5, MouseButtons.Right)
+        クリック(f, 100, 200)
+        クリック(f, 100, 200)
+        f.通常描画ToolStripMenuItem.PerformClick()
+        Assert.Equal({False, True}, {画素(f, 100, 200) = 灰, 画素(f, 200, 200) = 灰})
+        f.Close()
+    End Sub
+
 End Class
