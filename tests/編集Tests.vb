@@ -347,7 +347,7 @@ Public Class 編集Tests
         f.Close()
     End Sub
 
-    ' Issue 13: 距離計測 counts every segment of a stroke: (100,100)-(130,140)-(160,180) is 100, not 50.
+    ' J20: 距離計測 counts every segment of a stroke: (100,100)-(130,140)-(160,180) is 100, not 50.
     <Fact>
     Public Sub 距離計測は線の全区間()
         Dim f = 起動()
@@ -359,7 +359,7 @@ Public Class 編集Tests
         f.Close()
     End Sub
 
-    ' Issue 13: 通常描画 draws a segment whose two ends coincide as that point, not as a copy of the one before.
+    ' J20, J22: 通常描画 draws a segment whose two ends coincide as that point, not as a copy of the one before.
     <Fact>
     Public Sub 通常描画は重なる2点を点で()
         Dim f = 起動()
