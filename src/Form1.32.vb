@@ -28,7 +28,9 @@ Partial Public Class Form1
     End Sub
 
     Private Sub F3補助ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles F3補助ToolStripMenuItem.Click
+        suu += 1
         同位置点()
+        suu -= 1
     End Sub
 
     Private Sub Ren1ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles Ren1ToolStripMenuItem.Click

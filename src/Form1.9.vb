@@ -3427,9 +3427,13 @@ Partial Public Class Form1
         End If
 
 
+        ' 同位置点 writes its pair from suu and ends one past it, as the ball games' click needs; here
+        ' suu is the last record, so the pair goes after it and suu ends on it.
         If e.KeyCode = Keys.F3 Then
 
+            suu += 1
             同位置点()
+            suu -= 1
 
         End If
 
@@ -3438,14 +3442,18 @@ Partial Public Class Form1
         If e.KeyCode = Keys.NumPad5 And データ追加 <> 1 And 拡張設定 = 0 Then
 
 
+            suu += 1
             同位置点()
+            suu -= 1
 
         End If
 
         If e.KeyCode = Keys.D5 And データ追加 <> 1 And 拡張設定 = 0 Then
 
 
+            suu += 1
             同位置点()
+            suu -= 1
 
         End If
 

@@ -284,18 +284,23 @@ Public Class 描画Tests
         f.Close()
     End Sub
 
-    ' J13: F3 and the F3補助 item put a dot at the mouse.
+    ' J13: F3, the F3補助 item, 5 and numpad 5 put a dot at the mouse after the last record; the next click follows it.
     <Fact>
     Public Sub J13_F3で点を打つ()
         Dim f = 起動()
-        移る(f, 300, 200)
-        キー(f, Keys.F3)
-        移る(f, 400, 200)
-        f.F3補助ToolStripMenuItem.PerformClick()
-        Assert.Equal("1 300,200 10 0,0,0", 記録(f, 1))
-        Assert.Equal("2 301,200 10 0,0,0", 記録(f, 2))
-        Assert.Equal("1 400,200 10 0,0,0", 記録(f, 3))
-        Assert.Equal(Color.Black.ToArgb(), 画素(f, 400, 200))
+        クリック(f, 100, 100)
+        クリック(f, 200, 100)
+        For n = 0 To 3
+            移る(f, 300 + 100 * n, 200)
+            If n = 1 Then f.F3補助ToolStripMenuItem.PerformClick() Else キー(f, {Keys.F3, 0, Keys.D5, Keys.NumPad5}(n))
+            Assert.Equal("1 " & 300 + 100 * n & ",200 10 0,0,0", 記録(f, 3 + 2 * n))
+            Assert.Equal("2 " & 301 + 100 * n & ",200 10 0,0,0", 記録(f, 4 + 2 * n))
+        Next
+        Assert.Equal("2 200,100 10 0,0,0", 記録(f, 2))
+        クリック(f, 100, 300)
+        Assert.Equal(11, f.suu)
+        Assert.Equal("2 100,300 10 0,0,0", 記録(f, 11))
+        Assert.Equal(Color.Black.ToArgb(), 画素(f, 600, 200))
         f.Close()
     End Sub
 
