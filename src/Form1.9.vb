@@ -3439,7 +3439,7 @@ Partial Public Class Form1
 
         ' NumPad5 and D5 reach 同位置点 only outside データ追加 mode with 拡張設定 at 0. Ctrl+5 has just set
         ' 拡張設定 to 5, so it does not reach it.
-        If e.KeyCode = Keys.NumPad5 And データ追加 <> 1 And 拡張設定 = 0 Then
+        If e.KeyCode = Keys.NumPad5 And データ追加 <> 1 And 拡張設定 = 0 And TextBox1.Visible = False Then
 
 
             suu += 1
@@ -3448,7 +3448,7 @@ Partial Public Class Form1
 
         End If
 
-        If e.KeyCode = Keys.D5 And データ追加 <> 1 And 拡張設定 = 0 Then
+        If e.KeyCode = Keys.D5 And データ追加 <> 1 And 拡張設定 = 0 And TextBox1.Visible = False Then
 
 
             suu += 1

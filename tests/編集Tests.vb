@@ -347,4 +347,21 @@ Public Class 編集Tests
         f.Close()
     End Sub
 
+    ' J12: a 5 typed into the text box adds no dot, and the text goes on the user's line.
+    <Fact>
+    Public Sub J12_文字列に5を打つ()
+        Dim f = 起動()
+        クリック(f, 100, 100)
+        クリック(f, 300, 100)
+        答える("OK")
+        f.文字列ToolStripMenuItem.PerformClick()
+        キー(f, Keys.D5)
+        キー(f, Keys.NumPad5)
+        f.TextBox1.Text = "55"
+        呼ぶ(f.TextBox1, "OnKeyPress", New KeyPressEventArgs(ChrW(Keys.Return)))
+        Assert.Equal({50, 2, 0}, 型(f, 3))
+        Assert.Equal("55", f.文字(1))
+        f.Close()
+    End Sub
+
 End Class
