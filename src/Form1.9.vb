@@ -10,18 +10,16 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub PictureBox1_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
 
-        ' Neither Ctrl block exits. Ctrl+Back therefore also reaches the plain Back handler
-        ' further down, and Ctrl+X the X handler, and both of those call 一つ戻す.
         If e.KeyCode = Keys.Back And e.Control = True Then
 
             連続線削除()
-
+            Exit Sub
         End If
 
         If e.KeyCode = Keys.X And e.Control = True And MIDI拡張設定 = 0 And TextBox1.Visible = False Then
 
             連続線削除()
-
+            Exit Sub
         End If
 
 

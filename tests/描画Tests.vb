@@ -326,24 +326,25 @@ Public Class 描画Tests
         f.Close()
     End Sub
 
-    ' J14: Ctrl+X and Ctrl+Back each remove the whole last stroke, on screen too.
+    ' J14: Ctrl+X and Ctrl+Back each remove the last stroke but its start, on screen too; the next click goes on from it.
     <Fact>
     Public Sub J14_連続線を消す()
         Dim f = 起動()
-        For y = 100 To 300 Step 100
-            For x = 100 To 400 - y Step 100
+        For y = 100 To 200 Step 100
+            For x = 100 To 300 Step 100
                 クリック(f, x, y)
             Next
             クリック(f, 100, y, MouseButtons.Right)
         Next
         キー(f, Keys.X Or Keys.Control)
-        Assert.Equal("0 2", f.data(5, 6) & " " & f.data(5, 5))
-        Assert.Equal(地, 画素(f, 150, 300))
-        Assert.Equal(Color.Black.ToArgb(), 画素(f, 150, 200))
+        Assert.Equal("2 1 0", f.data(5, 3) & " " & f.data(5, 4) & " " & f.data(5, 5))
+        Assert.Equal(地, 画素(f, 250, 200))
+        クリック(f, 300, 300)
+        Assert.Equal("2 300,300 10 0,0,0", 記録(f, 5))
         キー(f, Keys.Back Or Keys.Control)
-        Assert.Equal("0 2", f.data(5, 4) & " " & f.data(5, 3))
-        Assert.Equal(地, 画素(f, 150, 200))
-        Assert.Equal(Color.Black.ToArgb(), 画素(f, 150, 100))
+        Assert.Equal("2 1 0", f.data(5, 3) & " " & f.data(5, 4) & " " & f.data(5, 5))
+        Assert.Equal(地, 画素(f, 200, 250))
+        Assert.Equal(Color.Black.ToArgb(), 画素(f, 250, 100))
         f.Close()
     End Sub
 
