@@ -190,26 +190,27 @@ Partial Public Class Form1
     End Sub
 
     Private Sub グラデーションToolStripMenuItem3_Click(sender As Object, e As EventArgs) Handles グラデーションToolStripMenuItem3.Click
-        ' This handler has no suu > 1 test, unlike the others.
-        data(5, suu - 1) = 30                       '描画タイプの値
-        data(5, suu) = 2                            '描画タイプの値
-        ' Row 6 of the previous entry stores the current thickness.
-        data(6, suu - 1) = 太さ
-        If data(1, suu - 1) = data(3, suu) Then
-            data(3, suu) = data(3, suu) + Math.Abs(data(2, suu - 1) - data(4, suu))
+        If suu > 1 Then
+            data(5, suu - 1) = 30                       '描画タイプの値
+            data(5, suu) = 2                            '描画タイプの値
+            ' Row 6 of the previous entry stores the current thickness.
+            data(6, suu - 1) = 太さ
+            If data(1, suu - 1) = data(3, suu) Then
+                data(3, suu) = data(3, suu) + Math.Abs(data(2, suu - 1) - data(4, suu))
+            End If
+            If data(2, suu - 1) = data(4, suu) Then
+                data(4, suu) = data(4, suu) + Math.Abs(data(1, suu - 1) - data(3, suu))
+            End If
+            ' Redraws before the line info is updated, and suu is not advanced here.
+            If 従来描画 = 1 Then
+                描画()
+            Else
+                paint描画()
+            End If
+            線情報()
+            ren = 1
+            PictureBox1.Cursor = Cursors.Cross
         End If
-        If data(2, suu - 1) = data(4, suu) Then
-            data(4, suu) = data(4, suu) + Math.Abs(data(1, suu - 1) - data(3, suu))
-        End If
-        ' Redraws before the line info is updated, and suu is not advanced here.
-        If 従来描画 = 1 Then
-            描画()
-        Else
-            paint描画()
-        End If
-        線情報()
-        ren = 1
-        PictureBox1.Cursor = Cursors.Cross
 
     End Sub
 

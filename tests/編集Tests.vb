@@ -347,6 +347,15 @@ Public Class 編集Tests
         f.Close()
     End Sub
 
+    ' J10: 四角1 > グラデーション with nothing drawn changes nothing.
+    <Fact>
+    Public Sub J10_何もない時のグラデーション()
+        Dim f = 起動()
+        f.グラデーションToolStripMenuItem3.PerformClick()
+        Assert.Equal({0, 0}, 型(f, 2))
+        f.Close()
+    End Sub
+
     ' J12: a 5 typed into the text box adds no dot, and the text goes on the user's line.
     <Fact>
     Public Sub J12_文字列に5を打つ()
