@@ -492,10 +492,10 @@ aaa:
                 data(9, suu + 2) = 青
                 suu = suu + 2
             End If
-        End If
 
-        開始 = suu - 2 'Do.Until..でここで書くと追加された一行に書かれる、全消し後の新規追加もあり
-        描画()
+            開始 = suu - 2 'Do.Until..でここで書くと追加された一行に書かれる、全消し後の新規追加もあり
+            描画()
+        End If
     End Sub
     Sub 碁盤記録()
         Dim g As Graphics, f As Font

@@ -251,4 +251,15 @@ Public Class 遊びTests
         f.Close()
     End Sub
 
+    ' J35: Insert with nothing drawn on the calendar adds nothing.
+    <Fact>
+    Public Sub J35_何もない時のInsert()
+        Dim f = 起動()
+        f.カレンダー呼び出しToolStripMenuItem.PerformClick()
+        移る(f, 300, 400)
+        キー(f, Keys.Insert)
+        Assert.Equal({0, 0.0F}, {f.suu, f.data(5, 1)})
+        f.Close()
+    End Sub
+
 End Class
