@@ -838,6 +838,7 @@ Partial Public Class Form1
                             青 = M2青
                         End If
 
+                        suu = suu + 1
                         data(1, suu) = e.X - jj + 5 - 13
                         data(2, suu) = e.Y - kk + 10 - 13
                         data(3, suu) = e.X - jj + 5 - 13
@@ -877,6 +878,7 @@ Partial Public Class Form1
                         開始 = suu - 3
 
                         描画()
+                        赤 = M1赤 : 緑 = M1緑 : 青 = M1青
 
                     End If
                 End If

@@ -262,4 +262,19 @@ Public Class 遊びTests
         f.Close()
     End Sub
 
+    ' J39: a right click un-ticks in the background colour after the earlier tick, and the next tick has the tick colour.
+    <Fact>
+    Public Sub J39_チェックリストの印を消す()
+        Dim f = 起動()
+        答える(IO.Path.Combine(デスク, "チェックリスト", "Sample.txt"))
+        f.チェックリスト呼出ToolStripMenuItem.PerformClick()
+        クリック(f, 50, 30)
+        クリック(f, 50, 30, MouseButtons.Right)
+        クリック(f, 50, 50)
+        Assert.Equal(19, f.suu)
+        Assert.Equal({1.0F, 2, 2, 1, 2, 2, 1, 2, 2}, Enumerable.Range(11, 9).Select(Function(r) f.data(5, r)).ToArray())
+        Assert.Equal({225.0F, 225, 225, 255, 0, 255}, {f.data(7, 15), f.data(8, 15), f.data(9, 15), f.data(7, 18), f.data(8, 18), f.data(9, 18)})
+        f.Close()
+    End Sub
+
 End Class
