@@ -316,8 +316,10 @@ Partial Public Class Form1
     End Sub
     Private Sub 最初の太さを取得ToolStripMenuItem1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles 最初の太さを取得ToolStripMenuItem1.Click
 
-        NumericUpDown1.Value = data(6, 1)
-        太さ = NumericUpDown1.Value
+        If suu <> 0 Then
+            NumericUpDown1.Value = data(6, 1)
+            太さ = NumericUpDown1.Value
+        End If
         PictureBox7.Refresh()
         線情報()
     End Sub

@@ -390,4 +390,13 @@ Public Class 描画Tests
         Next
     End Sub
 
+    ' J8: 最初の太さを取得 with nothing drawn keeps the width.
+    <Fact>
+    Public Sub J8_何もない時の最初の太さ()
+        Dim f = 起動()
+        f.最初の太さを取得ToolStripMenuItem1.PerformClick()
+        Assert.Equal(10D, f.NumericUpDown1.Value)
+        f.Close()
+    End Sub
+
 End Class
