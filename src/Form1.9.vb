@@ -10,18 +10,16 @@ Partial Public Class Form1
     ''' </summary>
     Private Sub PictureBox1_KeyDown(sender As Object, e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
 
-        ' Neither Ctrl block exits. Ctrl+Back therefore also reaches the plain Back handler
-        ' further down, and Ctrl+X the X handler, and both of those call 一つ戻す.
         If e.KeyCode = Keys.Back And e.Control = True Then
 
             連続線削除()
-
+            Exit Sub
         End If
 
         If e.KeyCode = Keys.X And e.Control = True And MIDI拡張設定 = 0 And TextBox1.Visible = False Then
 
             連続線削除()
-
+            Exit Sub
         End If
 
 
@@ -3427,25 +3425,33 @@ Partial Public Class Form1
         End If
 
 
+        ' 同位置点 writes its pair from suu and ends one past it, as the ball games' click needs; here
+        ' suu is the last record, so the pair goes after it and suu ends on it.
         If e.KeyCode = Keys.F3 Then
 
+            suu += 1
             同位置点()
+            suu -= 1
 
         End If
 
         ' NumPad5 and D5 reach 同位置点 only outside データ追加 mode with 拡張設定 at 0. Ctrl+5 has just set
         ' 拡張設定 to 5, so it does not reach it.
-        If e.KeyCode = Keys.NumPad5 And データ追加 <> 1 And 拡張設定 = 0 Then
+        If e.KeyCode = Keys.NumPad5 And データ追加 <> 1 And 拡張設定 = 0 And TextBox1.Visible = False Then
 
 
+            suu += 1
             同位置点()
+            suu -= 1
 
         End If
 
-        If e.KeyCode = Keys.D5 And データ追加 <> 1 And 拡張設定 = 0 Then
+        If e.KeyCode = Keys.D5 And データ追加 <> 1 And 拡張設定 = 0 And TextBox1.Visible = False Then
 
 
+            suu += 1
             同位置点()
+            suu -= 1
 
         End If
 

@@ -284,18 +284,23 @@ Public Class 描画Tests
         f.Close()
     End Sub
 
-    ' J13: F3 and the F3補助 item put a dot at the mouse.
+    ' J13: F3, the F3補助 item, 5 and numpad 5 put a dot at the mouse after the last record; the next click follows it.
     <Fact>
     Public Sub J13_F3で点を打つ()
         Dim f = 起動()
-        移る(f, 300, 200)
-        キー(f, Keys.F3)
-        移る(f, 400, 200)
-        f.F3補助ToolStripMenuItem.PerformClick()
-        Assert.Equal("1 300,200 10 0,0,0", 記録(f, 1))
-        Assert.Equal("2 301,200 10 0,0,0", 記録(f, 2))
-        Assert.Equal("1 400,200 10 0,0,0", 記録(f, 3))
-        Assert.Equal(Color.Black.ToArgb(), 画素(f, 400, 200))
+        クリック(f, 100, 100)
+        クリック(f, 200, 100)
+        For n = 0 To 3
+            移る(f, 300 + 100 * n, 200)
+            If n = 1 Then f.F3補助ToolStripMenuItem.PerformClick() Else キー(f, {Keys.F3, 0, Keys.D5, Keys.NumPad5}(n))
+            Assert.Equal("1 " & 300 + 100 * n & ",200 10 0,0,0", 記録(f, 3 + 2 * n))
+            Assert.Equal("2 " & 301 + 100 * n & ",200 10 0,0,0", 記録(f, 4 + 2 * n))
+        Next
+        Assert.Equal("2 200,100 10 0,0,0", 記録(f, 2))
+        クリック(f, 100, 300)
+        Assert.Equal(11, f.suu)
+        Assert.Equal("2 100,300 10 0,0,0", 記録(f, 11))
+        Assert.Equal(Color.Black.ToArgb(), 画素(f, 600, 200))
         f.Close()
     End Sub
 
@@ -321,24 +326,25 @@ Public Class 描画Tests
         f.Close()
     End Sub
 
-    ' J14: Ctrl+X and Ctrl+Back each remove the whole last stroke, on screen too.
+    ' J14: Ctrl+X and Ctrl+Back each remove the last stroke but its start, on screen too; the next click goes on from it.
     <Fact>
     Public Sub J14_連続線を消す()
         Dim f = 起動()
-        For y = 100 To 300 Step 100
-            For x = 100 To 400 - y Step 100
+        For y = 100 To 200 Step 100
+            For x = 100 To 300 Step 100
                 クリック(f, x, y)
             Next
             クリック(f, 100, y, MouseButtons.Right)
         Next
         キー(f, Keys.X Or Keys.Control)
-        Assert.Equal("0 2", f.data(5, 6) & " " & f.data(5, 5))
-        Assert.Equal(地, 画素(f, 150, 300))
-        Assert.Equal(Color.Black.ToArgb(), 画素(f, 150, 200))
+        Assert.Equal("2 1 0", f.data(5, 3) & " " & f.data(5, 4) & " " & f.data(5, 5))
+        Assert.Equal(地, 画素(f, 250, 200))
+        クリック(f, 300, 300)
+        Assert.Equal("2 300,300 10 0,0,0", 記録(f, 5))
         キー(f, Keys.Back Or Keys.Control)
-        Assert.Equal("0 2", f.data(5, 4) & " " & f.data(5, 3))
-        Assert.Equal(地, 画素(f, 150, 200))
-        Assert.Equal(Color.Black.ToArgb(), 画素(f, 150, 100))
+        Assert.Equal("2 1 0", f.data(5, 3) & " " & f.data(5, 4) & " " & f.data(5, 5))
+        Assert.Equal(地, 画素(f, 200, 250))
+        Assert.Equal(Color.Black.ToArgb(), 画素(f, 250, 100))
         f.Close()
     End Sub
 
@@ -382,6 +388,15 @@ Public Class 描画Tests
                 Exit Sub
             End If
         Next
+    End Sub
+
+    ' J8: 最初の太さを取得 with nothing drawn keeps the width.
+    <Fact>
+    Public Sub J8_何もない時の最初の太さ()
+        Dim f = 起動()
+        f.最初の太さを取得ToolStripMenuItem1.PerformClick()
+        Assert.Equal(10D, f.NumericUpDown1.Value)
+        f.Close()
     End Sub
 
 End Class
