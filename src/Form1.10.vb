@@ -441,12 +441,12 @@ Partial Public Class Form1
     Sub センタリング()
         Dim fx As Single
         Dim fy As Single
-        ' The minimum starts at the picture size and the maximum at zero. With no records, both
-        ' loops do nothing.
-        Dim ax As Single = PictureBox1.Width
-        Dim ay As Single = PictureBox1.Height
-        fx = 0
-        fy = 0
+        ' The minimum starts at the largest Single and the maximum at the smallest, so a drawing
+        ' left off the canvas by a turn is measured too. With no records, both loops do nothing.
+        Dim ax As Single = Single.MaxValue
+        Dim ay As Single = Single.MaxValue
+        fx = Single.MinValue
+        fy = Single.MinValue
         i = 1
         suu = 1
         ' Sets the form field suu to the first terminator, one past the last record.
@@ -554,28 +554,11 @@ Partial Public Class Form1
     Sub 回転センタリング2()
         Dim fx As Single
         Dim fy As Single
-        ' 回転角 is a String, so each Case converts it to a number, and it must hold a numeric
-        ' string. Angles 0, 270, 315 and any unlisted value leave both shifts at zero.
-        Select Case 回転角
-            Case 0
-            Case 45
-                fx = Me.Width / 2
-                fy = (-Me.Height) / 2
-            Case 90
-                fx = Me.Height / 2
-                fy = (-Me.Width) / 2
-            Case 135
-                fx = (-Me.Height) / 2
-                fy = Me.Width / 2
-            Case 180
-                fx = Me.Width / 2
-                fy = Me.Height / 2
-            Case 225
-                fx = (Me.Height) / 2
-                fy = (Me.Height) / 2
-            Case 270
-            Case 315
-        End Select
+        ' 回転角 is a String, converted to a number here, and it must hold a numeric string. The shift
+        ' is the form's centre turned back by 回転角, so the replay's turn puts the drawing there.
+        Dim 角度 As Double = 回転角 * Math.PI / 180
+        fx = Me.Width / 2 * Math.Cos(角度) + Me.Height / 2 * Math.Sin(角度)
+        fy = (-Me.Width) / 2 * Math.Sin(角度) + Me.Height / 2 * Math.Cos(角度)
         If 太さ = 0 Then 太さ = 1
         i = 1
         While data(5, i) <> 0

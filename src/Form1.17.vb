@@ -122,11 +122,11 @@ Partial Public Class Form1
     End Sub
 
     Private Sub 度ToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 度ToolStripMenuItem2.Click
-        ' Unlike the 0, 45 and 90 degree items, this and the later items skip 回転センタリング2.
         Refresh()
         回転角 = 135
         センタリング()
         回転センタリング()
+        回転センタリング2()
         Dim 文字数 As Integer
         i = 1
         Do While data(5, i) <> 0
@@ -151,6 +151,7 @@ Partial Public Class Form1
         センタリング()
         回転角 = 180
         回転センタリング()
+        回転センタリング2()
         Dim 文字数 As Integer
         i = 1
         Do While data(5, i) <> 0
@@ -172,6 +173,7 @@ Partial Public Class Form1
         回転角 = 225
         センタリング()
         回転センタリング()
+        回転センタリング2()
         Dim 文字数 As Integer
         i = 1
         Do While data(5, i) <> 0
@@ -193,6 +195,7 @@ Partial Public Class Form1
         回転角 = 270
         センタリング()
         回転センタリング()
+        回転センタリング2()
         Dim 文字数 As Integer
         i = 1
         Do While data(5, i) <> 0
@@ -214,6 +217,7 @@ Partial Public Class Form1
         回転角 = 315
         センタリング()
         回転センタリング()
+        回転センタリング2()
         Dim 文字数 As Integer
         i = 1
         Do While data(5, i) <> 0
@@ -235,6 +239,7 @@ Partial Public Class Form1
         回転角 = 太さ
         センタリング()
         回転センタリング()
+        回転センタリング2()
         Dim 文字数 As Integer
         i = 1
         Do While data(5, i) <> 0

@@ -152,7 +152,8 @@ Public Class 編集Tests
     End Sub
 
     ' J19: 時計方向９０度 turns the records a quarter clockwise; 時計方向/反時計方向 turn them about 10° about the
-    ' first point and back; 90度, 回転 and 太さを角度指定 set the display angle, and the drawing shows turned.
+    ' first point and back; 回転 sets the display angle; each angle item and 太さを角度指定 show the drawing turned by
+    ' its angle about the canvas' middle.
     <Fact>
     Public Sub J19_回転()
         Dim f = 起動()
@@ -164,13 +165,16 @@ Public Class 編集Tests
         Assert.InRange(f.data(3, 2) - f.data(1, 1), -19, -17)
         f.反時計方向ToolStripMenuItem.PerformClick()
         Assert.InRange(f.data(3, 2) - f.data(1, 1), -1, 1)
-        f.度ToolStripMenuItem1.PerformClick()
-        Assert.Equal("90", f.回転角)
-        Assert.Equal(黒, 画素(f, -(f.data(2, 1) + f.data(4, 2)) / 2, (f.data(1, 1) + f.data(3, 2)) / 2))
         f.回転ToolStripMenuItem1.PerformClick()
         Assert.Equal("1", f.回転角)
-        f.太さを角度指定ToolStripMenuItem.PerformClick()
-        Assert.Equal("10", f.回転角)
+        For Each m In {f.度ToolStripMenuItem, f.度ToolStripMenuItem1, f.度ToolStripMenuItem2, f.度ToolStripMenuItem3, f.度ToolStripMenuItem4, f.度ToolStripMenuItem5, f.度ToolStripMenuItem6, f.太さを角度指定ToolStripMenuItem, f.度ToolStripMenuItem7}
+            m.PerformClick()
+            Dim a = Val(f.回転角) * Math.PI / 180, x = (f.data(1, 1) + f.data(3, 2)) / 2, y = (f.data(2, 1) + f.data(4, 2)) / 2
+            Dim p As New Point(x * Math.Cos(a) - y * Math.Sin(a), x * Math.Sin(a) + y * Math.Cos(a))
+            Assert.InRange(p.X - f.PictureBox1.Width / 2 + 100, 0, 200)
+            Assert.InRange(p.Y - f.PictureBox1.Height / 2 + 100, 0, 200)
+            Assert.Equal(黒, 画素(f, p.X, p.Y))
+        Next
         f.Close()
     End Sub
 
