@@ -506,15 +506,19 @@ Partial Public Class Form1
             If data(5, i) <> 100 Then
                 If data(1, i) <> 0 And data(5, i) <> 2 And data(5, i) < 60 Then
                     data(1, i) = data(1, i) - ax + fx1
+                    If data(1, i) = 0 Then data(1, i) = data(1, i) + 0.01
                 End If
                 If data(2, i) <> 0 And data(5, i) <> 2 And data(5, i) < 60 Then
                     data(2, i) = data(2, i) - ay + fy1
+                    If data(2, i) = 0 Then data(2, i) = data(2, i) + 0.01
                 End If
                 If data(3, i) <> 0 Then
                     data(3, i) = data(3, i) - ax + fx1
+                    If data(3, i) = 0 Then data(3, i) = data(3, i) + 0.01
                 End If
                 If data(4, i) <> 0 Then
                     data(4, i) = data(4, i) - ay + fy1
+                    If data(4, i) = 0 Then data(4, i) = data(4, i) + 0.01
                 End If
                 If data(5, i) = 60 Or data(5, i) = 61 Or data(5, i) = 70 Then
                     data(3, i) = 0

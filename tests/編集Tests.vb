@@ -111,7 +111,8 @@ Public Class 編集Tests
     End Sub
 
     ' J17: センタリング puts the drawing's middle on the canvas' middle; 拡大/縮小 scale it by 1 ± Label5/1000 about
-    ' its first point; 下反転/右反転 mirror it; 下コピー1/右コピー1 add a mirrored copy; 拡大縮小 fits it to the canvas.
+    ' its first point; 下反転/右反転 mirror it; 下コピー1/右コピー1 add a mirrored copy; 拡大縮小 fits a stroke to the
+    ' canvas from edge to edge.
     <Fact>
     Public Sub J17_センタリング拡大縮小反転コピー()
         Dim f = 起動()
@@ -132,8 +133,11 @@ Public Class 編集Tests
         f.右コピーToolStripMenuItem1.PerformClick()
         Assert.Equal({1, 2, 1, 2, 1, 2, 1, 2, 0}, 型(f, 9))
         Assert.Equal({CSng(h), CSng(w)}, {f.data(4, 2) + f.data(4, 4), f.data(3, 2) + f.data(3, 6)})
+        f.描画データ初期化()
+        クリック(f, 100, 100)
+        クリック(f, 300, 150)
         f.拡大縮小ToolStripMenuItem.PerformClick()
-        Assert.Equal(h, CInt(f.data(4, 4) - f.data(4, 2)))
+        Assert.Equal({0, w}, {CInt(f.data(1, 1)), CInt(f.data(3, 2))})
         f.Close()
     End Sub
 
