@@ -13,15 +13,14 @@ Partial Public Class Form1
     ''' <summary>
     ''' Copies the last pair of rows 回数 times, each copy 太さ × 0.6 further left than the one before.
     ''' Columns 1 and 3 get the horizontal shift, 2 and 4 stay, 5 marks a copy's first (1) or second
-    ''' (2) row, and 6 to 9 are carried over. With suu = 10 on entry and 回数 = 1, rows 9 and 10 are
-    ''' rewritten from rows 7 and 8 and suu ends at 10. With 回数 = 3 it ends at 14.
+    ''' (2) row, and 6 to 9 are carried over. With suu = 10 on entry and 回数 = 1, rows 11 and 12 are
+    ''' built from rows 9 and 10 and suu ends at 12. With 回数 = 3 it ends at 16.
     ''' </summary>
     Public Sub G左()
 
         suu = suu + 1
 
-        ' Runs for entry suu of at least 1. The step back by 2 below makes the first copy land on
-        ' the last pair's own rows, not after them.
+        ' Runs for entry suu of at least 1.
         If suu > 1 Then
             ' Both rows of the last pair end up with the larger column-6 value, so 3 and 5 become
             ' 5 and 5.
@@ -39,7 +38,6 @@ Partial Public Class Form1
                 data(1, suu - 2) = data(3, suu - 2)
                 data(2, suu - 2) = data(4, suu - 2)
             End If
-            suu = suu - 2
         End If
 
         ' Forces suu to 1, so the loop copies nothing and suu ends at 0.
@@ -58,7 +56,7 @@ Partial Public Class Form1
             回数 = 1
         End If
         For i = 1 To 回数
-            ' suu must be over 2 here, so nothing is copied or drawn unless suu was at least 4 on
+            ' suu must be over 2 here, so nothing is copied or drawn unless suu was at least 2 on
             ' entry.
             If suu > 2 Then                                                         '思案------
                 data(1, suu) = data(1, suu - 2) - 太さ * 0.6
@@ -116,7 +114,6 @@ Partial Public Class Form1
                 data(1, suu - 2) = data(3, suu - 2)
                 data(2, suu - 2) = data(4, suu - 2)
             End If
-            suu = suu - 2
         End If
 
         If チェックリスト = 1 And 拡張設定 = 5 Then
@@ -182,7 +179,6 @@ Partial Public Class Form1
                 data(1, suu - 2) = data(3, suu - 2)
                 data(2, suu - 2) = data(4, suu - 2)
             End If
-            suu = suu - 2
         End If
 
         If チェックリスト = 1 And 拡張設定 = 5 Then
@@ -248,7 +244,6 @@ Partial Public Class Form1
                 data(1, suu - 2) = data(3, suu - 2)
                 data(2, suu - 2) = data(4, suu - 2)
             End If
-            suu = suu - 2
         End If
 
         If チェックリスト = 1 And 拡張設定 = 5 Then
@@ -296,25 +291,26 @@ Partial Public Class Form1
         G左上()
     End Sub
     ''' <summary>
-    ''' Unlike the four straight moves, this has no suu &gt; 1 guard and no step back by 2. Entry
-    ''' suu must be at least 1, or data(6, suu - 2) indexes below 0. The copies go after the
-    ''' existing rows: with suu = 10 and 回数 = 1, rows 11 and 12 are built from rows 9 and 10 and suu
-    ''' ends at 12. The チェックリスト and 拡張設定 reset is not applied here. Columns 1 to 4 all decrease by
-    ''' 太さ × 0.6 per copy.
+    ''' Like the four straight moves, it reads the last pair only when suu &gt; 1, so with nothing
+    ''' drawn it does nothing. The copies go after the existing rows: with suu = 10 and 回数 = 1,
+    ''' rows 11 and 12 are built from rows 9 and 10 and suu ends at 12. The チェックリスト and 拡張設定
+    ''' reset is not applied here. Columns 1 to 4 all decrease by 太さ × 0.6 per copy.
     ''' </summary>
     Public Sub G左上()
 
         suu = suu + 1
-        If data(6, suu - 1) <> data(6, suu - 2) Then
-            If data(6, suu - 1) > data(6, suu - 2) Then
-                data(6, suu - 2) = data(6, suu - 1)
-            Else
-                data(6, suu - 1) = data(6, suu - 2)
+        If suu > 1 Then
+            If data(6, suu - 1) <> data(6, suu - 2) Then
+                If data(6, suu - 1) > data(6, suu - 2) Then
+                    data(6, suu - 2) = data(6, suu - 1)
+                Else
+                    data(6, suu - 1) = data(6, suu - 2)
+                End If
             End If
-        End If
-        If data(1, suu - 2) = 0 And data(2, suu - 2) = 0 Then
-            data(1, suu - 2) = data(3, suu - 2)
-            data(2, suu - 2) = data(4, suu - 2)
+            If data(1, suu - 2) = 0 And data(2, suu - 2) = 0 Then
+                data(1, suu - 2) = data(3, suu - 2)
+                data(2, suu - 2) = data(4, suu - 2)
+            End If
         End If
         If 太さ = 0 Then
             太さ = 1   '1から0なる時があるため
@@ -363,16 +359,18 @@ Partial Public Class Form1
     Public Sub G右上()
 
         suu = suu + 1
-        If data(6, suu - 1) <> data(6, suu - 2) Then
-            If data(6, suu - 1) > data(6, suu - 2) Then
-                data(6, suu - 2) = data(6, suu - 1)
-            Else
-                data(6, suu - 1) = data(6, suu - 2)
+        If suu > 1 Then
+            If data(6, suu - 1) <> data(6, suu - 2) Then
+                If data(6, suu - 1) > data(6, suu - 2) Then
+                    data(6, suu - 2) = data(6, suu - 1)
+                Else
+                    data(6, suu - 1) = data(6, suu - 2)
+                End If
             End If
-        End If
-        If data(1, suu - 2) = 0 And data(2, suu - 2) = 0 Then
-            data(1, suu - 2) = data(3, suu - 2)
-            data(2, suu - 2) = data(4, suu - 2)
+            If data(1, suu - 2) = 0 And data(2, suu - 2) = 0 Then
+                data(1, suu - 2) = data(3, suu - 2)
+                data(2, suu - 2) = data(4, suu - 2)
+            End If
         End If
         If 太さ = 0 Then
             太さ = 1   '1から0なる時があるため
@@ -420,16 +418,18 @@ Partial Public Class Form1
     Public Sub G右下()
 
         suu = suu + 1
-        If data(6, suu - 1) <> data(6, suu - 2) Then
-            If data(6, suu - 1) > data(6, suu - 2) Then
-                data(6, suu - 2) = data(6, suu - 1)
-            Else
-                data(6, suu - 1) = data(6, suu - 2)
+        If suu > 1 Then
+            If data(6, suu - 1) <> data(6, suu - 2) Then
+                If data(6, suu - 1) > data(6, suu - 2) Then
+                    data(6, suu - 2) = data(6, suu - 1)
+                Else
+                    data(6, suu - 1) = data(6, suu - 2)
+                End If
             End If
-        End If
-        If data(1, suu - 2) = 0 And data(2, suu - 2) = 0 Then
-            data(1, suu - 2) = data(3, suu - 2)
-            data(2, suu - 2) = data(4, suu - 2)
+            If data(1, suu - 2) = 0 And data(2, suu - 2) = 0 Then
+                data(1, suu - 2) = data(3, suu - 2)
+                data(2, suu - 2) = data(4, suu - 2)
+            End If
         End If
         If 太さ = 0 Then
             太さ = 1   '1から0なる時があるため
@@ -477,16 +477,18 @@ Partial Public Class Form1
     Public Sub G左下()
 
         suu = suu + 1
-        If data(6, suu - 1) <> data(6, suu - 2) Then
-            If data(6, suu - 1) > data(6, suu - 2) Then
-                data(6, suu - 2) = data(6, suu - 1)
-            Else
-                data(6, suu - 1) = data(6, suu - 2)
+        If suu > 1 Then
+            If data(6, suu - 1) <> data(6, suu - 2) Then
+                If data(6, suu - 1) > data(6, suu - 2) Then
+                    data(6, suu - 2) = data(6, suu - 1)
+                Else
+                    data(6, suu - 1) = data(6, suu - 2)
+                End If
             End If
-        End If
-        If data(1, suu - 2) = 0 And data(2, suu - 2) = 0 Then
-            data(1, suu - 2) = data(3, suu - 2)
-            data(2, suu - 2) = data(4, suu - 2)
+            If data(1, suu - 2) = 0 And data(2, suu - 2) = 0 Then
+                data(1, suu - 2) = data(3, suu - 2)
+                data(2, suu - 2) = data(4, suu - 2)
+            End If
         End If
         If 太さ = 0 Then
             太さ = 1   '1から0なる時があるため

@@ -141,10 +141,13 @@ Public Class 編集Tests
         f.Close()
     End Sub
 
-    ' J18: a グラデーション diagonal item copies the last segment Label5 times, each 太さ × 0.6 further on.
+    ' J18: a グラデーション diagonal item does nothing with nothing drawn; it and Ctrl+arrows copy the last segment
+    ' Label5 times after it, each 太さ × 0.6 further on.
     <Fact>
     Public Sub J18_グラデーション()
         Dim f = 起動()
+        f.左上ToolStripMenuItem.PerformClick()
+        Assert.Equal(0, CInt(f.data(5, 1)))
         クリック(f, 100, 100)
         クリック(f, 150, 120)
         f.Label5.Text = "2"
@@ -152,6 +155,9 @@ Public Class 編集Tests
         Assert.Equal({1, 2, 1, 2, 1, 2, 0}, 型(f, 7))
         Assert.Equal(New PointF(112, 88), 点(f, 5))
         Assert.Equal(New PointF(162, 108), 点(f, 6))
+        キー(f, Keys.Control Or Keys.Right)
+        Assert.Equal({1, 2, 1, 2, 1, 2, 1, 2, 1, 2, 0}, 型(f, 11))
+        Assert.Equal(New PointF(174, 108), 点(f, 10))
         f.Close()
     End Sub
 
