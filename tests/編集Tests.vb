@@ -111,7 +111,8 @@ Public Class 編集Tests
     End Sub
 
     ' J17: センタリング puts the drawing's middle on the canvas' middle; 拡大/縮小 scale it by 1 ± Label5/1000 about
-    ' its first point; 下反転/右反転 mirror it; 下コピー1/右コピー1 add a mirrored copy; 拡大縮小 fits it to the canvas.
+    ' its first point; 下反転/右反転 mirror it; 下コピー1/右コピー1 add a mirrored copy; 拡大縮小 fits a stroke to the
+    ' canvas from edge to edge.
     <Fact>
     Public Sub J17_センタリング拡大縮小反転コピー()
         Dim f = 起動()
@@ -132,15 +133,21 @@ Public Class 編集Tests
         f.右コピーToolStripMenuItem1.PerformClick()
         Assert.Equal({1, 2, 1, 2, 1, 2, 1, 2, 0}, 型(f, 9))
         Assert.Equal({CSng(h), CSng(w)}, {f.data(4, 2) + f.data(4, 4), f.data(3, 2) + f.data(3, 6)})
+        f.描画データ初期化()
+        クリック(f, 100, 100)
+        クリック(f, 300, 150)
         f.拡大縮小ToolStripMenuItem.PerformClick()
-        Assert.Equal(h, CInt(f.data(4, 4) - f.data(4, 2)))
+        Assert.Equal({0, w}, {CInt(f.data(1, 1)), CInt(f.data(3, 2))})
         f.Close()
     End Sub
 
-    ' J18: a グラデーション diagonal item copies the last segment Label5 times, each 太さ × 0.6 further on.
+    ' J18: a グラデーション diagonal item does nothing with nothing drawn; it and Ctrl+arrows copy the last segment
+    ' Label5 times after it, each 太さ × 0.6 further on.
     <Fact>
     Public Sub J18_グラデーション()
         Dim f = 起動()
+        f.左上ToolStripMenuItem.PerformClick()
+        Assert.Equal(0, CInt(f.data(5, 1)))
         クリック(f, 100, 100)
         クリック(f, 150, 120)
         f.Label5.Text = "2"
@@ -148,11 +155,15 @@ Public Class 編集Tests
         Assert.Equal({1, 2, 1, 2, 1, 2, 0}, 型(f, 7))
         Assert.Equal(New PointF(112, 88), 点(f, 5))
         Assert.Equal(New PointF(162, 108), 点(f, 6))
+        キー(f, Keys.Control Or Keys.Right)
+        Assert.Equal({1, 2, 1, 2, 1, 2, 1, 2, 1, 2, 0}, 型(f, 11))
+        Assert.Equal(New PointF(174, 108), 点(f, 10))
         f.Close()
     End Sub
 
     ' J19: 時計方向９０度 turns the records a quarter clockwise; 時計方向/反時計方向 turn them about 10° about the
-    ' first point and back; 90度, 回転 and 太さを角度指定 set the display angle, and the drawing shows turned.
+    ' first point and back; 回転 sets the display angle; each angle item and 太さを角度指定 show the drawing turned by
+    ' its angle about the canvas' middle.
     <Fact>
     Public Sub J19_回転()
         Dim f = 起動()
@@ -164,13 +175,16 @@ Public Class 編集Tests
         Assert.InRange(f.data(3, 2) - f.data(1, 1), -19, -17)
         f.反時計方向ToolStripMenuItem.PerformClick()
         Assert.InRange(f.data(3, 2) - f.data(1, 1), -1, 1)
-        f.度ToolStripMenuItem1.PerformClick()
-        Assert.Equal("90", f.回転角)
-        Assert.Equal(黒, 画素(f, -(f.data(2, 1) + f.data(4, 2)) / 2, (f.data(1, 1) + f.data(3, 2)) / 2))
         f.回転ToolStripMenuItem1.PerformClick()
         Assert.Equal("1", f.回転角)
-        f.太さを角度指定ToolStripMenuItem.PerformClick()
-        Assert.Equal("10", f.回転角)
+        For Each m In {f.度ToolStripMenuItem, f.度ToolStripMenuItem1, f.度ToolStripMenuItem2, f.度ToolStripMenuItem3, f.度ToolStripMenuItem4, f.度ToolStripMenuItem5, f.度ToolStripMenuItem6, f.太さを角度指定ToolStripMenuItem, f.度ToolStripMenuItem7}
+            m.PerformClick()
+            Dim a = Val(f.回転角) * Math.PI / 180, x = (f.data(1, 1) + f.data(3, 2)) / 2, y = (f.data(2, 1) + f.data(4, 2)) / 2
+            Dim p As New Point(x * Math.Cos(a) - y * Math.Sin(a), x * Math.Sin(a) + y * Math.Cos(a))
+            Assert.InRange(p.X - f.PictureBox1.Width / 2 + 100, 0, 200)
+            Assert.InRange(p.Y - f.PictureBox1.Height / 2 + 100, 0, 200)
+            Assert.Equal(黒, 画素(f, p.X, p.Y))
+        Next
         f.Close()
     End Sub
 
