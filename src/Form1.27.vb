@@ -470,7 +470,6 @@ Partial Public Class Form1
         Dim k As Integer
         TextBox1.Text = ""
         背景 = 0
-        Call 描画データ初期化()
         If 球技 = 1 Then
             OpenFileDialog1.InitialDirectory = stCurrentDir & 作業フォルダ
         Else
@@ -483,7 +482,6 @@ Partial Public Class Form1
             ファイル名 = OpenFileDialog1.FileName
             上書ファイル名 = ファイル名
             objReader = New System.IO.StreamReader(OpenFileDialog1.FileName, System.Text.Encoding.GetEncoding("shift-jis"))
-            Call 描画データ初期化()
             srt = objReader.ReadLine()
             mondai = srt.Split(",")
             If mondai(0) <> "" Then

@@ -52,7 +52,6 @@ Partial Public Class Form1
                 Next
                 If data(5, b) = 70 Then
                     w = 2
-                    b = b - 1
                 End If
                 If data(5, b) = 0 Then
                     w = 2
@@ -90,6 +89,8 @@ Partial Public Class Form1
                 End If
                 If data(5, b) = 0 Then
                     w = 1
+                    ' At its end the third stream (a drawing with no marks) closes the frame.
+                    data(5, b) = 70
                 End If
 
                 z = z + 1

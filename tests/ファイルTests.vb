@@ -292,4 +292,21 @@ Public Class ファイルTests
         f.Close()
     End Sub
 
+    ' J29: 結合呼出 joins the background's frames, the file's and the drawing frame by frame, each ending in a mark (70) (issue 12).
+    <Fact>
+    Public Sub J29_結合呼出()
+        Dim f = 起動()
+        答える(書く("結合A.txt", "0", "1,100,100,100,100,1,10,0,0,0,0", "2,0,0,200,100,2,10,0,0,0,0", "3,0,0,0,0,70,10,0,0,0,0",
+            "4,100,150,100,150,1,10,0,0,0,0", "5,0,0,200,150,2,10,0,0,0,0", "6,0,0,0,0,70,10,0,0,0,0"))
+        f.背景呼出ToolStripMenuItem.PerformClick()
+        クリック(f, 600, 400)
+        クリック(f, 800, 500)
+        答える(書く("結合B.txt", "0", "1,100,300,100,300,1,10,0,0,0,0", "2,0,0,200,300,2,10,0,0,0,0", "3,0,0,0,0,70,10,0,0,0,0",
+            "4,100,350,100,350,1,10,0,0,0,0", "5,0,0,200,350,2,10,0,0,0,0", "6,0,0,0,0,70,10,0,0,0,0"))
+        f.結合呼出ToolStripMenuItem.PerformClick()
+        Assert.Equal({1.0F, 2.0F, 1.0F, 2.0F, 1.0F, 2.0F, 70.0F, 1.0F, 2.0F, 1.0F, 2.0F, 70.0F, 0F}, Enumerable.Range(1, 13).Select(Function(i) f.data(5, i)).ToArray())
+        Assert.Equal({100.0F, 300.0F, 500.0F, 150.0F, 350.0F}, {f.data(4, 2), f.data(4, 4), f.data(4, 6), f.data(4, 9), f.data(4, 11)})
+        f.Close()
+    End Sub
+
 End Class
