@@ -227,6 +227,7 @@ VariableZero:
         If 作業フォルダ <> "\MIDI関係" Then
             背景 = 1
             描画タイプ = 2
+            Application.DoEvents()
             Me.Refresh()
             描画()
         ElseIf MIDI拡張設定 = 4 Then

@@ -457,6 +457,7 @@ Partial Public Class Form1
                 XZ比率 = 0
             End If
             描画タイプ = 0
+            Application.DoEvents()
             Me.Refresh()
             Call 描画()
         End If
@@ -544,6 +545,7 @@ Partial Public Class Form1
             End If
             Call ファイル結合()
             描画タイプ = 0
+            Application.DoEvents()
             Me.Refresh()
             Call 描画()
         End If

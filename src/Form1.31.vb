@@ -38,6 +38,7 @@ Partial Public Class Form1
         Dim x96 As Integer = 赤
         Dim x98 As Integer = 緑
         Dim x99 As Integer = 青
+        Application.DoEvents()
         背景 = 2
         PictureBox1.Refresh()
         背景 = 背景2

@@ -309,4 +309,13 @@ Public Class ファイルTests
         f.Close()
     End Sub
 
+    ' J26: the line 初回呼び出し loads stays whole on screen where its file dialog was (issue 11).
+    <Fact>
+    Public Sub J26_読んだ線はダイアログの跡にも残る()
+        Dim f = 起動()
+        呼び出す(f, 書く("長い線.txt", "0", "1,50,300,50,300,1,10,255,0,0,0", "2,0,0,1100,300,2,10,255,0,0,0"))
+        Assert.Equal({Color.Red.ToArgb(), Color.Red.ToArgb()}, {画素(f, 100, 300), 画素(f, 600, 300)})
+        f.Close()
+    End Sub
+
 End Class
