@@ -292,6 +292,28 @@ Public Class ファイルTests
         f.Close()
     End Sub
 
+    ' J33: 上下左右反転 turns a loaded picture by 180°, 度8 by 90°, again and again (issue 11).
+    <Fact>
+    Public Sub J33_上下左右反転と90度()
+        Dim f = 起動()
+        Dim p = 書く("回す.jpg")
+        Using b As New Bitmap(300, 200), g = Graphics.FromImage(b)
+            g.Clear(Color.Red)
+            g.FillRectangle(Brushes.Blue, 0, 0, 50, 50)
+            b.Save(p, Imaging.ImageFormat.Jpeg)
+        End Using
+        答える(p)
+        f.LoadToolStripMenuItem1.PerformClick()
+        For k = 1 To 2
+            f.上下左右反転ToolStripMenuItem.PerformClick()
+            f.度ToolStripMenuItem8.PerformClick()
+        Next
+        Assert.True(CType(f.PictureBox1.Image, Bitmap).GetPixel(290, 190).B > 200)
+        f.度ToolStripMenuItem8.PerformClick()
+        Assert.Equal(New Size(200, 300), f.PictureBox1.Image.Size)
+        f.Close()
+    End Sub
+
     ' J29: 結合呼出 joins the background's frames, the file's and the drawing frame by frame, each ending in a mark (70) (issue 12).
     <Fact>
     Public Sub J29_結合呼出()
