@@ -530,9 +530,9 @@ Partial Public Class Form1
         ' The backdrop is chosen by the exact path of the format file. The 5-7-5 format also sets
         ' the right-align width to 18. Any other format gets no backdrop and wraps lines (b = 1),
         ' with a wrap width of 30 when 太さ is at its default of 10.
-        If ファイル名.Replace("\"c, "/"c) = (stCurrentDir & "\短歌等\フォーマット\５７５７７フォーマット.txt").Replace("\"c, "/"c) Then
+        If Replace(ファイル名, "\", "/") = Replace(stCurrentDir & "\短歌等\フォーマット\５７５７７フォーマット.txt", "\", "/") Then
             画像ファイル名 = stCurrentDir & "\短歌等\台紙\台紙2段.jpg"
-        ElseIf ファイル名.Replace("\"c, "/"c) = (stCurrentDir & "\短歌等\フォーマット\５７５フォーマット.txt").Replace("\"c, "/"c) Then
+        ElseIf Replace(ファイル名, "\", "/") = Replace(stCurrentDir & "\短歌等\フォーマット\５７５フォーマット.txt", "\", "/") Then
             画像ファイル名 = stCurrentDir & "\短歌等\台紙\台紙3段.jpg"
             Label5.Text = 18
         Else

@@ -251,4 +251,15 @@ Public Class 遊びTests
         f.Close()
     End Sub
 
+    ' J40: with the format dialog cancelled on a fresh start the program goes on with no backdrop.
+    <Fact>
+    Public Sub J40_フォーマットを選ばずに進む()
+        Dim f = 起動()
+        答える("Cancel", "Cancel", "OK")
+        f.短歌等ToolStripMenuItem.PerformClick()
+        Assert.Equal("", f.画像ファイル名)
+        Assert.Equal(0, 残りの答え)
+        f.Close()
+    End Sub
+
 End Class
