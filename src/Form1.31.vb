@@ -124,18 +124,20 @@ Partial Public Class Form1
         楽器コード2 = 楽器名
     End Sub
 
-    ' 楽器呼び出し opens its dialog in 作業フォルダ and sets the file names and 回転角 from the file.
+    ' 楽器呼び出し opens its dialog in 作業フォルダ and sets the file names, 回転角 and 描画タイプ.
     Private Sub 楽器ファイル()
         Dim フォルダ As String = 作業フォルダ
         Dim 名 As String = ファイル名
         Dim 上書名 As String = 上書ファイル名
         Dim 角 As String = 回転角
+        Dim タイプ As Integer = 描画タイプ
         作業フォルダ = "\MIDI関係"
         楽器呼び出し()
         作業フォルダ = フォルダ
         ファイル名 = 名
         上書ファイル名 = 上書名
         回転角 = 角
+        描画タイプ = タイプ
     End Sub
 
     ''' <summary>

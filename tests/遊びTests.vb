@@ -262,4 +262,17 @@ Public Class 遊びTests
         f.Close()
     End Sub
 
+    ' J42: after 楽器呼出 the next key sounds at once.
+    <Fact>
+    Public Sub J42_楽器呼出の後の鍵が鳴る()
+        Dim ピアノ = IO.Path.Combine(デスク, "MIDI関係", "ピアノ.txt")
+        Dim f = 起動()
+        答える(ピアノ, ピアノ, "OK")
+        f.鍵盤ToolStripMenuItem.PerformClick()
+        答える(ピアノ, ピアノ)
+        f.楽器呼出ToolStripMenuItem.PerformClick()
+        Assert.Contains("MIDI 144,48,96", 演奏(Sub() キー(f, Keys.Z)))
+        f.Close()
+    End Sub
+
 End Class
