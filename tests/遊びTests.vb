@@ -115,7 +115,7 @@ Public Class 遊びTests
         f.射撃呼出ToolStripMenuItem.PerformClick()
         Application.DoEvents()
         Assert.Equal(1, f.射撃)
-        Assert.Equal({11.0F, 70, 70, 70, 70, 70}, {f.data(5, 10000), f.data(5, 10028), f.data(5, 10037), f.data(5, 10046), f.data(5, 10055), f.data(5, 10064)})
+        Assert.Equal({11.0F, 11, 11, 11, 11, 0}, {f.data(5, 10000), f.data(5, 10028), f.data(5, 10036), f.data(5, 10044), f.data(5, 10052), f.data(5, 10060)})
         移る(f, 700, 400)
         Assert.Equal({700.0F, 400}, {f.data(1, 1), f.data(2, 1)})
         Dim x = CInt(f.的X), y = CInt(f.的Y) + 10
@@ -272,6 +272,48 @@ Public Class 遊びTests
         答える(ピアノ, ピアノ)
         f.楽器呼出ToolStripMenuItem.PerformClick()
         Assert.Contains("MIDI 144,48,96", 演奏(Sub() キー(f, Keys.Z)))
+        f.Close()
+    End Sub
+
+    ' J38: all five small targets are loaded one after another and drawn.
+    <Fact>
+    Public Sub J38_小的が五つとも見える()
+        Dim f = 起動()
+        答える("OK", IO.Path.Combine(デスク, "ピストル.mem"))
+        f.射撃呼出ToolStripMenuItem.PerformClick()
+        f.PictureBox1.Refresh()
+        Dim b = 画面(f)
+        For k = -2 To 2
+            色(Color.Black, b, CInt(f.的X) + 70 * k + 6, CInt(f.的Y) + 1)
+        Next
+        Cursor.Position = Point.Empty
+        f.Close()
+    End Sub
+
+    ' J41: End shows the last of サンプル.txt's three frames.
+    <Fact>
+    Public Sub J41_スライドショーの最後へ()
+        Dim f = 起動()
+        答える(IO.Path.Combine(デスク, "スライドショー", "サンプル.txt"), "OK")
+        f.スライドショーToolStripMenuItem.PerformClick()
+        キー(f, Keys.End)
+        色(Color.FromArgb(60, 90, 220), 画面(f), 400, 300)
+        f.Close()
+    End Sub
+
+    ' J42: Q then Z plays a three-note chord and records it, as a four-note one is.
+    <Fact>
+    Public Sub J42_三和音を弾いて記録する()
+        Dim ピアノ = IO.Path.Combine(デスク, "MIDI関係", "ピアノ.txt")
+        Dim f = 起動()
+        答える(ピアノ, ピアノ, "OK")
+        f.鍵盤ToolStripMenuItem.PerformClick()
+        Dim 音 = 演奏(Sub()
+                        キー(f, Keys.Q)
+                        キー(f, Keys.Z)
+                    End Sub)
+        Assert.Contains("MIDI 128,48,0" & vbLf & "MIDI 128,52,0" & vbLf & "MIDI 128,55,0", 音.Replace(vbCr, ""))
+        Assert.Equal({100.0F, 48, 52, 55, 0}, {f.data(5, 10004), f.data(1, 10004), f.data(2, 10004), f.data(3, 10004), f.data(4, 10004)})
         f.Close()
     End Sub
 
