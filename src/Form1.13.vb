@@ -18,6 +18,7 @@ Partial Public Class Form1
         ' paint, so type-2 records draw nothing until a dot or ruler line sets it.
         Dim d, g, m, n As Integer
         Dim f As Integer
+        Dim suu2 As Integer = suu
 
         ' The grid has lines every kk pixels, where kk is a fortieth of the box width.
         ' Even-numbered lines are dark gray at width h and odd ones pale pink.
@@ -117,10 +118,12 @@ Partial Public Class Form1
             ' the list.
             Do While data(5, suu) <> 70
 
-                ' A type-0 record ends the replay and rewinds suu to 1. Exit Sub also skips the
-                ' red marker dot at the end, which is drawn only when the list stops at a 70.
+                ' A type-0 record ends the replay and rewinds suu to 1, or in 碁盤 mode to where
+                ' it was. Exit Sub also skips the red marker dot at the end, which is drawn only
+                ' when the list stops at a 70.
                 If data(5, suu) = 0 Then
                     suu = 1
+                    If 碁盤 = 1 Then suu = suu2
                     Exit Sub
                 End If
 

@@ -93,7 +93,6 @@ Public Class 遊びTests
         Application.DoEvents()
         Assert.Equal({21.0F, 40}, {f.data(5, 10000), f.data(5, 10002)})
         クリック(f, 100, 100)
-        ' The move's number is read back, not expected: a repaint of the board sets suu to 1.
         Dim 手 = f.suu
         Assert.Equal({90.0F, 94}, {f.data(1, 手), f.data(2, 手)})
         Assert.EndsWith(" 3/3", f.文字(手))
@@ -314,6 +313,20 @@ Public Class 遊びTests
                     End Sub)
         Assert.Contains("MIDI 128,48,0" & vbLf & "MIDI 128,52,0" & vbLf & "MIDI 128,55,0", 音.Replace(vbCr, ""))
         Assert.Equal({100.0F, 48, 52, 55, 0}, {f.data(5, 10004), f.data(1, 10004), f.data(2, 10004), f.data(3, 10004), f.data(4, 10004)})
+        f.Close()
+    End Sub
+
+    ' J37: a repaint of the board between moves keeps the numbering: ● is move 1 and ○ move 2.
+    <Fact>
+    Public Sub J37_再描画しても手数が続く()
+        Dim f = 起動()
+        f.碁盤ToolStripMenuItem.PerformClick()
+        f.PictureBox1.Refresh()
+        クリック(f, 100, 100)
+        f.PictureBox1.Refresh()
+        クリック(f, 200, 200)
+        Assert.Equal(2, f.suu)
+        Assert.Equal({"● 3/3", "○ 6/6"}, {f.文字(1), f.文字(2)})
         f.Close()
     End Sub
 
