@@ -113,7 +113,7 @@ Partial Public Class Form1
         If data(5, 10000) <> 0 Then 背景描画()
     End Sub
 
-    ' A click on a menu ends the keyboard line mode, as a click on the canvas does.
+    ' A click on one of these parent menus ends the keyboard line mode (連続線入力 = 0), as ヘルプ does.
     Private Sub ﾌｧｲﾙToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles ﾌｧｲﾙToolStripMenuItem.Click, 線ToolStripMenuItem.Click, 編集ToolStripMenuItem.Click, 補助ToolStripMenuItem.Click, カラーToolStripMenuItem.Click, スティックピクチャーToolStripMenuItem2.Click, 碁盤呼出ToolStripMenuItem.Click
         連続線入力 = 0
     End Sub
