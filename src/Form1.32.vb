@@ -114,7 +114,7 @@ Partial Public Class Form1
     End Sub
 
     ' A click on one of these parent menus ends the keyboard line mode (連続線入力 = 0), as ヘルプ does.
-    Private Sub ﾌｧｲﾙToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles ﾌｧｲﾙToolStripMenuItem.Click, 線ToolStripMenuItem.Click, 編集ToolStripMenuItem.Click, 補助ToolStripMenuItem.Click, カラーToolStripMenuItem.Click, スティックピクチャーToolStripMenuItem2.Click, 碁盤呼出ToolStripMenuItem.Click
+    Private Sub ﾌｧｲﾙToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles ﾌｧｲﾙToolStripMenuItem.Click, 線ToolStripMenuItem.Click, 編集ToolStripMenuItem.Click, 補助ToolStripMenuItem.Click, カラーToolStripMenuItem.Click, スティックピクチャーToolStripMenuItem2.Click, 碁盤呼出ToolStripMenuItem.Click, 描画ToolStripMenuItem.Click, 描画ToolStripMenuItem1.Click
         連続線入力 = 0
     End Sub
 

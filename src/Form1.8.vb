@@ -337,7 +337,7 @@ Partial Public Class Form1
         線情報()
     End Sub
 
-    Private Sub 通常描画ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 通常描画ToolStripMenuItem.Click, 描画ToolStripMenuItem.Click, 描画ToolStripMenuItem1.Click
+    Private Sub 通常描画ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 通常描画ToolStripMenuItem.Click
         If ライセンス = 0 Then
         End If
         ' Each replay handler refreshes the screen and sets 描画タイプ before calling 描画: 2 normal, 4

@@ -347,4 +347,23 @@ Public Class 編集Tests
         f.Close()
     End Sub
 
+    ' J22: in コマ送り mode, clicking the 描画 and 描画1 parents leaves the frame where it was.
+    <Fact>
+    Public Sub J22_描画の親メニューでコマが進まない()
+        Dim f = 起動()
+        クリック(f, 100, 100)
+        クリック(f, 200, 100)
+        答える("OK", "OK", "OK")
+        f.最終行のみ変換ToolStripMenuItem.PerformClick()
+        クリック(f, 5, 5, MouseButtons.Right)
+        クリック(f, 300, 100)
+        クリック(f, 400, 100)
+        f.最終行のみ変換ToolStripMenuItem.PerformClick()
+        f.コマ送り描画ToolStripMenuItem.PerformClick()
+        f.描画ToolStripMenuItem.PerformClick()
+        f.描画ToolStripMenuItem1.PerformClick()
+        Assert.Equal(4, f.開始)
+        f.Close()
+    End Sub
+
 End Class
