@@ -256,8 +256,8 @@ Partial Public Class Form1
 
     Private Sub 度ToolStripMenuItem8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 度ToolStripMenuItem8.Click
         With PictureBox1
-            ' libgdiplus aborts turning a loaded picture in place, so a copy is turned.
-            .Image = New Bitmap(.Image)
+            ' libgdiplus aborts turning a loaded picture in place, so a clone is turned.
+            .Image = CType(.Image.Clone(), Image)
             .Image.RotateFlip(RotateFlipType.Rotate90FlipNone)
             ' RotateFlip changes the bitmap in place, and assigning the same Image again makes the
             ' PictureBox repaint it.
@@ -303,8 +303,8 @@ Partial Public Class Form1
 
     Private Sub 上下左右反転ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 上下左右反転ToolStripMenuItem.Click
         With PictureBox1
-            ' A 180° rotation mirrors both axes at once, on a copy as for 90°.
-            .Image = New Bitmap(.Image)
+            ' A 180° rotation mirrors both axes at once, on a clone as for 90°.
+            .Image = CType(.Image.Clone(), Image)
             .Image.RotateFlip(RotateFlipType.Rotate180FlipNone)
             .Image = .Image
         End With

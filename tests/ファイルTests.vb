@@ -340,4 +340,23 @@ Public Class ファイルTests
         f.Close()
     End Sub
 
+    ' J33: 左右反転 and 上下反転 flip a picture turned by 度8 before (issue 16).
+    <Fact>
+    Public Sub J33_90度の後の反転()
+        Dim f = 起動()
+        Dim p = 書く("反転.jpg")
+        Using b As New Bitmap(300, 200), g = Graphics.FromImage(b)
+            g.Clear(Color.Red)
+            g.FillRectangle(Brushes.Blue, 0, 0, 50, 50)
+            b.Save(p, Imaging.ImageFormat.Jpeg)
+        End Using
+        答える(p)
+        f.LoadToolStripMenuItem1.PerformClick()
+        f.度ToolStripMenuItem8.PerformClick()
+        f.左右反転ToolStripMenuItem.PerformClick()
+        f.上下反転ToolStripMenuItem.PerformClick()
+        Assert.True(CType(f.PictureBox1.Image, Bitmap).GetPixel(10, 290).B > 200)
+        f.Close()
+    End Sub
+
 End Class
