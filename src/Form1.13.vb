@@ -200,8 +200,8 @@ Partial Public Class Form1
                             x = Abs(x1 - x2)
                             y = Abs(y1 - y2)
 
-                            ' When the two ends coincide, a, xx and yy keep whatever the previous
-                            ' segment left in them.
+                            ' When the two ends coincide, a is 1 and xx, yy are 0, so the segment
+                            ' draws just that point.
                             If Not (x = 0 And y = 0) Then
                                 ' a is the segment length truncated to whole pixels, and xx and yy
                                 ' are the unsigned steps per pixel. For example, (10, 10) to (40,
@@ -209,6 +209,10 @@ Partial Public Class Form1
                                 a = CSng(Int(Sqrt(x ^ 2 + y ^ 2)))
                                 xx = x / a
                                 yy = y / a
+                            Else
+                                a = 1
+                                xx = 0
+                                yy = 0
                             End If
 
                             If 太1 <= 太2 Then
@@ -402,6 +406,10 @@ Partial Public Class Form1
                                 If Not (x = 0 And y = 0) Then
                                     a = CSng(Int(Sqrt(x ^ 2 + y ^ 2)))
                                     xx = x / a : yy = y / a
+                                Else
+                                    a = 1
+                                    xx = 0
+                                    yy = 0
                                 End If
                                 If 太1 <= 太2 Then f = CInt(太1) Else f = CInt(太2)
                                 f = CInt(Int(f / 3 + 0.5))

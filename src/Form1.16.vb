@@ -132,8 +132,11 @@ Partial Public Class Form1
                             y = Math.Abs(y1 - y2)
                             '---円描画 
                             If x = 0 And y = 0 Then
-                                ' When both ends coincide, a, xx and yy are not recomputed and
-                                ' keep their values from the previous stroke.
+                                ' When both ends coincide, a is 1 and xx, yy are 0, so the
+                                ' segment draws just that point.
+                                a = 1
+                                xx = 0
+                                yy = 0
                                 GoTo saisyo15101
                             End If
                             '---直線座標 
@@ -272,6 +275,9 @@ saisyo15101:
                             y = Math.Abs(y1 - y2)
                             '---円描画 
                             If x = 0 And y = 0 Then
+                                a = 1
+                                xx = 0
+                                yy = 0
                                 GoTo 細矢印saisyo15101
                             End If
                             '---直線座標 

@@ -432,4 +432,18 @@ Public Class 編集Tests
         f.Close()
     End Sub
 
+    ' J20, J22: 再描画 (through Paint) draws a segment whose two ends coincide as that point (issue 16).
+    <Fact>
+    Public Sub 再描画は重なる2点を点で()
+        Dim f = 起動()
+        クリック(f, 100, 100)
+        クリック(f, 300, 100)
+        クリック(f, 5, 5, MouseButtons.Right)
+        クリック(f, 100, 200)
+        クリック(f, 100, 200)
+        f.再描画ToolStripMenuItem7.PerformClick()
+        Assert.Equal({False, True}, {画素(f, 100, 200) = 灰, 画素(f, 200, 200) = 灰})
+        f.Close()
+    End Sub
+
 End Class
