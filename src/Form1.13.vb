@@ -19,6 +19,9 @@ Partial Public Class Form1
         Dim d, g, m, n As Integer
         Dim f As Integer
         Dim suu2 As Integer = suu
+        Dim 赤3 As Integer = 赤
+        Dim 緑3 As Integer = 緑
+        Dim 青3 As Integer = 青
 
         ' The grid has lines every kk pixels, where kk is a fortieth of the box width.
         ' Even-numbered lines are dark gray at width h and odd ones pale pink.
@@ -118,12 +121,17 @@ Partial Public Class Form1
             ' the list.
             Do While data(5, suu) <> 70
 
-                ' A type-0 record ends the replay and rewinds suu to 1, or in 碁盤 mode to where
-                ' it was. Exit Sub also skips the red marker dot at the end, which is drawn only
-                ' when the list stops at a 70.
+                ' A type-0 record ends the replay and rewinds suu to 1, or in 碁盤 mode gives
+                ' back suu and the colour as it found them. Exit Sub also skips the red marker
+                ' dot at the end, which is drawn only when the list stops at a 70.
                 If data(5, suu) = 0 Then
                     suu = 1
-                    If 碁盤 = 1 Then suu = suu2
+                    If 碁盤 = 1 Then
+                        suu = suu2
+                        赤 = 赤3
+                        緑 = 緑3
+                        青 = 青3
+                    End If
                     Exit Sub
                 End If
 
