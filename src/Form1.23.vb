@@ -527,6 +527,7 @@ Partial Public Class Form1
         x修正 = -70 + ((PictureBox1.Width / 4) - 150) + 1
         y修正 = -99
         小的呼出()
+        data(5, i) = 70
 
         射撃 = 1
         太さ = 10

@@ -114,7 +114,7 @@ Public Class 遊びTests
         f.射撃呼出ToolStripMenuItem.PerformClick()
         Application.DoEvents()
         Assert.Equal(1, f.射撃)
-        Assert.Equal({11.0F, 11, 11, 11, 11, 0}, {f.data(5, 10000), f.data(5, 10028), f.data(5, 10036), f.data(5, 10044), f.data(5, 10052), f.data(5, 10060)})
+        Assert.Equal({11.0F, 11, 11, 11, 11, 70}, {f.data(5, 10000), f.data(5, 10028), f.data(5, 10036), f.data(5, 10044), f.data(5, 10052), f.data(5, 10060)})
         移る(f, 700, 400)
         Assert.Equal({700.0F, 400}, {f.data(1, 1), f.data(2, 1)})
         Dim x = CInt(f.的X), y = CInt(f.的Y) + 10
@@ -353,6 +353,33 @@ Public Class 遊びTests
         クリック(f, 200, 200)
         Assert.Equal(2, f.suu)
         Assert.Equal({"● 3/3", "○ 6/6"}, {f.文字(1), f.文字(2)})
+        f.Close()
+    End Sub
+
+    ' J38: a hit stays after the canvas is repainted (issue 16).
+    <Fact>
+    Public Sub J38_当たりが再描画後も残る()
+        Dim f = 起動()
+        答える("OK", IO.Path.Combine(デスク, "ピストル.mem"))
+        f.射撃呼出ToolStripMenuItem.PerformClick()
+        f.PictureBox1.Refresh()
+        Dim x = CInt(f.的X), y = CInt(f.的Y) + 10
+        クリック(f, x, y)
+        f.PictureBox1.Refresh()
+        色(Color.Red, 画面(f), CInt(f.点X - (f.的X - x) * 20), CInt(f.点Y - (f.的Y + 10 - y) * 20))
+        Cursor.Position = Point.Empty
+        f.Close()
+    End Sub
+
+    ' J37: a repaint between moves keeps the turn's colour: ○ (move 2) takes M1's white, not the board's black (issue 16).
+    <Fact>
+    Public Sub J37_再描画しても石の色が交互()
+        Dim f = 起動()
+        f.碁盤ToolStripMenuItem.PerformClick()
+        クリック(f, 100, 100)
+        f.PictureBox1.Refresh()
+        クリック(f, 200, 200)
+        Assert.Equal({f.M1赤, f.M1緑, f.M1青}, {CInt(f.data(7, 2)), CInt(f.data(8, 2)), CInt(f.data(9, 2))})
         f.Close()
     End Sub
 
