@@ -604,6 +604,7 @@ Partial Public Class Form1
     ''' Always draws with 描画 and 描画タイプ 1, whatever 従来描画 holds.
     ''' </summary>
     Private Sub 間隔ToolStripMenuItem7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 間隔ToolStripMenuItem7.Click
+        Application.DoEvents()
         Me.Refresh()
         描画タイプ = 1
         描画()

@@ -535,6 +535,7 @@ Partial Public Class Form1
         If ライセンス = 0 Then
         End If
         ' 影 is set before 影描画, so the shadow is drawn first and the figure over it.
+        Application.DoEvents()
         Me.Refresh()
         影 = 1
         影描画()
@@ -547,6 +548,7 @@ Partial Public Class Form1
         If ライセンス = 0 Then
         End If
         ' In this variant the order is reversed: the figure is drawn first and the shadow last.
+        Application.DoEvents()
         Me.Refresh()
         描画タイプ = 2
         描画()
@@ -557,6 +559,7 @@ Partial Public Class Form1
     Private Sub 影付き描画ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 影付き描画ToolStripMenuItem1.Click
         If ライセンス = 0 Then
         End If
+        Application.DoEvents()
         Me.Refresh()
         影 = 3
         影描画()

@@ -124,6 +124,7 @@ Partial Public Class Form1
         Dim G, 内部太さ As Integer
         Dim g1 As Graphics = PictureBox1.CreateGraphics
         G = Val(Label5.Text)
+        Application.DoEvents()
         Me.Refresh()
         suu = 1
         Do While data(5, suu) <> 0
@@ -177,6 +178,7 @@ Partial Public Class Form1
             End If
             suu = suu + 1
         Loop
+        Application.DoEvents()
         Me.Refresh()
         描画タイプ = 2
         描画()
@@ -198,6 +200,7 @@ Partial Public Class Form1
             End If
             suu = suu + 1
         Loop
+        Application.DoEvents()
         Me.Refresh()
         描画タイプ = 2
         描画()
@@ -215,6 +218,7 @@ Partial Public Class Form1
             End If
             suu = suu + 1
         Loop
+        Application.DoEvents()
         Me.Refresh()
         描画タイプ = 2
         描画()
@@ -299,6 +303,7 @@ Partial Public Class Form1
             MessageBox.Show("Ctrl ＋ Space ｷｰ で次の画面に移行します。", "ガイド")
         End If
         コマ送り = 1
+        Application.DoEvents()
         Me.Refresh()
         描画タイプ = 2
         描画()

@@ -310,6 +310,8 @@ VariableZero:
         End If
 
         MsgBox("音楽データがある場合は保存後[サイズ調整呼出]で呼出して下さい。", vbExclamation, "ガイド")
+        Application.DoEvents()
+        描画()
 
     End Sub
 

@@ -921,6 +921,7 @@ Partial Public Class Form1
         PictureBox1.Cursor = Cursors.Cross
         背景 = 1
         描画タイプ = 2
+        Application.DoEvents()
         Refresh()
         描画()
 

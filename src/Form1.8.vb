@@ -344,6 +344,7 @@ Partial Public Class Form1
         End If
         ' Each replay handler refreshes the screen and sets 描画タイプ before calling 描画: 2 normal, 4
         ' timed, 3 handwriting.
+        Application.DoEvents()
         Me.Refresh()
         描画タイプ = 2
         描画()
@@ -372,6 +373,7 @@ Partial Public Class Form1
 
         ' With 球技 = 1 the timed replay repeats 太さ times, each after a Refresh; a width of 0 or
         ' less draws nothing.
+        Application.DoEvents()
         If 球技 = 1 Then
             Dim k As Integer
             For k = 1 To 太さ
@@ -393,6 +395,7 @@ Partial Public Class Form1
         ' MsgBox is modal, so the handwriting replay starts only after the warning is dismissed.
         MsgBox("描画中は操作しないで下さい。フリーズ状態になったらそのままでお待ち下さい。その後終了してく下さい。", MsgBoxStyle.Exclamation, "重要")
 
+        Application.DoEvents()
         Me.Refresh()
         描画タイプ = 3
         描画()
