@@ -311,6 +311,10 @@ Public Class ファイルTests
         Assert.True(CType(f.PictureBox1.Image, Bitmap).GetPixel(290, 190).B > 200)
         f.度ToolStripMenuItem8.PerformClick()
         Assert.Equal(New Size(200, 300), f.PictureBox1.Image.Size)
+        ' 左右反転 and 上下反転 flip the turned picture too (issue 16).
+        f.左右反転ToolStripMenuItem.PerformClick()
+        f.上下反転ToolStripMenuItem.PerformClick()
+        Assert.True(CType(f.PictureBox1.Image, Bitmap).GetPixel(190, 10).B > 200)
         f.Close()
     End Sub
 
@@ -337,25 +341,6 @@ Public Class ファイルTests
         Dim f = 起動()
         呼び出す(f, 書く("長い線.txt", "0", "1,50,300,50,300,1,10,255,0,0,0", "2,0,0,1100,300,2,10,255,0,0,0"))
         Assert.Equal({Color.Red.ToArgb(), Color.Red.ToArgb()}, {画素(f, 100, 300), 画素(f, 600, 300)})
-        f.Close()
-    End Sub
-
-    ' J33: 左右反転 and 上下反転 flip a picture turned by 度8 before (issue 16).
-    <Fact>
-    Public Sub J33_90度の後の反転()
-        Dim f = 起動()
-        Dim p = 書く("反転.jpg")
-        Using b As New Bitmap(300, 200), g = Graphics.FromImage(b)
-            g.Clear(Color.Red)
-            g.FillRectangle(Brushes.Blue, 0, 0, 50, 50)
-            b.Save(p, Imaging.ImageFormat.Jpeg)
-        End Using
-        答える(p)
-        f.LoadToolStripMenuItem1.PerformClick()
-        f.度ToolStripMenuItem8.PerformClick()
-        f.左右反転ToolStripMenuItem.PerformClick()
-        f.上下反転ToolStripMenuItem.PerformClick()
-        Assert.True(CType(f.PictureBox1.Image, Bitmap).GetPixel(10, 290).B > 200)
         f.Close()
     End Sub
 

@@ -373,9 +373,10 @@ Public Class 編集Tests
         f.Close()
     End Sub
 
-    ' J20, J22: 通常描画 draws a segment whose two ends coincide as that point, not as a copy of the one before.
+    ' J20, J22: 通常描画, and 再描画 through Paint (issue 16), draw a segment whose two ends coincide as that point,
+    ' not as a copy of the one before.
     <Fact>
-    Public Sub 通常描画は重なる2点を点で()
+    Public Sub 通常描画も再描画も重なる2点を点で()
         Dim f = 起動()
         クリック(f, 100, 100)
         クリック(f, 300, 100)
@@ -383,6 +384,8 @@ Public Class 編集Tests
         クリック(f, 100, 200)
         クリック(f, 100, 200)
         f.通常描画ToolStripMenuItem.PerformClick()
+        Assert.Equal({False, True}, {画素(f, 100, 200) = 灰, 画素(f, 200, 200) = 灰})
+        f.再描画ToolStripMenuItem7.PerformClick()
         Assert.Equal({False, True}, {画素(f, 100, 200) = 灰, 画素(f, 200, 200) = 灰})
         f.Close()
     End Sub
@@ -429,20 +432,6 @@ Public Class 編集Tests
         f.描画ToolStripMenuItem.PerformClick()
         f.描画ToolStripMenuItem1.PerformClick()
         Assert.Equal(4, f.開始)
-        f.Close()
-    End Sub
-
-    ' J20, J22: 再描画 (through Paint) draws a segment whose two ends coincide as that point (issue 16).
-    <Fact>
-    Public Sub 再描画は重なる2点を点で()
-        Dim f = 起動()
-        クリック(f, 100, 100)
-        クリック(f, 300, 100)
-        クリック(f, 5, 5, MouseButtons.Right)
-        クリック(f, 100, 200)
-        クリック(f, 100, 200)
-        f.再描画ToolStripMenuItem7.PerformClick()
-        Assert.Equal({False, True}, {画素(f, 100, 200) = 灰, 画素(f, 200, 200) = 灰})
         f.Close()
     End Sub
 
