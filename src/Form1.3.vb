@@ -508,8 +508,12 @@ Partial Public Class Form1
                         x = Math.Abs(x1 - x2)
                         y = Math.Abs(y1 - y2)
 
+                        ' When the two ends coincide, a is 1 and xx, yy are 0, so the segment
+                        ' draws just that point.
                         If x = 0 And y = 0 Then
-
+                            a = 1
+                            xx = 0
+                            yy = 0
                         Else
                             a = Int(Math.Sqrt(x ^ 2 + y ^ 2))
                             xx = x / a

@@ -71,7 +71,8 @@ Public Class 描画Tests
         f.Close()
     End Sub
 
-    ' J5: left clicks join points in the current colour and width; a right click ends the stroke.
+    ' J5: left clicks join points in the current colour and width; a right click ends the stroke. A
+    ' click on the last point again draws just that point (issue 19).
     <Fact>
     Public Sub J5_クリックで線を引く()
         Dim f = 起動()
@@ -87,6 +88,9 @@ Public Class 描画Tests
         Assert.Equal("1 100,200 6 255,0,0", 記録(f, 3))
         Assert.Equal(Color.Black.ToArgb(), 画素(f, 150, 100))
         Assert.Equal(Color.Red.ToArgb(), 画素(f, 100, 200))
+        クリック(f, 200, 200)
+        クリック(f, 200, 200)
+        Assert.Equal(画素(f, 250, 240), 画素(f, 250, 200))
         f.Close()
     End Sub
 
