@@ -3,7 +3,8 @@ Public Class 描画Tests
     Private ReadOnly 地 As Integer = Color.FromArgb(225, 225, 225).ToArgb()
 
     ' J2: the quit item asks Yes/No and No keeps the window. Yes runs End, which ends the process, so it
-    ' is given to the built program started on its own and driven by xdotool.
+    ' is given to the built program started on its own and driven by xdotool, which waits for each window
+    ' it drives: the form, the menu (one more top window shown) and the 終了確認 box's Yes (issue 19).
     <Fact>
     Public Sub J2_終了()
         Dim f = 起動()
@@ -13,16 +14,27 @@ Public Class 描画Tests
         Assert.True(f.Visible)
         f.Close()
         Application.DoEvents()
-        Dim 手 = Sub(a As String)
-                    Dim x = Diagnostics.Process.Start(New Diagnostics.ProcessStartInfo("xdotool", a) With {.UseShellExecute = False})
+        Dim 手 = Function(a As String) As String
+                    Dim x = Diagnostics.Process.Start(New Diagnostics.ProcessStartInfo("xdotool", a) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+                    Dim 出力 = x.StandardOutput.ReadToEndAsync()
                     If Not x.WaitForExit(40000) Then x.Kill()
-                End Sub
+                    Return 出力.Result
+                End Function
+        Dim 窓数 = Function() 手("search --maxdepth 1 --onlyvisible --name ^").Split({vbLf}, StringSplitOptions.RemoveEmptyEntries).Length
         Dim p = Diagnostics.Process.Start(New Diagnostics.ProcessStartInfo("mono", """" & IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "zalmerix.exe") & """") With {.UseShellExecute = False})
         Try
-            手("search --sync --onlyvisible --pid " & p.Id & " --name ^zalmerix$ sleep 1 windowfocus --sync %1 mousemove --window %1 30 15 click 1 sleep 1 key Up sleep 0.5 key Return sleep 1")
+            手("search --sync --onlyvisible --name ^zalmerix$ windowfocus --sync %1")
+            Dim 数 = 窓数()
+            手("search --onlyvisible --name ^zalmerix$ mousemove --window %1 30 15 click 1")
+            Dim 期限 = Now.AddSeconds(40)
+            Do While 窓数() <= 数 And Now < 期限
+                Threading.Thread.Sleep(200)
+            Loop
+            手("key Up Return")
+            手("search --sync --onlyvisible --name ^Yes$")
             Assert.False(p.HasExited)
-            手("key Return")
-            Assert.True(p.WaitForExit(20000))
+            手("search --onlyvisible --name ^Yes$ mousemove --window %1 10 10 click 1")
+            Assert.True(p.WaitForExit(60000))
         Finally
             If Not p.HasExited Then p.Kill()
         End Try

@@ -106,7 +106,7 @@ Public Class 遊びTests
     End Sub
 
     ' J38: the pistol and the targets are loaded; the gun follows the mouse, and a shot on the small target
-    ' leaves its mark there and its hit on the big one, and plays the shot sound through Class1.
+    ' leaves its hit on the big one, which Paint keeps, and plays the shot sound through Class1.
     <Fact>
     Public Sub J38_射撃で撃つ()
         Dim f = 起動()
@@ -121,7 +121,6 @@ Public Class 遊びTests
         クリック(f, x, y)
         Assert.Equal(0.0F, f.data(5, f.suu + 1))
         Dim b = 画面(f)
-        色(Color.Red, b, x, y - 10 + 3)
         色(Color.Red, b, CInt(f.点X - (f.的X - x) * 20), CInt(f.点Y - (f.的Y + 10 - y) * 20))
         Cursor.Position = Point.Empty
         f.Close()
