@@ -87,6 +87,8 @@ Partial Public Class Form1
                             suu = k
                             suu = suu - 1
                             data(5, suu) = 0
+                            suu = suu - 1
+                            Exit For
                         End If
                     Next
                 End If

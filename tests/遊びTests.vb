@@ -382,4 +382,20 @@ Public Class 遊びTests
         f.Close()
     End Sub
 
+    ' J37: with 拡張設定2 undo on the board only says so, without a redraw; the next stone still follows the kept ones.
+    <Fact>
+    Public Sub J37_待ったの次の石は続きに()
+        Dim f = 起動()
+        f.碁盤ToolStripMenuItem.PerformClick()
+        For n = 1 To 5
+            クリック(f, 35 * n + 30, 100)
+        Next
+        f.拡張２設定ToolStripMenuItem.PerformClick()
+        答える("OK")
+        f.一つ戻すToolStripMenuItem.PerformClick()
+        クリック(f, 300, 300)
+        Assert.Equal({4, 1}, {f.suu, CInt(f.data(5, 4))})
+        f.Close()
+    End Sub
+
 End Class
