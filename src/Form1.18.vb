@@ -641,8 +641,6 @@ Partial Public Class Form1
                 data(8, 実数 - 1) = M2緑
                 data(9, 実数 - 1) = M2青
 
-                行 = 行 + 1
-
 
             End If
             行 = 行 + 1

@@ -435,4 +435,17 @@ Public Class 編集Tests
         f.Close()
     End Sub
 
+    ' J11: ペイント変換 turns a dot followed by a line into two filled outlines; the line after the dot is not skipped.
+    <Fact>
+    Public Sub J11_点の次の線もペイント変換()
+        Dim f = 起動()
+        クリック(f, 100, 100)
+        クリック(f, 5, 5, MouseButtons.Right)
+        クリック(f, 200, 100)
+        クリック(f, 250, 150)
+        f.ペイント変換ToolStripMenuItem.PerformClick()
+        Assert.Equal({60, 1, 2, 61, 60, 1, 2, 2, 61, 0}, 型(f, 10))
+        f.Close()
+    End Sub
+
 End Class
