@@ -674,33 +674,27 @@ Partial Public Class Form1
         ' Walks from 開始 to the terminator; only types below 50 rotate, and zero columns stay
         ' unset. Results stay relative to the picture centre, which is not added back here.
         Do While data(5, i) <> 0
+            x = data(1, i) - 変X
             If data(1, i) <> 0 And data(5, i) < 50 Then
-                x = data(1, i) - 変X
                 y = data(2, i) - 変Y
                 data(1, i) = (Math.Cos(角度) * x) - (Math.Sin(角度) * y)
             End If
             If data(2, i) <> 0 And data(5, i) < 50 Then
-                x = data(1, i) - 変X
                 y = data(2, i) - 変Y
                 data(2, i) = (Math.Sin(角度) * x) + (Math.Cos(角度) * y)
             ElseIf data(5, i - 1) = 50 Then
                 data(2, i) = data(2, i) + 太さ
             End If
 
+            x = data(3, i) - 変X
             If data(3, i) <> 0 And data(5, i) < 50 Then
-                x = data(3, i) - 変X
                 y = data(4, i) - 変Y
                 data(3, i) = (Math.Cos(角度) * x) - (Math.Sin(角度) * y)
             End If
             If data(4, i) <> 0 And data(5, i) < 50 Then
-                x = data(3, i) - 変X
                 y = data(4, i) - 変Y
 
-                If 拡張設定 = 1 Then
-                    data(4, i) = (Math.Sin(角度) * x * 1.0003) + (Math.Cos(角度) * y * 1.0003)
-                Else
-                    data(4, i) = (Math.Sin(角度) * x * 1.0337) + (Math.Cos(角度) * y * 1.0337)
-                End If
+                data(4, i) = (Math.Sin(角度) * x) + (Math.Cos(角度) * y)
             End If
             i = i + 1
         Loop
@@ -759,33 +753,27 @@ Partial Public Class Form1
         End If
         i = 開始
         Do Until i = 終了 + 1
+            x = data(1, i) - 変X
             If data(1, i) <> 0 And data(5, i) < 50 Then
-                x = data(1, i) - 変X
                 y = data(2, i) - 変Y
                 data(1, i) = (Math.Cos(角度) * x) - (Math.Sin(角度) * y)
             End If
             If data(2, i) <> 0 And data(5, i) < 50 Then
-                x = data(1, i) - 変X
                 y = data(2, i) - 変Y
                 data(2, i) = (Math.Sin(角度) * x) + (Math.Cos(角度) * y)
             ElseIf data(5, i - 1) = 50 Then
                 data(2, i) = data(2, i) + 太さ
             End If
 
+            x = data(3, i) - 変X
             If data(3, i) <> 0 And data(5, i) < 50 Then
-                x = data(3, i) - 変X
                 y = data(4, i) - 変Y
                 data(3, i) = (Math.Cos(角度) * x) - (Math.Sin(角度) * y)
             End If
             If data(4, i) <> 0 And data(5, i) < 50 Then
-                x = data(3, i) - 変X
                 y = data(4, i) - 変Y
 
-                If 拡張設定 = 1 Then
-                    data(4, i) = (Math.Sin(角度) * x * 1.0003) + (Math.Cos(角度) * y * 1.0003)
-                Else
-                    data(4, i) = (Math.Sin(角度) * x * 1.034) + (Math.Cos(角度) * y * 1.034)
-                End If
+                data(4, i) = (Math.Sin(角度) * x) + (Math.Cos(角度) * y)
             End If
             i = i + 1
         Loop
@@ -835,34 +823,27 @@ Partial Public Class Form1
         End If
         i = 開始
         Do While data(5, i) <> 0
+            x = data(1, i) - 変X
             If data(1, i) <> 0 And data(5, i) < 50 Then
-                x = data(1, i) - 変X
                 y = data(2, i) - 変Y
                 ' 3.14 * 2 - 角度 turns points the opposite way to グラフィクス回転1.
                 data(1, i) = (Math.Cos(3.14 * 2 - 角度) * x) - (Math.Sin(3.14 * 2 - 角度) * y)
             End If
             If data(2, i) <> 0 And data(5, i) < 50 Then
-                x = data(1, i) - 変X
                 y = data(2, i) - 変Y
                 data(2, i) = (Math.Sin(3.14 * 2 - 角度) * x) + (Math.Cos(3.14 * 2 - 角度) * y)
             ElseIf data(5, i - 1) = 50 Then
                 ' Mirrors グラフィクス回転1 by subtracting 太さ.
                 data(2, i) = data(2, i) - 太さ
             End If
+            x = data(3, i) - 変X
             If data(3, i) <> 0 And data(5, i) < 50 Then
-                x = data(3, i) - 変X
                 y = data(4, i) - 変Y
                 data(3, i) = (Math.Cos(3.14 * 2 - 角度) * x) - (Math.Sin(3.14 * 2 - 角度) * y)
             End If
             If data(4, i) <> 0 And data(5, i) < 50 Then
-                x = data(3, i) - 変X
                 y = data(4, i) - 変Y
-                If 拡張設定 = 1 Then
-                    data(4, i) = (Math.Sin(3.14 * 2 - 角度) * x * 1.0003) + (Math.Cos(3.14 * 2 - 角度) * y * 1.0003)
-                Else
-                    data(4, i) = (Math.Sin(3.14 * 2 - 角度) * x * 1.035) + (Math.Cos(3.14 * 2 - 角度) * y * 1.035)
-
-                End If
+                data(4, i) = (Math.Sin(3.14 * 2 - 角度) * x) + (Math.Cos(3.14 * 2 - 角度) * y)
 
             End If
             i = i + 1

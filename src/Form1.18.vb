@@ -26,8 +26,8 @@ Partial Public Class Form1
         For i = 開始 To 終了
             ' A zero coordinate counts as unset and is left alone. Only rows with a type below 50
             ' are turned.
+            x = data(1, i) - cx
             If data(1, i) <> 0 And data(5, i) < 50 Then
-                x = data(1, i) - cx
                 y = data(2, i) - cy
                 ' 6.28 - 0.1816 is about 6.098 rad, just short of a full turn, so each point turns
                 ' by about 0.18 rad (about 10.4 degrees). Coordinates are first taken relative to
@@ -35,29 +35,20 @@ Partial Public Class Form1
                 data(1, i) = Math.Cos(6.28 - 0.1816) * x - (Math.Sin(6.28 - 0.1816) * y)
             End If
             If data(2, i) <> 0 And data(5, i) < 50 Then
-                x = data(1, i) - cx
                 y = data(2, i) - cy
 
                 data(2, i) = Math.Sin(6.28 - 0.1816) * x + Math.Cos(6.28 - 0.1816) * y
             ElseIf data(5, i - 1) = 50 Then
                 data(2, i) = data(2, i) - 太さ
             End If
+            x = data(3, i) - cx
             If data(3, i) <> 0 And data(5, i) < 50 Then
-                x = data(3, i) - cx
                 y = data(4, i) - cy
                 data(3, i) = Math.Cos(6.28 - 0.1816) * x - (Math.Sin(6.28 - 0.1816) * y)
             End If
             If data(4, i) <> 0 And data(5, i) < 50 Then
-                x = data(3, i) - cx
                 y = data(4, i) - cy
-                ' The end point is also scaled, by 1.0003 with the extended setting and by 1.034
-                ' otherwise, so repeated turns grow the figure. Example: 100 becomes 103.4 after
-                ' one turn without the extended setting.
-                If 拡張設定 = 1 Then
-                    data(4, i) = Math.Sin(6.28 - 0.1816) * x * 1.0003 + Math.Cos(6.28 - 0.1816) * y * 1.0003
-                Else
-                    data(4, i) = Math.Sin(6.28 - 0.1816) * x * 1.034 + Math.Cos(6.28 - 0.1816) * y * 1.034
-                End If
+                data(4, i) = Math.Sin(6.28 - 0.1816) * x + Math.Cos(6.28 - 0.1816) * y
             End If
         Next
         ' Type 1 rows start where their end point now lies, so this runs only after every end

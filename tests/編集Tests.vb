@@ -448,4 +448,37 @@ Public Class 編集Tests
         f.Close()
     End Sub
 
+    ' J19: 時計方向 and 反時計方向 turn a ソリッド line without bending it: its start row keeps one point and its length stays 100.
+    <Fact>
+    Public Sub J19_座標回転は形を保つ()
+        Dim f = 起動()
+        クリック(f, 100, 100)
+        クリック(f, 200, 100)
+        f.ソリッドToolStripMenuItem.PerformClick()
+        For Each 項目 In {f.時計方向ToolStripMenuItem, f.反時計方向ToolStripMenuItem, f.反時計方向ToolStripMenuItem}
+            項目.PerformClick()
+            Assert.Equal(点(f, 1).X, f.data(1, 1), 2)
+            Assert.Equal(点(f, 1).Y, f.data(2, 1), 2)
+            Assert.Equal(100, Math.Sqrt((点(f, 2).X - 点(f, 1).X) ^ 2 + (点(f, 2).Y - 点(f, 1).Y) ^ 2), 1)
+        Next
+        f.Close()
+    End Sub
+
+    ' J19: with 直前のデータを追加, keys 1 and 3 add the first Label5 rows turned about 40° one way or the other; the copy keeps its length.
+    <Fact>
+    Public Sub J19_行追加の回転は長さを保つ()
+        Dim f = 起動()
+        クリック(f, 100, 100)
+        クリック(f, 200, 100)
+        f.直前のデータを追加ToolStripMenuItem.PerformClick()
+        f.Label5.Text = "2"
+        移る(f, 400, 300)
+        For Each k In {Keys.D1, Keys.D3}
+            キー(f, k)
+            Dim n = f.suu
+            Assert.Equal(100, Math.Sqrt((点(f, n).X - 点(f, n - 1).X) ^ 2 + (点(f, n).Y - 点(f, n - 1).Y) ^ 2), 1)
+        Next
+        f.Close()
+    End Sub
+
 End Class
