@@ -309,7 +309,7 @@ Partial Public Class Form1
                     End If
                 End If
 
-                If data(1, i) > x計 And data(5, suu) <> 2 And data(5, i) < 60 Then
+                If data(1, i) > x計 And data(5, i) <> 2 And data(5, i) < 60 Then
                     x計 = data(1, i)
                 End If
                 If data(3, i) > x計 Then
@@ -428,7 +428,7 @@ Partial Public Class Form1
                     End If
                 End If
 
-                If data(1, i) > x計 And data(5, suu) <> 2 And data(5, i) < 50 Then
+                If data(1, i) > x計 And data(5, i) <> 2 And data(5, i) < 50 Then
                     x計 = data(1, i)
                 End If
                 If data(3, i) > x計 Then

@@ -481,4 +481,25 @@ Public Class 編集Tests
         f.Close()
     End Sub
 
+    ' J17: 拡大縮小, and the 90 percent fit that follows a load, leave a circle's settings row out of the width
+    ' whatever row suu is on: a dot after the circle does not shrink the fit.
+    <Fact>
+    Public Sub J17_拡大縮小は図形の設定値を幅に数えない()
+        Dim f = 起動()
+        Dim w = f.PictureBox1.Width, h = f.PictureBox1.Height
+        For Each 割合 In {1.0, 0.9}
+            f.描画データ初期化()
+            f.NumericUpDown1.Value = 20
+            クリック(f, 100, 100)
+            クリック(f, 200, 150)
+            f.Label5.Text = "700"
+            f.塗らないToolStripMenuItem.PerformClick()
+            f.Label5.Text = "0"
+            クリック(f, 150, 120)
+            If 割合 = 1 Then f.拡大縮小ToolStripMenuItem.PerformClick() Else f.拡大縮小2()
+            Assert.Equal(100 * Math.Min(w / 100, h / 50) * 割合, f.data(3, 2) - f.data(3, 1), 0)
+        Next
+        f.Close()
+    End Sub
+
 End Class
