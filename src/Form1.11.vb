@@ -800,7 +800,7 @@ Partial Public Class Form1
                     g.FillPie(myBrush, x1 + (xx * i), y1 - yy * i, 太1, 太1, 0.0F, 360.0F)
                 ElseIf x1 > x2 And y1 > y2 Then
                     myBrush.Color = System.Drawing.Color.FromArgb(赤2, 緑2, 青2)
-                    g.FillPie(myBrush, x1 - (xx * i), y1 - yy * i, data(6, suu - 1) + (太さ調整 * i), data(6, suu - 1) + (太さ調整 * i), 0.0F, 360.0F)
+                    g.FillPie(myBrush, x1 - (xx * i), y1 - yy * i, data(6, suu - 2) + (太さ調整 * i), data(6, suu - 2) + (太さ調整 * i), 0.0F, 360.0F)
                     myBrush.Color = System.Drawing.Color.FromArgb(赤2, 緑2, 青2)
                     g.FillPie(myBrush, x1 - xx * i, y1 - yy * i, 太1, 太1, 0.0F, 360.0F)
                 ElseIf x1 > x2 And y1 < y2 Then
@@ -811,12 +811,12 @@ Partial Public Class Form1
                     g.FillPie(myBrush, x1 - xx * i - ((太1 + (太さ調整 * i)) / 2), y1 - yy * i - ((太1 + (太さ調整 * i)) / 2), 太1 + (太さ調整 * i), 太1 + (太さ調整 * i), 0.0F, 360.0F)
                 ElseIf x1 = x2 And y1 > y2 Then
                     myBrush.Color = System.Drawing.Color.FromArgb(赤2, 緑2, 青2)
-                    g.FillPie(myBrush, x1, y1 - yy * i, data(6, suu - 1) + (太さ調整 * i), data(6, suu - 1) + (太さ調整 * i), 0.0F, 360.0F)
+                    g.FillPie(myBrush, x1, y1 - yy * i, data(6, suu - 2) + (太さ調整 * i), data(6, suu - 2) + (太さ調整 * i), 0.0F, 360.0F)
                     myBrush.Color = System.Drawing.Color.FromArgb(赤2, 緑2, 青2)
                     g.FillPie(myBrush, x1, y1 - yy * i, 太1, 太1, 0.0F, 360.0F)
                 Else
                     myBrush.Color = System.Drawing.Color.FromArgb(赤2, 緑2, 青2)
-                    g.FillPie(myBrush, x1 + (xx * i), y1 + yy * i, data(6, suu - 1) + (太さ調整 * i), data(6, suu - 1) + (太さ調整 * i), 0.0F, 360.0F)
+                    g.FillPie(myBrush, x1 + (xx * i), y1 + yy * i, data(6, suu - 2) + (太さ調整 * i), data(6, suu - 2) + (太さ調整 * i), 0.0F, 360.0F)
                 End If
 
             Next
