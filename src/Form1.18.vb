@@ -316,9 +316,9 @@ Partial Public Class Form1
         If 低青 < 0 Then 低青 = 0
         高RGB = 赤 + (太さ * 5)
         If 高RGB > 255 Then 高RGB = 255
-        高RGB2 = 255 + 緑 + (太さ * 5)
+        高RGB2 = 緑 + (太さ * 5)
         If 高RGB2 > 255 Then 高RGB2 = 255
-        高青 = 255 + 青 + (太さ * 5)
+        高青 = 青 + (太さ * 5)
         If 高青 > 255 Then 高青 = 255
         With PictureBox1    '前回GRAPHICSを行った時に縮小しているので変換
             ' Multiplying by Me.Width / .Width makes the box as large as the form.
