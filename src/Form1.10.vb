@@ -638,7 +638,7 @@ Partial Public Class Form1
                 ' Every later block of l records takes the y values of the first block. Type-2
                 ' records in those blocks have rows 1 and 2 cleared.
                 For m = 1 To j
-                    For i = 1 To l
+                    For i = 1 To Math.Min(l, k - m * l)
                         data(2, i + m * l) = data(2, i)
                         data(4, i + m * l) = data(4, i)
                         If data(5, i + m * l) = 2 Then
@@ -669,7 +669,7 @@ Partial Public Class Form1
                 k = i - 1
                 j = CInt(k / l)
                 For m = 1 To j
-                    For i = 1 To l
+                    For i = 1 To Math.Min(l, k - m * l)
                         If data(5, i) = 1 Then
                             If data(2, i + m * l) > fy Then data(2, i + m * l) = fy
                             data(4, i + m * l) = fy
@@ -748,7 +748,7 @@ Partial Public Class Form1
                 k = i - 1
                 j = CInt(k / l)
                 For m = 1 To j
-                    For i = 1 To l
+                    For i = 1 To Math.Min(l, k - m * l)
                         data(1, i + m * l) = data(1, i)
                         data(3, i + m * l) = data(3, i)
                         If data(5, i + m * l) = 2 Then
@@ -778,7 +778,7 @@ Partial Public Class Form1
                 k = i - 1
                 j = CInt(k / l)
                 For m = 1 To j
-                    For i = 1 To l
+                    For i = 1 To Math.Min(l, k - m * l)
                         If data(5, i) = 1 Then
                             data(1, i + m * l) = fx
                             data(3, i + m * l) = fx
