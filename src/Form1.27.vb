@@ -11,7 +11,7 @@ Partial Public Class Form1
             Dim myImage As Image = PictureBox1.Image
             ' Single coordinates go into Integer Rectangle arguments, so fractional values are
             ' rounded.
-            Dim srcRect As New Rectangle(data(3, suu - 1), data(4, suu - 1), Math.Abs(data(3, suu) - data(3, suu - 1)), Math.Abs(data(4, suu) - data(4, suu - 1)))
+            Dim srcRect As New Rectangle(Math.Min(data(3, suu - 1), data(3, suu)), Math.Min(data(4, suu - 1), data(4, suu)), Math.Abs(data(3, suu) - data(3, suu - 1)), Math.Abs(data(4, suu) - data(4, suu - 1)))
             ' The destination is the same size as the source, so the crop is copied 1:1 to the
             ' top-left corner and the rest of the bitmap stays blank.
             destRect = New Rectangle(0, 0, srcRect.Width, srcRect.Height)

@@ -344,4 +344,18 @@ Public Class ファイルTests
         f.Close()
     End Sub
 
+    ' J33: 画像切取 takes the same rectangle when the second corner is above and left of the first.
+    <Fact>
+    Public Sub J33_画像切取は逆の角からでも()
+        Dim f = 起動()
+        CType(f.PictureBox1.Image, Bitmap).SetPixel(110, 60, Color.Red)
+        クリック(f, 150, 90)
+        クリック(f, 100, 50)
+        答える("OK")
+        f.画像切取ToolStripMenuItem.PerformClick()
+        Assert.Equal(Color.Red.ToArgb(), CType(f.PictureBox1.Image, Bitmap).GetPixel(10, 10).ToArgb())
+        f.Close()
+    End Sub
+
+
 End Class
