@@ -120,11 +120,9 @@ Partial Public Class Form1
 
             Do Until (IsNothing(座標文)) Or Val(座標文) = 99999
                 If Val(座標文) = 0 Then GoTo VariableZero
-                ' 座標 still holds the previous line's fields here (the header on the first pass),
-                ' because the split comes below.
+                座標 = 座標文.Split(","c)
                 If 座標(0) = "" Then GoTo VariableZero
 
-                座標 = 座標文.Split(","c)
                 data(1, i) = Val(座標(1))
                 data(2, i) = Val(座標(2))
                 data(3, i) = Val(座標(3))
@@ -386,9 +384,9 @@ VariableZero:
             i = 1
             Do Until (IsNothing(座標文)) Or Val(座標文) = 99999
                 If Val(座標文) = 0 Then GoTo ReadCount
+                座標 = 座標文.Split(","c)
                 If 座標(0) = "" Then GoTo ReadCount
 
-                座標 = 座標文.Split(","c)
                 data(1, i) = Val(座標(1))
                 data(2, i) = Val(座標(2))
                 data(3, i) = Val(座標(3))

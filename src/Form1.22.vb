@@ -51,8 +51,7 @@ Partial Public Class Form1
 
             strLine = objReader.ReadLine()
             ' An empty first line marks the 書太郎 format: widths read below are doubled and later
-            ' raised to at least 2. Replacing it with "0" keeps words(0) non-empty so the rows
-            ' below are still parsed.
+            ' raised to at least 2. It is replaced with "0", which sets 回転角 to "0".
             If strLine = "" Then
                 書太郎 = 1
                 strLine = "0"
@@ -72,10 +71,8 @@ Partial Public Class Form1
             ' always matches the i-th line after the header.
             While Not (IsNothing(strLine) Or Val(strLine) = 99999)
                 If Val(strLine) <> 0 Then
-                    ' words is reused here. For the first row this tests the header's first field;
-                    ' after that it tests the previous data row's first field.
+                    words = strLine.Split(CType(",", Char))
                     If words(0) <> "" Then
-                        words = strLine.Split(CType(",", Char))
                         data(1, i) = Val(words(1))
                         data(2, i) = Val(words(2))
                         data(3, i) = Val(words(3))
@@ -316,8 +313,8 @@ Partial Public Class Form1
             ' file is read. Lines of value 0 are skipped while i still advances.
             While IsNothing(strLine) <> True
                 If Val(strLine) <> 0 Then
+                    words = strLine.Split(CType(",", Char))
                     If words(0) <> "" Then
-                        words = strLine.Split(CType(",", Char))
                         data(1, i) = Val(words(1))
                         data(2, i) = Val(words(2))
                         data(3, i) = Val(words(3))
@@ -490,8 +487,8 @@ Partial Public Class Form1
             ' 10, so columns 1 to 4 of the loaded drawing stay. The file needs at least サイクル lines
             ' after the header, or Split gets Nothing.
             While i <> サイクル + 1
+                words = strLine.Split(CType(",", Char))
                 If words(0) <> "" Then
-                    words = strLine.Split(CType(",", Char))
                     data(5, i) = Val(words(5))
                     data(6, i) = Val(words(6))
                     data(7, i) = Val(words(7))

@@ -410,8 +410,8 @@ Partial Public Class Form1
             i = 1
             Do Until IsNothing(srt)
                 ' A line whose leading number is 0 is not stored, but i still advances.
+                mondai = srt.Split(",")
                 If Val(srt) <> 0 AndAlso mondai(0) <> "" Then
-                    mondai = srt.Split(",")
                     ' ずれ is a horizontal offset added to both x fields. Each type-70 record raises
                     ' it by 太さ for the records that follow it, not for itself. Example: with 太さ =
                     ' 10, records after the first 70 move 10 to the right and records after the
@@ -506,8 +506,8 @@ Partial Public Class Form1
             ' file has been read.
             i = 20000
             Do Until IsNothing(srt)
+                mondai = srt.Split(",")
                 If Val(srt) <> 0 AndAlso mondai(0) <> "" Then
-                    mondai = srt.Split(",")
                     data(1, i) = Val(mondai(1))
                     data(2, i) = Val(mondai(2))
                     data(3, i) = Val(mondai(3))

@@ -357,5 +357,55 @@ Public Class ファイルTests
         f.Close()
     End Sub
 
+    ' J29: 結合呼出 and 移動呼出 read a file whose header has no angle, as Save writes it before one is set.
+    <Fact>
+    Public Sub J29_角度のない見出しでも読む()
+        Dim f = 起動()
+        答える(書く("角度なし結合.txt", "", "1,100,100,100,100,1,10,0,0,0,0", "2,0,0,200,100,2,10,0,0,0,0"))
+        f.結合呼出ToolStripMenuItem.PerformClick()
+        Assert.Equal({1.0F, 200.0F}, {f.data(5, 1), f.data(3, 2)})
+        答える(書く("角度なし移動.txt", "", "1,300,100,300,100,1,10,0,0,0,0", "2,0,0,400,100,2,10,0,0,0,0"))
+        f.移動呼出ToolStripMenuItem.PerformClick()
+        Assert.Equal({300.0F, 400.0F}, {f.data(1, 1), f.data(3, 2)})
+        f.Close()
+    End Sub
+
+    ' J27: 背景呼出 reads a file whose header is a cycle count with no angle.
+    <Fact>
+    Public Sub J27_角度のない見出しでも背景に読む()
+        Dim f = 起動()
+        答える(書く("角度なし背景.txt", ",2", "1,100,100,100,100,1,10,0,0,0,0"))
+        f.背景呼出ToolStripMenuItem.PerformClick()
+        Assert.Equal({100.0F, 1.0F}, {f.data(1, 10000), f.data(5, 10000)})
+        f.Close()
+    End Sub
+
+    ' J28: サイズ調整呼び出し and 手書き風呼び出し read a file whose header is a cycle count with no angle.
+    <Fact>
+    Public Sub J28_角度のない見出しでも読む()
+        Dim f = 起動()
+        Dim p = 書く("角度なし小.txt", ",2", "1,100,100,100,100,1,10,0,0,0,0", "2,0,0,300,150,2,10,0,0,0,0")
+        答える(p)
+        f.サイズ調整呼び出しToolStripMenuItem.PerformClick()
+        Assert.Equal({1.0F, 2.0F}, {f.data(5, 1), f.data(5, 2)})
+        答える("OK", p)
+        f.手書き風呼び出しToolStripMenuItem.PerformClick()
+        Assert.Equal({1.0F, 2.0F}, {f.data(5, 1), f.data(5, 2)})
+        f.Close()
+    End Sub
+
+    ' J34: スティックピクチャー呼出 and ポイント色結合 read files whose header is the cycle count with no angle.
+    <Fact>
+    Public Sub J34_角度のない見出しでも読む()
+        Dim f = 起動()
+        答える(書く("角度なし棒.txt", ",2", "1,100,100,100,100,1,10,0,0,0,0", "2,0,0,150,150,2,10,0,0,0,0", "3,0,0,0,0,70,10,0,0,0,0",
+            "4,110,100,110,100,1,10,0,0,0,0", "5,0,0,160,150,2,10,0,0,0,0", "6,0,0,0,0,70,10,0,0,0,0"))
+        f.スティックピクチャー呼出ToolStripMenuItem.PerformClick()
+        Assert.Equal({1.0F, 70.0F, 2.0F}, {f.data(5, 1), f.data(5, 3), f.data(5, 5)})
+        答える("OK", 書く("角度なし色.txt", ",2", "1,0,0,0,0,1,10,255,0,0,0", "2,0,0,0,0,2,10,255,0,0,0"))
+        f.ポイント色結合ToolStripMenuItem.PerformClick()
+        Assert.Equal({255.0F, 255.0F, 255.0F, 255.0F}, {f.data(7, 1), f.data(7, 2), f.data(7, 4), f.data(7, 5)})
+        f.Close()
+    End Sub
 
 End Class
