@@ -149,11 +149,12 @@ Partial Public Class Form1
                     画像付 = 1
                 End If
                 ' Once the work folder is the MIDI one, either from before the load or from the
-                ' first type 100 row, rows of type below 90 are dropped. i is stepped back here
-                ' and stepped forward again at the label, so the next kept row overwrites the same
-                ' slot.
+                ' first type 100 row, rows of type below 90 are dropped. The slot is marked free
+                ' again and i is stepped back here and forward again at the label, so the next
+                ' kept row overwrites the same slot.
                 If 作業フォルダ = "\MIDI関係" Then
                     If data(5, i) < 90 Then
+                        data(5, i) = 0
                         i = i - 1
                         GoTo VariableZero
                     End If
