@@ -62,7 +62,7 @@ Partial Public Class Form1
             ファイル名 = OpenFileDialog1.FileName
             'OKボタンがクリックされたとき
             'OpenFileDialog1.FileNameで選択されたファイル名を取得できる
-            Dim sr As New System.IO.StreamReader(OpenFileDialog1.FileName, System.Text.Encoding.GetEncoding("shift-jis"))
+            Using sr As New System.IO.StreamReader(OpenFileDialog1.FileName, System.Text.Encoding.GetEncoding("shift-jis"))
 
             If 拡張設定 = 2 Then
                 単音設定 = 1
@@ -194,7 +194,7 @@ VariableZero:
                 座標文 = sr.ReadLine()
                 i = i + 1
             Loop
-            sr.Close()
+            End Using
             書太郎 = 0
         End If
 
@@ -361,7 +361,7 @@ VariableZero:
             ファイル名 = OpenFileDialog1.FileName
             'OKボタンがクリックされたとき
             'OpenFileDialog1.FileNameで選択されたファイル名を取得できる
-            Dim sr As New System.IO.StreamReader(OpenFileDialog1.FileName, System.Text.Encoding.GetEncoding("shift-jis"))
+            Using sr As New System.IO.StreamReader(OpenFileDialog1.FileName, System.Text.Encoding.GetEncoding("shift-jis"))
 
             座標文 = sr.ReadLine()
             If 座標文 = "" Then
@@ -545,7 +545,7 @@ ReadCount:
                 座標文 = sr.ReadLine()
                 i = i + 1
             Loop
-            sr.Close()
+            End Using
             ' XZ比率 applies to one load only and is cleared here.
             If XZ比率 <> 0 Then
                 MsgBox("Ｚ座標を修正しました。", vbExclamation, "ガイド")

@@ -47,7 +47,7 @@ Partial Public Class Form1
             Dim strLine As String
             ファイル名 = OpenFileDialog1.FileName
             ' Data files are read as Shift-JIS.
-            Dim objReader As New System.IO.StreamReader(OpenFileDialog1.FileName, System.Text.Encoding.GetEncoding("shift-jis"))
+            Using objReader As New System.IO.StreamReader(OpenFileDialog1.FileName, System.Text.Encoding.GetEncoding("shift-jis"))
 
             strLine = objReader.ReadLine()
             ' An empty first line marks the 書太郎 format: widths read below are doubled and later
@@ -207,7 +207,7 @@ Partial Public Class Form1
                 strLine = objReader.ReadLine()
                 i = i + 1
             End While
-            objReader.Close()
+            End Using
             ' XZ比率 applies to one load only; resetting it keeps the next file from being scaled
             ' again.
             If XZ比率 <> 0 Then
@@ -284,7 +284,7 @@ Partial Public Class Form1
             Dim n, x As Integer
             Dim strLine As String
             ファイル名 = OpenFileDialog1.FileName
-            Dim objReader As New System.IO.StreamReader(OpenFileDialog1.FileName, System.Text.Encoding.GetEncoding("shift-jis"))
+            Using objReader As New System.IO.StreamReader(OpenFileDialog1.FileName, System.Text.Encoding.GetEncoding("shift-jis"))
             描画データ初期化()
             strLine = objReader.ReadLine()
             Dim words() As String = strLine.Split(CType(",", Char))
@@ -356,7 +356,7 @@ Partial Public Class Form1
                 strLine = objReader.ReadLine()
                 i = i + 1
             End While
-            objReader.Close()
+            End Using
             If XZ比率 <> 0 Then
                 MessageBox.Show("Ｚ座標を修正しました。", "ガイド", MessageBoxButtons.OK, MessageBoxIcon.Stop)
                 XZ比率 = 0
@@ -458,7 +458,7 @@ Partial Public Class Form1
             Dim n, x, cy As Integer
             Dim strLine As String
             ファイル名 = OpenFileDialog1.FileName
-            Dim objReader As New System.IO.StreamReader(OpenFileDialog1.FileName, System.Text.Encoding.GetEncoding("shift-jis"))
+            Using objReader As New System.IO.StreamReader(OpenFileDialog1.FileName, System.Text.Encoding.GetEncoding("shift-jis"))
 
             strLine = objReader.ReadLine()
             Dim words() As String = strLine.Split(CType(",", Char))
@@ -499,7 +499,7 @@ Partial Public Class Form1
                 strLine = objReader.ReadLine()
                 i = i + 1
             End While
-            objReader.Close()
+            End Using
             '以下結合処理
             i = サイクル + 1
             While data(5, i + 1) <> 0
