@@ -62,7 +62,7 @@ Partial Public Class Form1
             ファイル名 = OpenFileDialog1.FileName
             'OKボタンがクリックされたとき
             'OpenFileDialog1.FileNameで選択されたファイル名を取得できる
-            Dim sr As New System.IO.StreamReader(OpenFileDialog1.FileName, System.Text.Encoding.GetEncoding("shift-jis"))
+            Using sr As New System.IO.StreamReader(OpenFileDialog1.FileName, System.Text.Encoding.GetEncoding("shift-jis"))
 
             If 拡張設定 = 2 Then
                 単音設定 = 1
@@ -120,11 +120,9 @@ Partial Public Class Form1
 
             Do Until (IsNothing(座標文)) Or Val(座標文) = 99999
                 If Val(座標文) = 0 Then GoTo VariableZero
-                ' 座標 still holds the previous line's fields here (the header on the first pass),
-                ' because the split comes below.
+                座標 = 座標文.Split(","c)
                 If 座標(0) = "" Then GoTo VariableZero
 
-                座標 = 座標文.Split(","c)
                 data(1, i) = Val(座標(1))
                 data(2, i) = Val(座標(2))
                 data(3, i) = Val(座標(3))
@@ -151,11 +149,12 @@ Partial Public Class Form1
                     画像付 = 1
                 End If
                 ' Once the work folder is the MIDI one, either from before the load or from the
-                ' first type 100 row, rows of type below 90 are dropped. i is stepped back here
-                ' and stepped forward again at the label, so the next kept row overwrites the same
-                ' slot.
+                ' first type 100 row, rows of type below 90 are dropped. The slot is marked free
+                ' again and i is stepped back here and forward again at the label, so the next
+                ' kept row overwrites the same slot.
                 If 作業フォルダ = "\MIDI関係" Then
                     If data(5, i) < 90 Then
+                        data(5, i) = 0
                         i = i - 1
                         GoTo VariableZero
                     End If
@@ -195,7 +194,7 @@ VariableZero:
                 座標文 = sr.ReadLine()
                 i = i + 1
             Loop
-            sr.Close()
+            End Using
             書太郎 = 0
         End If
 
@@ -362,7 +361,7 @@ VariableZero:
             ファイル名 = OpenFileDialog1.FileName
             'OKボタンがクリックされたとき
             'OpenFileDialog1.FileNameで選択されたファイル名を取得できる
-            Dim sr As New System.IO.StreamReader(OpenFileDialog1.FileName, System.Text.Encoding.GetEncoding("shift-jis"))
+            Using sr As New System.IO.StreamReader(OpenFileDialog1.FileName, System.Text.Encoding.GetEncoding("shift-jis"))
 
             座標文 = sr.ReadLine()
             If 座標文 = "" Then
@@ -386,9 +385,9 @@ VariableZero:
             i = 1
             Do Until (IsNothing(座標文)) Or Val(座標文) = 99999
                 If Val(座標文) = 0 Then GoTo ReadCount
+                座標 = 座標文.Split(","c)
                 If 座標(0) = "" Then GoTo ReadCount
 
-                座標 = 座標文.Split(","c)
                 data(1, i) = Val(座標(1))
                 data(2, i) = Val(座標(2))
                 data(3, i) = Val(座標(3))
@@ -546,7 +545,7 @@ ReadCount:
                 座標文 = sr.ReadLine()
                 i = i + 1
             Loop
-            sr.Close()
+            End Using
             ' XZ比率 applies to one load only and is cleared here.
             If XZ比率 <> 0 Then
                 MsgBox("Ｚ座標を修正しました。", vbExclamation, "ガイド")
