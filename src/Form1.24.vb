@@ -33,9 +33,9 @@ Partial Public Class Form1
             'データ追加
             cou = 1
             While data(5, cou) <> 0
-                ' End stops the whole application at once. Nothing is saved in this method before
-                ' it.
-                If cou >= data_suu Then End
+                ' With no free slot up to data_suu a message says so and the copy stops; the copies
+                ' already written stay.
+                If cou >= data_suu Then MsgBox("最大数を超えましたので追加できません。", MsgBoxStyle.Exclamation, "ガイド") : Exit Sub
                 cou = cou + 1
             End While
             ' The copies are taken to sit in consecutive slots. 開始 is later worked out as the last
@@ -349,7 +349,7 @@ Partial Public Class Form1
             'データ追加
             cou = 1
             While data(5, cou) <> 0
-                If cou >= data_suu Then End
+                If cou >= data_suu Then MsgBox("最大数を超えましたので追加できません。", MsgBoxStyle.Exclamation, "ガイド") : Exit Sub
                 cou = cou + 1
             End While
             mou_z_suu = cou
@@ -562,8 +562,9 @@ Partial Public Class Form1
             'データ追加
             cou = 1
             While data(5, cou) <> 0
-                ' End quits the application when the scan reaches data_suu without a free slot.
-                If cou >= data_suu Then End
+                ' When the scan reaches data_suu without a free slot, a message says so and the copy
+                ' stops.
+                If cou >= data_suu Then MsgBox("最大数を超えましたので追加できません。", MsgBoxStyle.Exclamation, "ガイド") : Exit Sub
                 cou = cou + 1
             End While
             mou_z_suu = cou
@@ -844,7 +845,7 @@ Partial Public Class Form1
             'データ追加
             cou = 1
             While data(5, cou) <> 0
-                If cou >= data_suu Then End
+                If cou >= data_suu Then MsgBox("最大数を超えましたので追加できません。", MsgBoxStyle.Exclamation, "ガイド") : Exit Sub
                 cou = cou + 1
             End While
             mou_z_suu = cou

@@ -13,13 +13,14 @@ Partial Public Class Form1
         ' copied, b stays 0 and 開始 becomes 1.
         sta = Val(Label5.Text)
         x = 1
-        ' Finds the first free row. If no free row is found before data_suu, End stops the whole
-        ' application at once.
+        ' Finds the first free row. If no free row is found before data_suu, a message says so
+        ' and nothing is pasted.
         Do Until data(5, x) = 0
             If x < data_suu Then
                 x = x + 1
             Else
-                End
+                MsgBox("最大数を超えましたので追加できません。", MsgBoxStyle.Exclamation, "ガイド")
+                Exit Sub
             End If
         Loop
         ' gyo is the first of the last sta used rows. If sta is larger than x, gyo goes negative
@@ -42,7 +43,8 @@ Partial Public Class Form1
                 If x < data_suu Then
                     x = x + 1
                 Else
-                    End
+                    MsgBox("最大数を超えましたので追加できません。", MsgBoxStyle.Exclamation, "ガイド")
+                    Exit Sub
                 End If
             Loop
             b = x
@@ -229,7 +231,8 @@ Partial Public Class Form1
                 If x < data_suu Then
                     x = x + 1
                 Else
-                    End
+                    MsgBox("最大数を超えましたので追加できません。", MsgBoxStyle.Exclamation, "ガイド")
+                    Exit Sub
                 End If
             Loop
             b = x
@@ -448,7 +451,8 @@ Partial Public Class Form1
                 If x < data_suu Then
                     x = x + 1
                 Else
-                    End
+                    MsgBox("最大数を超えましたので追加できません。", MsgBoxStyle.Exclamation, "ガイド")
+                    Exit Sub
                 End If
             Loop
             b = x
@@ -666,7 +670,8 @@ Partial Public Class Form1
                 If x < data_suu Then
                     x = x + 1
                 Else
-                    End
+                    MsgBox("最大数を超えましたので追加できません。", MsgBoxStyle.Exclamation, "ガイド")
+                    Exit Sub
                 End If
             Loop
             b = x

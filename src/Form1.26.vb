@@ -19,12 +19,13 @@ Partial Public Class Form1
 
             n = 1
             ' The list ends at the first record whose field 5 is 0. If no such record is found
-            ' before data_suu, End stops the whole program instead of returning.
+            ' before data_suu, a message says so and the copy stops.
             Do Until data(5, n) = 0
                 If n < data_suu Then
                     n = n + 1
                 Else
-                    End
+                    MsgBox("最大数を超えましたので追加できません。", MsgBoxStyle.Exclamation, "ガイド")
+                    Exit Sub
                 End If
             Loop
             a2 = n
@@ -259,7 +260,8 @@ Partial Public Class Form1
             If n < data_suu Then
                 n = n + 1
             Else
-                End
+                MsgBox("最大数を超えましたので追加できません。", MsgBoxStyle.Exclamation, "ガイド")
+                Exit Sub
             End If
         Loop
         a2 = n

@@ -435,4 +435,22 @@ Public Class 編集Tests
         f.Close()
     End Sub
 
+    ' J31: with the record table full, each digit of 直前のデータを追加 says so, and the program goes on.
+    <Fact>
+    Public Sub J31_表が一杯なら追加しない()
+        Dim f = 起動()
+        f.直前のデータを追加ToolStripMenuItem.PerformClick()
+        f.Label5.Text = "1"
+        For r = 1 To f.data.GetUpperBound(1)
+            f.data(5, r) = 1
+        Next
+        For k = Keys.D0 To Keys.D9
+            答える("OK")
+            キー(f, k)
+            Assert.Equal(0, 残りの答え)
+        Next
+        Assert.True(f.Visible)
+        f.Close()
+    End Sub
+
 End Class
