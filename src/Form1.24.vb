@@ -140,7 +140,7 @@ Partial Public Class Form1
         End If
         ' Shifts the copies so the reference point lands on the mouse. With reference (80,40),
         ' mouse (300,200) and point (90,60), the result is (310,220).
-        For x = 開始 To 開始 + s
+        For x = 開始 To 開始 + s - 1
             If data(5, x) = 1 Then
 
                 data(1, x) = mou_x + (data(1, x) - mou_x_suu)
@@ -260,7 +260,7 @@ Partial Public Class Form1
                 mou_x_suu = data(1, 開始)
                 mou_y_suu = data(2, 開始)
             End If
-            For x = 開始 To 開始 + s
+            For x = 開始 To 開始 + s - 1
                 If data(5, x) = 1 Then
                     ' A type 1 record in the first slot snaps all four coordinates onto the mouse.
                     ' Later records are shifted by the same offset.
@@ -474,7 +474,7 @@ Partial Public Class Form1
                 mou_x_suu = data(1, 開始)
                 mou_y_suu = data(2, 開始)
             End If
-            For x = 開始 To 開始 + s
+            For x = 開始 To 開始 + s - 1
                 If data(5, x) = 1 Then
                     ' The first copy, when of type 1, sits exactly on the mouse.
                     If x = 開始 Then
@@ -652,7 +652,7 @@ Partial Public Class Form1
             mou_y_suu = data(2, 開始)
         End If
         ' Moves the rotated copies so their reference point sits on the mouse.
-        For x = 開始 To 開始 + s
+        For x = 開始 To 開始 + s - 1
             If data(5, x) = 1 Then
 
                 data(1, x) = mou_x + (data(1, x) - mou_x_suu)
@@ -757,7 +757,7 @@ Partial Public Class Form1
                 mou_x_suu = data(1, 開始)
                 mou_y_suu = data(2, 開始)
             End If
-            For x = 開始 To 開始 + s
+            For x = 開始 To 開始 + s - 1
                 If data(5, x) = 1 Then
                     If x = 開始 Then
                         data(1, x) = mou_x
@@ -924,7 +924,7 @@ Partial Public Class Form1
             mou_x_suu = data(1, 開始)
             mou_y_suu = data(2, 開始)
         End If
-        For x = 開始 To 開始 + s
+        For x = 開始 To 開始 + s - 1
             If data(5, x) = 1 Then
                 ' The first copy, when of type 1, is placed exactly on the mouse.
                 If x = 開始 Then
@@ -1037,7 +1037,7 @@ Partial Public Class Form1
                 mou_x_suu = data(1, 開始)
                 mou_y_suu = data(2, 開始)
             End If
-            For x = 開始 To 開始 + s
+            For x = 開始 To 開始 + s - 1
                 If data(5, x) = 1 Then
                     If x = 開始 Then
                         data(1, x) = mou_x

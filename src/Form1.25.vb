@@ -160,9 +160,9 @@ Partial Public Class Form1
                 shi = data(2, 開始)
             End If
 
-            ' The range covers sta + 1 rows, one past the last copied row. A type 1 row at 開始 is
-            ' set exactly to the mouse position, and the others keep their offset from it.
-            For i = 開始 To 開始 + sta
+            ' The range covers the sta copied rows. A type 1 row at 開始 is set exactly to the mouse
+            ' position, and the others keep their offset from it.
+            For i = 開始 To 開始 + sta - 1
                 If data(5, i) = 1 Then
                     If i = 開始 Then
                         data(1, i) = mou_x
@@ -294,7 +294,7 @@ Partial Public Class Form1
             shi = data(2, 開始)
         End If
         ' This pass also applies the recolour, because the first pass in this method does not.
-        For a = 開始 To 開始 + sta
+        For a = 開始 To 開始 + sta - 1
             If data(5, a) = 1 Then
                 If a = 開始 Then
                     data(1, a) = mou_x
@@ -386,7 +386,7 @@ Partial Public Class Form1
 
             ' b is reused as the loop variable, so after this loop it no longer holds the last
             ' copied row. Any later b - sta + 1 would point elsewhere.
-            For b = 開始 To 開始 + sta
+            For b = 開始 To 開始 + sta - 1
                 If data(5, b) = 1 Then
                     If b = 開始 Then
                         data(1, b) = mou_x
@@ -519,7 +519,7 @@ Partial Public Class Form1
         End If
         ' Unlike the other methods, a type 1 row at 開始 is shifted by the offset here rather than
         ' set exactly to the mouse position.
-        For a = 開始 To 開始 + sta
+        For a = 開始 To 開始 + sta - 1
             If data(5, a) = 1 Then
                 data(1, a) = mou_x + (data(1, a) - ghi)
                 data(2, a) = mou_y + (data(2, a) - shi)
@@ -604,7 +604,7 @@ Partial Public Class Form1
 
             ' b is reused here as the loop variable, so it no longer holds the last copied row
             ' after this loop.
-            For b = 開始 To 開始 + sta
+            For b = 開始 To 開始 + sta - 1
                 If data(5, b) = 1 Then
                     If b = 開始 Then
                         data(1, b) = mou_x
@@ -767,7 +767,7 @@ Partial Public Class Form1
 
             ' b is reused here as the loop variable, so it no longer holds the last copied row
             ' after this loop.
-            For b = 開始 To 開始 + sta
+            For b = 開始 To 開始 + sta - 1
                 If data(5, b) = 1 Then
                     If b = 開始 Then
                         data(1, b) = mou_x

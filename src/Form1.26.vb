@@ -101,7 +101,7 @@ Partial Public Class Form1
         End If
 
         ' Second pass: the block is placed at the mouse again, relative to its own first record.
-        For y = 開始 To 開始 + kaiten
+        For y = 開始 To 開始 + kaiten - 1
             If data(5, y) = 1 Then
                 data(1, y) = mou_x + (data(1, y) - 座標x0)
                 data(2, y) = mou_y + (data(2, y) - 座標y0)
@@ -199,7 +199,7 @@ Partial Public Class Form1
                 座標y0 = CInt(data(2, 開始))
             End If
 
-            For y = 開始 To 開始 + kaiten
+            For y = 開始 To 開始 + kaiten - 1
                 If data(5, y) = 1 Then
                     ' After mirroring, the block's first type 1 record is pinned exactly at the
                     ' mouse, and the rest keep their offsets.
@@ -369,7 +369,7 @@ aaa:
                 座標y0 = CInt(data(2, 開始))
             End If
 
-            For y = 開始 To 開始 + kaiten
+            For y = 開始 To 開始 + kaiten - 1
                 If data(5, y) = 1 Then
                     If y = 開始 Then
                         data(1, y) = mou_x

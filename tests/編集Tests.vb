@@ -453,4 +453,25 @@ Public Class 編集Tests
         f.Close()
     End Sub
 
+    ' J31: a copy that fills a gap leaves the record after it as it was (拡張設定 2 recolours the copies only).
+    <Fact>
+    Public Sub J31_隙間を埋めた写しの次は変えない()
+        Dim f = 起動()
+        クリック(f, 100, 100)
+        クリック(f, 150, 120)
+        f.data(5, 4) = 1
+        f.data(6, 4) = 1
+        f.data(7, 4) = 1
+        f.data(8, 4) = 2
+        f.data(9, 4) = 3
+        f.拡張２設定ToolStripMenuItem.PerformClick()
+        f.直前のデータを追加ToolStripMenuItem.PerformClick()
+        f.Label5.Text = "1"
+        移る(f, 400, 300)
+        キー(f, Keys.D1)
+        Assert.Equal(1, CInt(f.data(5, 3)))
+        Assert.Equal({1.0F, 2, 3}, {f.data(7, 4), f.data(8, 4), f.data(9, 4)})
+        f.Close()
+    End Sub
+
 End Class
