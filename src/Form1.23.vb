@@ -292,6 +292,8 @@ Partial Public Class Form1
 
                 j = j + 1
             Loop
+            文字(data_suu - i - t) = 文字(i)
+            フォント(data_suu - i - t) = フォント(i)
 
 
             ' A stroke's type-1 start becomes the last point of the reversed stroke. It turns into
@@ -347,16 +349,20 @@ Partial Public Class Form1
         Dim k As Integer
 
         ' Copying back starts at the lowest filled slot. The last pass copies entry data_suu
-        ' itself into suu_r, which ends the list only while that top entry is empty.
+        ' itself into suu_r, which ends the list only while that top entry is empty. Each
+        ' copied slot is emptied, so a later, shorter reversal does not run into it.
         For k = 1 To suu_r
 
             j = 1
             Do Until j = 10 + 1
 
                 data(j, k) = data(j, data_suu - (suu_r - k))
+                data(j, data_suu - (suu_r - k)) = 0
 
                 j = j + 1
             Loop
+            文字(k) = 文字(data_suu - (suu_r - k))
+            フォント(k) = フォント(data_suu - (suu_r - k))
 
         Next
 

@@ -474,4 +474,38 @@ Public Class 編集Tests
         f.Close()
     End Sub
 
+    ' J21: 前後入れ替え carries a text's string along with its record.
+    <Fact>
+    Public Sub J21_前後入れ替えは文字も運ぶ()
+        Dim f = 起動()
+        クリック(f, 100, 100)
+        クリック(f, 300, 100)
+        答える("OK")
+        f.文字列ToolStripMenuItem.PerformClick()
+        f.TextBox1.Text = "55"
+        呼ぶ(f.TextBox1, "OnKeyPress", New KeyPressEventArgs(ChrW(Keys.Return)))
+        f.前後入れ替えToolStripMenuItem.PerformClick()
+        Assert.Equal("55", f.文字(Array.IndexOf(型(f, 3), 50) + 1))
+        f.Close()
+    End Sub
+
+    ' J21: after a longer list was reversed and undone, a shorter one reverses alone.
+    <Fact>
+    Public Sub J21_短い列の前後入れ替え()
+        Dim f = 起動()
+        クリック(f, 100, 100)
+        クリック(f, 150, 120)
+        クリック(f, 200, 100)
+        f.前後入れ替えToolStripMenuItem.PerformClick()
+        For n = 1 To 3
+            キー(f, Keys.X)
+        Next
+        Assert.Equal(0, CInt(f.data(5, 1)))
+        クリック(f, 100, 100)
+        クリック(f, 150, 120)
+        f.前後入れ替えToolStripMenuItem.PerformClick()
+        Assert.Equal({1, 2, 2, 0}, 型(f, 4))
+        f.Close()
+    End Sub
+
 End Class
