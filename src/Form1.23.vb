@@ -542,7 +542,7 @@ Partial Public Class Form1
         線情報()
 
         Dim p As Point = New Point(PictureBox1.Width / 2, PictureBox1.Height / 2)
-        Cursor.Position = p
+        Cursor.Position = PictureBox1.PointToScreen(p)
         Cursor.Hide()
         マウス表示 = 0
 

@@ -536,6 +536,8 @@ aaa:
                 g.DrawString(" " + CStr(suu) + " " + 文字(suu), f, myBrush, 0, 0)
             End If
         End If
+        f.Dispose()
+        g.Dispose()
 
         ' In 描画タイプ 4 this waits Label5 × 100 ms per entry, so 3 gives 300 ms. There is no wait for
         ' the first entry or for records whose field 7 is 230. Thread.Sleep blocks the UI thread
