@@ -363,6 +363,8 @@ Partial Public Class Form1
             Loop
             文字(k) = 文字(data_suu - (suu_r - k))
             フォント(k) = フォント(data_suu - (suu_r - k))
+            文字(data_suu - (suu_r - k)) = ""
+            フォント(data_suu - (suu_r - k)) = ""
 
         Next
 
