@@ -33,9 +33,9 @@ Partial Public Class Form1
             'データ追加
             cou = 1
             While data(5, cou) <> 0
-                ' End stops the whole application at once. Nothing is saved in this method before
-                ' it.
-                If cou >= data_suu Then End
+                ' With no free slot up to data_suu a message says so and the copy stops; the copies
+                ' already written stay.
+                If cou >= data_suu Then MsgBox("最大数を超えましたので追加できません。", MsgBoxStyle.Exclamation, "ガイド") : Exit Sub
                 cou = cou + 1
             End While
             ' The copies are taken to sit in consecutive slots. 開始 is later worked out as the last
@@ -140,7 +140,7 @@ Partial Public Class Form1
         End If
         ' Shifts the copies so the reference point lands on the mouse. With reference (80,40),
         ' mouse (300,200) and point (90,60), the result is (310,220).
-        For x = 開始 To 開始 + s
+        For x = 開始 To 開始 + s - 1
             If data(5, x) = 1 Then
 
                 data(1, x) = mou_x + (data(1, x) - mou_x_suu)
@@ -260,7 +260,7 @@ Partial Public Class Form1
                 mou_x_suu = data(1, 開始)
                 mou_y_suu = data(2, 開始)
             End If
-            For x = 開始 To 開始 + s
+            For x = 開始 To 開始 + s - 1
                 If data(5, x) = 1 Then
                     ' A type 1 record in the first slot snaps all four coordinates onto the mouse.
                     ' Later records are shifted by the same offset.
@@ -349,7 +349,7 @@ Partial Public Class Form1
             'データ追加
             cou = 1
             While data(5, cou) <> 0
-                If cou >= data_suu Then End
+                If cou >= data_suu Then MsgBox("最大数を超えましたので追加できません。", MsgBoxStyle.Exclamation, "ガイド") : Exit Sub
                 cou = cou + 1
             End While
             mou_z_suu = cou
@@ -474,7 +474,7 @@ Partial Public Class Form1
                 mou_x_suu = data(1, 開始)
                 mou_y_suu = data(2, 開始)
             End If
-            For x = 開始 To 開始 + s
+            For x = 開始 To 開始 + s - 1
                 If data(5, x) = 1 Then
                     ' The first copy, when of type 1, sits exactly on the mouse.
                     If x = 開始 Then
@@ -562,8 +562,9 @@ Partial Public Class Form1
             'データ追加
             cou = 1
             While data(5, cou) <> 0
-                ' End quits the application when the scan reaches data_suu without a free slot.
-                If cou >= data_suu Then End
+                ' When the scan reaches data_suu without a free slot, a message says so and the copy
+                ' stops.
+                If cou >= data_suu Then MsgBox("最大数を超えましたので追加できません。", MsgBoxStyle.Exclamation, "ガイド") : Exit Sub
                 cou = cou + 1
             End While
             mou_z_suu = cou
@@ -651,7 +652,7 @@ Partial Public Class Form1
             mou_y_suu = data(2, 開始)
         End If
         ' Moves the rotated copies so their reference point sits on the mouse.
-        For x = 開始 To 開始 + s
+        For x = 開始 To 開始 + s - 1
             If data(5, x) = 1 Then
 
                 data(1, x) = mou_x + (data(1, x) - mou_x_suu)
@@ -756,7 +757,7 @@ Partial Public Class Form1
                 mou_x_suu = data(1, 開始)
                 mou_y_suu = data(2, 開始)
             End If
-            For x = 開始 To 開始 + s
+            For x = 開始 To 開始 + s - 1
                 If data(5, x) = 1 Then
                     If x = 開始 Then
                         data(1, x) = mou_x
@@ -844,7 +845,7 @@ Partial Public Class Form1
             'データ追加
             cou = 1
             While data(5, cou) <> 0
-                If cou >= data_suu Then End
+                If cou >= data_suu Then MsgBox("最大数を超えましたので追加できません。", MsgBoxStyle.Exclamation, "ガイド") : Exit Sub
                 cou = cou + 1
             End While
             mou_z_suu = cou
@@ -923,7 +924,7 @@ Partial Public Class Form1
             mou_x_suu = data(1, 開始)
             mou_y_suu = data(2, 開始)
         End If
-        For x = 開始 To 開始 + s
+        For x = 開始 To 開始 + s - 1
             If data(5, x) = 1 Then
                 ' The first copy, when of type 1, is placed exactly on the mouse.
                 If x = 開始 Then
@@ -1036,7 +1037,7 @@ Partial Public Class Form1
                 mou_x_suu = data(1, 開始)
                 mou_y_suu = data(2, 開始)
             End If
-            For x = 開始 To 開始 + s
+            For x = 開始 To 開始 + s - 1
                 If data(5, x) = 1 Then
                     If x = 開始 Then
                         data(1, x) = mou_x

@@ -13,13 +13,14 @@ Partial Public Class Form1
         ' copied, b stays 0 and 開始 becomes 1.
         sta = Val(Label5.Text)
         x = 1
-        ' Finds the first free row. If no free row is found before data_suu, End stops the whole
-        ' application at once.
+        ' Finds the first free row. If no free row is found before data_suu, a message says so
+        ' and nothing is pasted.
         Do Until data(5, x) = 0
             If x < data_suu Then
                 x = x + 1
             Else
-                End
+                MsgBox("最大数を超えましたので追加できません。", MsgBoxStyle.Exclamation, "ガイド")
+                Exit Sub
             End If
         Loop
         ' gyo is the first of the last sta used rows. If sta is larger than x, gyo goes negative
@@ -42,7 +43,8 @@ Partial Public Class Form1
                 If x < data_suu Then
                     x = x + 1
                 Else
-                    End
+                    MsgBox("最大数を超えましたので追加できません。", MsgBoxStyle.Exclamation, "ガイド")
+                    Exit Sub
                 End If
             Loop
             b = x
@@ -158,9 +160,9 @@ Partial Public Class Form1
                 shi = data(2, 開始)
             End If
 
-            ' The range covers sta + 1 rows, one past the last copied row. A type 1 row at 開始 is
-            ' set exactly to the mouse position, and the others keep their offset from it.
-            For i = 開始 To 開始 + sta
+            ' The range covers the sta copied rows. A type 1 row at 開始 is set exactly to the mouse
+            ' position, and the others keep their offset from it.
+            For i = 開始 To 開始 + sta - 1
                 If data(5, i) = 1 Then
                     If i = 開始 Then
                         data(1, i) = mou_x
@@ -229,7 +231,8 @@ Partial Public Class Form1
                 If x < data_suu Then
                     x = x + 1
                 Else
-                    End
+                    MsgBox("最大数を超えましたので追加できません。", MsgBoxStyle.Exclamation, "ガイド")
+                    Exit Sub
                 End If
             Loop
             b = x
@@ -291,7 +294,7 @@ Partial Public Class Form1
             shi = data(2, 開始)
         End If
         ' This pass also applies the recolour, because the first pass in this method does not.
-        For a = 開始 To 開始 + sta
+        For a = 開始 To 開始 + sta - 1
             If data(5, a) = 1 Then
                 If a = 開始 Then
                     data(1, a) = mou_x
@@ -383,7 +386,7 @@ Partial Public Class Form1
 
             ' b is reused as the loop variable, so after this loop it no longer holds the last
             ' copied row. Any later b - sta + 1 would point elsewhere.
-            For b = 開始 To 開始 + sta
+            For b = 開始 To 開始 + sta - 1
                 If data(5, b) = 1 Then
                     If b = 開始 Then
                         data(1, b) = mou_x
@@ -448,7 +451,8 @@ Partial Public Class Form1
                 If x < data_suu Then
                     x = x + 1
                 Else
-                    End
+                    MsgBox("最大数を超えましたので追加できません。", MsgBoxStyle.Exclamation, "ガイド")
+                    Exit Sub
                 End If
             Loop
             b = x
@@ -515,7 +519,7 @@ Partial Public Class Form1
         End If
         ' Unlike the other methods, a type 1 row at 開始 is shifted by the offset here rather than
         ' set exactly to the mouse position.
-        For a = 開始 To 開始 + sta
+        For a = 開始 To 開始 + sta - 1
             If data(5, a) = 1 Then
                 data(1, a) = mou_x + (data(1, a) - ghi)
                 data(2, a) = mou_y + (data(2, a) - shi)
@@ -600,7 +604,7 @@ Partial Public Class Form1
 
             ' b is reused here as the loop variable, so it no longer holds the last copied row
             ' after this loop.
-            For b = 開始 To 開始 + sta
+            For b = 開始 To 開始 + sta - 1
                 If data(5, b) = 1 Then
                     If b = 開始 Then
                         data(1, b) = mou_x
@@ -666,7 +670,8 @@ Partial Public Class Form1
                 If x < data_suu Then
                     x = x + 1
                 Else
-                    End
+                    MsgBox("最大数を超えましたので追加できません。", MsgBoxStyle.Exclamation, "ガイド")
+                    Exit Sub
                 End If
             Loop
             b = x
@@ -762,7 +767,7 @@ Partial Public Class Form1
 
             ' b is reused here as the loop variable, so it no longer holds the last copied row
             ' after this loop.
-            For b = 開始 To 開始 + sta
+            For b = 開始 To 開始 + sta - 1
                 If data(5, b) = 1 Then
                     If b = 開始 Then
                         data(1, b) = mou_x

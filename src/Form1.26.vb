@@ -19,12 +19,13 @@ Partial Public Class Form1
 
             n = 1
             ' The list ends at the first record whose field 5 is 0. If no such record is found
-            ' before data_suu, End stops the whole program instead of returning.
+            ' before data_suu, a message says so and the copy stops.
             Do Until data(5, n) = 0
                 If n < data_suu Then
                     n = n + 1
                 Else
-                    End
+                    MsgBox("最大数を超えましたので追加できません。", MsgBoxStyle.Exclamation, "ガイド")
+                    Exit Sub
                 End If
             Loop
             a2 = n
@@ -100,7 +101,7 @@ Partial Public Class Form1
         End If
 
         ' Second pass: the block is placed at the mouse again, relative to its own first record.
-        For y = 開始 To 開始 + kaiten
+        For y = 開始 To 開始 + kaiten - 1
             If data(5, y) = 1 Then
                 data(1, y) = mou_x + (data(1, y) - 座標x0)
                 data(2, y) = mou_y + (data(2, y) - 座標y0)
@@ -198,7 +199,7 @@ Partial Public Class Form1
                 座標y0 = CInt(data(2, 開始))
             End If
 
-            For y = 開始 To 開始 + kaiten
+            For y = 開始 To 開始 + kaiten - 1
                 If data(5, y) = 1 Then
                     ' After mirroring, the block's first type 1 record is pinned exactly at the
                     ' mouse, and the rest keep their offsets.
@@ -259,7 +260,8 @@ Partial Public Class Form1
             If n < data_suu Then
                 n = n + 1
             Else
-                End
+                MsgBox("最大数を超えましたので追加できません。", MsgBoxStyle.Exclamation, "ガイド")
+                Exit Sub
             End If
         Loop
         a2 = n
@@ -367,7 +369,7 @@ aaa:
                 座標y0 = CInt(data(2, 開始))
             End If
 
-            For y = 開始 To 開始 + kaiten
+            For y = 開始 To 開始 + kaiten - 1
                 If data(5, y) = 1 Then
                     If y = 開始 Then
                         data(1, y) = mou_x
@@ -534,6 +536,8 @@ aaa:
                 g.DrawString(" " + CStr(suu) + " " + 文字(suu), f, myBrush, 0, 0)
             End If
         End If
+        f.Dispose()
+        g.Dispose()
 
         ' In 描画タイプ 4 this waits Label5 × 100 ms per entry, so 3 gives 300 ms. There is no wait for
         ' the first entry or for records whose field 7 is 230. Thread.Sleep blocks the UI thread

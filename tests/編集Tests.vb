@@ -502,4 +502,77 @@ Public Class 編集Tests
         f.Close()
     End Sub
 
+    ' J31: with the record table full, each digit of 直前のデータを追加 says so, and the program goes on.
+    <Fact>
+    Public Sub J31_表が一杯なら追加しない()
+        Dim f = 起動()
+        f.直前のデータを追加ToolStripMenuItem.PerformClick()
+        f.Label5.Text = "1"
+        For r = 1 To f.data.GetUpperBound(1)
+            f.data(5, r) = 1
+        Next
+        For k = Keys.D0 To Keys.D9
+            答える("OK")
+            キー(f, k)
+            Assert.Equal(0, 残りの答え)
+        Next
+        Assert.True(f.Visible)
+        f.Close()
+    End Sub
+
+    ' J31: a copy that fills a gap leaves the record after it as it was (拡張設定 2 recolours the copies only).
+    <Fact>
+    Public Sub J31_隙間を埋めた写しの次は変えない()
+        Dim f = 起動()
+        クリック(f, 100, 100)
+        クリック(f, 150, 120)
+        f.data(5, 4) = 1
+        f.data(6, 4) = 1
+        f.data(7, 4) = 1
+        f.data(8, 4) = 2
+        f.data(9, 4) = 3
+        f.拡張２設定ToolStripMenuItem.PerformClick()
+        f.直前のデータを追加ToolStripMenuItem.PerformClick()
+        f.Label5.Text = "1"
+        移る(f, 400, 300)
+        キー(f, Keys.D1)
+        Assert.Equal(1, CInt(f.data(5, 3)))
+        Assert.Equal({1.0F, 2, 3}, {f.data(7, 4), f.data(8, 4), f.data(9, 4)})
+        f.Close()
+    End Sub
+
+    ' J21: 前後入れ替え carries a text's string along with its record.
+    <Fact>
+    Public Sub J21_前後入れ替えは文字も運ぶ()
+        Dim f = 起動()
+        クリック(f, 100, 100)
+        クリック(f, 300, 100)
+        答える("OK")
+        f.文字列ToolStripMenuItem.PerformClick()
+        f.TextBox1.Text = "55"
+        呼ぶ(f.TextBox1, "OnKeyPress", New KeyPressEventArgs(ChrW(Keys.Return)))
+        f.前後入れ替えToolStripMenuItem.PerformClick()
+        Assert.Equal("55", f.文字(Array.IndexOf(型(f, 3), 50) + 1))
+        f.Close()
+    End Sub
+
+    ' J21: after a longer list was reversed and undone, a shorter one reverses alone.
+    <Fact>
+    Public Sub J21_短い列の前後入れ替え()
+        Dim f = 起動()
+        クリック(f, 100, 100)
+        クリック(f, 150, 120)
+        クリック(f, 200, 100)
+        f.前後入れ替えToolStripMenuItem.PerformClick()
+        For n = 1 To 3
+            キー(f, Keys.X)
+        Next
+        Assert.Equal(0, CInt(f.data(5, 1)))
+        クリック(f, 100, 100)
+        クリック(f, 150, 120)
+        f.前後入れ替えToolStripMenuItem.PerformClick()
+        Assert.Equal({1, 2, 2, 0}, 型(f, 4))
+        f.Close()
+    End Sub
+
 End Class
