@@ -504,8 +504,9 @@ Partial Public Class Form1
             j = i - 1
             ' Repeats the loaded block of i-1 records after itself until past record 59950. For
             ' example, 12 records fill 13–24, then 25–36, and so on. Rows 1–9 are copied but row
-            ' 10 is not. Text is copied for type-50 slots and the font for every other slot.
-            Do While j <= 59950
+            ' 10 is not. Text is copied for type-50 slots and the font for every other slot. A file
+            ' with no lines after the header leaves nothing to repeat.
+            Do While j > 0 And j <= 59950
                 For count = 1 To i - 1
                     For c = 1 To 9
                         data(c, j + count) = data(c, count)

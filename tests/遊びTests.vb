@@ -382,4 +382,24 @@ Public Class 遊びTests
         f.Close()
     End Sub
 
+    ' J40: a format file with only its header line loads nothing and the program goes on (a watch stops the
+    ' repeat if it would not end).
+    <Fact>
+    Public Sub J40_見出しだけのフォーマット()
+        Dim p = IO.Path.Combine(IO.Path.GetTempPath(), "見出しだけのフォーマット.txt")
+        IO.File.WriteAllText(p, "0" & vbCrLf)
+        Dim f = 起動()
+        Dim 止めた = False
+        答える(p, "Cancel", "OK")
+        Using 見張り As New Threading.Timer(Sub()
+                                               止めた = True
+                                               f.i = 2
+                                           End Sub, Nothing, 10000, Threading.Timeout.Infinite)
+            f.短歌等ToolStripMenuItem.PerformClick()
+        End Using
+        Assert.False(止めた)
+        Assert.Equal(0.0F, f.data(5, 1))
+        f.Close()
+    End Sub
+
 End Class
