@@ -39,14 +39,16 @@ Partial Public Class Form1
         If Val(Label5.Text) < 0 Then
             長さ -= 長さ * (Val(Label5.Text) - 1) / 10
         End If
-        ' Clamps only the result of the proportional adjustment above.
         If 長さ < 0 Then
             長さ = 0
         End If
-        ' Slideshow playback shifts the length by a further 15 per speed step, applied after the
-        ' clamp. For example, 210 - 2*15 = 180.
+        ' Slideshow playback shifts the length by a further 15 per speed step, and clamps it again.
+        ' For example, 210 - 2*15 = 180; speed 9 gives 0 - 135, which becomes 0.
         If 作業フォルダ = "\スライドショー" Then
             長さ -= Val(Label5.Text) * 30 / 2
+            If 長さ < 0 Then
+                長さ = 0
+            End If
         End If
         音程1 = data(1, suu)
         音程2 = data(2, suu)

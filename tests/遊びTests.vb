@@ -402,4 +402,20 @@ Public Class 遊びTests
         f.Close()
     End Sub
 
+    ' J41: at speed 9 the slideshow's note length goes below 0 after its shift; the note still plays and the
+    ' device closes.
+    <Fact>
+    Public Sub J41_速さ9で鳴らす()
+        Dim f = 起動()
+        f.作業フォルダ = "\スライドショー"
+        f.Label5.Text = " 9"
+        f.suu = 1
+        f.data(1, 1) = 60
+        f.data(6, 1) = 10
+        Dim 音 = 演奏(Sub() 呼ぶ(f, "midi"))
+        Assert.Contains("MIDI 128,60,0", 音)
+        Assert.Contains("MIDI close", 音)
+        f.Close()
+    End Sub
+
 End Class
