@@ -740,11 +740,11 @@ Partial Public Class Form1
             m = 448    'ＭＩＤＩ用
         End If
         midiOutShortMsg(hMidi, m)
-        If 強弱 = 0 Then
+        If Val("&H" & 強弱) = 0 Then
             m = 6291600         'ＭＩＤＩ用
         Else
             ' 強弱 is a hex velocity placed in bits 16–23, so "7F" gives &H7F0090, a note-on. The
-            ' default 6291600 is &H600090.
+            ' default 6291600 is &H600090, for a 強弱 unset or 0.
             m = "&H" & 強弱 & "0090" 'ＭＩＤＩ用
         End If
         ' The note number goes into bits 8–15, so note 60 with the default gives &H603C90.
@@ -775,7 +775,7 @@ Partial Public Class Form1
                 End If
             End If
             midiOutShortMsg(hMidi, m)      'ＭＩＤＩ用
-            If 強弱 = 0 Then
+            If Val("&H" & 強弱) = 0 Then
                 m = 6291600         'ＭＩＤＩ用
             Else
                 m = "&H" & 強弱 & "0090" 'ＭＩＤＩ用

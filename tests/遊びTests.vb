@@ -418,4 +418,18 @@ Public Class 遊びTests
         f.Close()
     End Sub
 
+    ' J42: a velocity given in hex with a letter plays at that velocity, single notes and chords.
+    <Fact>
+    Public Sub J42_16進の強弱で弾く()
+        Dim f = 起動()
+        f.強弱 = "7F"
+        Dim 音 = 演奏(Sub()
+                        呼ぶ(f, "PlayNote", 60UI, 0)
+                        呼ぶ(f, "PlayHarmony", New UInteger() {64, 67}, 0)
+                    End Sub)
+        Assert.Contains("MIDI 144,60,127", 音)
+        Assert.Contains("MIDI 144,67,127", 音)
+        f.Close()
+    End Sub
+
 End Class
