@@ -455,10 +455,9 @@ Partial Public Class Form1
             ' lands in row 20002. A skipped row keeps whatever field 5 an earlier load left
             ' there, and if that is 0, the scan from 20000 in midi2 stops at it.
             If Val(S) <> 0 Then
-                ' sa still holds the split of the previous line, which on the first pass is
-                ' the header. An empty first header field therefore skips every data row.
-                ' After that, sa(0) is the leading number that Val(S) <> 0 already required.
-                If sa(0) <> "" Then
+                ' The line's own first field is tested, so an empty first header field loads
+                ' the rows too.
+                If S.Split(",")(0) <> "" Then
                     sa = S.Split(",")
 
 

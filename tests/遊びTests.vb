@@ -432,4 +432,17 @@ Public Class 遊びTests
         f.Close()
     End Sub
 
+    ' J42: a layout file whose header has an empty rotation field still loads its rows.
+    <Fact>
+    Public Sub J42_回転角の空いた鍵盤()
+        Dim p = IO.Path.Combine(IO.Path.GetTempPath(), "回転角の空いた鍵盤.txt")
+        IO.File.WriteAllText(p, "" & vbCrLf & "1,60,0,0,0,100,24,0,0,0,Z" & vbCrLf)
+        Dim f = 起動()
+        f.MIDI拡張設定 = 4
+        f.ファイル名 = p
+        呼ぶ(f, "鍵盤")
+        Assert.Equal({100.0F, 60}, {f.data(5, 20000), f.data(1, 20000)})
+        f.Close()
+    End Sub
+
 End Class
