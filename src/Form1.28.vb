@@ -454,10 +454,10 @@ Partial Public Class Form1
             d = stReader.ReadLine()
             i = 1
             Do Until IsNothing(d)
-                ' stBuffer is reassigned only inside this If, so on the first data line it still
-                ' holds the header. An empty first header field therefore skips every line. i
-                ' still advances for skipped lines, so record numbers follow file lines.
-                If Val(d) <> 0 AndAlso stBuffer(0) <> "" Then
+                ' The line's own first field is tested, so an empty first header field loads the
+                ' lines too. i still advances for skipped lines, so record numbers follow file
+                ' lines.
+                If Val(d) <> 0 AndAlso d.Split(",")(0) <> "" Then
                     stBuffer = d.Split(",")
                     data(1, i) = Val(stBuffer(1))
                     data(2, i) = Val(stBuffer(2))

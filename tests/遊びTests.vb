@@ -382,6 +382,19 @@ Public Class 遊びTests
         f.Close()
     End Sub
 
+    ' J40: a format file whose header has an empty rotation field still loads its lines.
+    <Fact>
+    Public Sub J40_回転角の空いたフォーマット()
+        Dim p = IO.Path.Combine(IO.Path.GetTempPath(), "回転角の空いたフォーマット.txt")
+        IO.File.WriteAllText(p, ",0" & vbCrLf & "1,100,100,0,0,50,10,0,0,0,A" & vbCrLf & "2,0,0,0,0,70,10,0,0,0,0" & vbCrLf)
+        Dim f = 起動()
+        答える(p, "Cancel", "OK")
+        f.短歌等ToolStripMenuItem.PerformClick()
+        Assert.Equal({50.0F, 70}, {f.data(5, 1), f.data(5, 2)})
+        Assert.Equal("A", f.文字(1))
+        f.Close()
+    End Sub
+
     ' J40: a format file with only its header line loads nothing and the program goes on (a watch stops the
     ' repeat if it would not end).
     <Fact>
