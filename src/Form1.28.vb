@@ -762,7 +762,8 @@ Partial Public Class Form1
         Dim m As UInteger = 0
         Dim i As Integer
         ' All notes start before the single wait and stop after it, so they sound together. Note 0
-        ' takes 楽器コード1, and later notes take 楽器コード2 when it is set.
+        ' takes 楽器コード1, and later notes take 楽器コード2 when it is set, else 楽器コード1. With
+        ' no instrument set, each note takes the default program change 448, as in PlayNote.
         For i = 0 To notes.Length - 1
             If 楽器コード1 <> "" Then
                 If i = 0 Then
@@ -770,9 +771,13 @@ Partial Public Class Form1
                 Else
                     If 楽器コード2 <> "" Then
                         m = 楽器コード2
+                    Else
+                        m = 楽器コード1
                     End If
 
                 End If
+            Else
+                m = 448    'ＭＩＤＩ用
             End If
             midiOutShortMsg(hMidi, m)      'ＭＩＤＩ用
             If Val("&H" & 強弱) = 0 Then
