@@ -586,6 +586,8 @@ Partial Public Class Form1
                     If MIDI拡張設定 <> 6 And 文字(i) <> "" Then
                         画像ファイル名 = stCurrentDir + "\スライドショー\" + 文字(i)
                         Dim PictureBox1Bb = Image.FromFile(画像ファイル名.Replace("\"c, System.IO.Path.DirectorySeparatorChar))
+                        ' The previous slide is released before the next takes its place.
+                        If PictureBox1.Image IsNot Nothing Then PictureBox1.Image.Dispose()
                         PictureBox1.Image = PictureBox1Bb
                         x_max = PictureBox1.Width - Me.Width
                         y_max = PictureBox1.Height - Me.Height
