@@ -72,6 +72,9 @@ Partial Public Class Form1
                     End If
                 End If
                 If data(5, b) = 0 Then
+                    ' At its end the second stream closes the frame too, so a later frame of the
+                    ' first stream is not cut off by a type-0 record.
+                    data(5, b) = 70
                     If data(5, 30000) <> 0 Then
                         w = 3
                     Else

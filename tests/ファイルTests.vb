@@ -335,6 +335,19 @@ Public Class ファイルTests
         f.Close()
     End Sub
 
+    ' J29: a file of fewer frames than the background ends each later frame of the background with a mark too.
+    <Fact>
+    Public Sub J29_結合呼出の短いファイル()
+        Dim f = 起動()
+        答える(書く("結合C.txt", "0", "1,100,100,100,100,1,10,0,0,0,0", "2,0,0,0,0,70,10,0,0,0,0", "3,100,150,100,150,1,10,0,0,0,0",
+            "4,0,0,0,0,70,10,0,0,0,0", "5,100,200,100,200,1,10,0,0,0,0", "6,0,0,0,0,70,10,0,0,0,0"))
+        f.背景呼出ToolStripMenuItem.PerformClick()
+        答える(書く("結合D.txt", "0", "1,300,300,300,300,1,10,0,0,0,0", "2,0,0,0,0,70,10,0,0,0,0"))
+        f.結合呼出ToolStripMenuItem.PerformClick()
+        Assert.Equal({1.0F, 1.0F, 70.0F, 1.0F, 70.0F, 1.0F, 70.0F, 0F}, Enumerable.Range(1, 8).Select(Function(i) f.data(5, i)).ToArray())
+        f.Close()
+    End Sub
+
     ' J26: the line 初回呼び出し loads stays whole on screen where its file dialog was (issue 11).
     <Fact>
     Public Sub J26_読んだ線はダイアログの跡にも残る()
