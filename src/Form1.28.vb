@@ -72,6 +72,9 @@ Partial Public Class Form1
                     End If
                 End If
                 If data(5, b) = 0 Then
+                    ' At its end the second stream closes the frame too, so a later frame of the
+                    ' first stream is not cut off by a type-0 record.
+                    data(5, b) = 70
                     If data(5, 30000) <> 0 Then
                         w = 3
                     Else
@@ -454,10 +457,10 @@ Partial Public Class Form1
             d = stReader.ReadLine()
             i = 1
             Do Until IsNothing(d)
-                ' stBuffer is reassigned only inside this If, so on the first data line it still
-                ' holds the header. An empty first header field therefore skips every line. i
-                ' still advances for skipped lines, so record numbers follow file lines.
-                If Val(d) <> 0 AndAlso stBuffer(0) <> "" Then
+                ' The line's own first field is tested, so an empty first header field loads the
+                ' lines too. i still advances for skipped lines, so record numbers follow file
+                ' lines.
+                If Val(d) <> 0 AndAlso d.Split(",")(0) <> "" Then
                     stBuffer = d.Split(",")
                     data(1, i) = Val(stBuffer(1))
                     data(2, i) = Val(stBuffer(2))
@@ -504,8 +507,9 @@ Partial Public Class Form1
             j = i - 1
             ' Repeats the loaded block of i-1 records after itself until past record 59950. For
             ' example, 12 records fill 13–24, then 25–36, and so on. Rows 1–9 are copied but row
-            ' 10 is not. Text is copied for type-50 slots and the font for every other slot.
-            Do While j <= 59950
+            ' 10 is not. Text is copied for type-50 slots and the font for every other slot. A file
+            ' with no lines after the header leaves nothing to repeat.
+            Do While j > 0 And j <= 59950
                 For count = 1 To i - 1
                     For c = 1 To 9
                         data(c, j + count) = data(c, count)
@@ -739,11 +743,11 @@ Partial Public Class Form1
             m = 448    'ＭＩＤＩ用
         End If
         midiOutShortMsg(hMidi, m)
-        If 強弱 = 0 Then
+        If Val("&H" & 強弱) = 0 Then
             m = 6291600         'ＭＩＤＩ用
         Else
             ' 強弱 is a hex velocity placed in bits 16–23, so "7F" gives &H7F0090, a note-on. The
-            ' default 6291600 is &H600090.
+            ' default 6291600 is &H600090, for a 強弱 unset or 0.
             m = "&H" & 強弱 & "0090" 'ＭＩＤＩ用
         End If
         ' The note number goes into bits 8–15, so note 60 with the default gives &H603C90.
@@ -761,7 +765,8 @@ Partial Public Class Form1
         Dim m As UInteger = 0
         Dim i As Integer
         ' All notes start before the single wait and stop after it, so they sound together. Note 0
-        ' takes 楽器コード1, and later notes take 楽器コード2 when it is set.
+        ' takes 楽器コード1, and later notes take 楽器コード2 when it is set, else 楽器コード1. With
+        ' no instrument set, each note takes the default program change 448, as in PlayNote.
         For i = 0 To notes.Length - 1
             If 楽器コード1 <> "" Then
                 If i = 0 Then
@@ -769,12 +774,16 @@ Partial Public Class Form1
                 Else
                     If 楽器コード2 <> "" Then
                         m = 楽器コード2
+                    Else
+                        m = 楽器コード1
                     End If
 
                 End If
+            Else
+                m = 448    'ＭＩＤＩ用
             End If
             midiOutShortMsg(hMidi, m)      'ＭＩＤＩ用
-            If 強弱 = 0 Then
+            If Val("&H" & 強弱) = 0 Then
                 m = 6291600         'ＭＩＤＩ用
             Else
                 m = "&H" & 強弱 & "0090" 'ＭＩＤＩ用

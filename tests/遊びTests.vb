@@ -398,4 +398,80 @@ Public Class 遊びTests
         f.Close()
     End Sub
 
+    ' J40: a format file whose header has an empty rotation field still loads its lines.
+    <Fact>
+    Public Sub J40_回転角の空いたフォーマット()
+        Dim p = IO.Path.Combine(IO.Path.GetTempPath(), "回転角の空いたフォーマット.txt")
+        IO.File.WriteAllText(p, ",0" & vbCrLf & "1,100,100,0,0,50,10,0,0,0,A" & vbCrLf & "2,0,0,0,0,70,10,0,0,0,0" & vbCrLf)
+        Dim f = 起動()
+        答える(p, "Cancel", "OK")
+        f.短歌等ToolStripMenuItem.PerformClick()
+        Assert.Equal({50.0F, 70}, {f.data(5, 1), f.data(5, 2)})
+        Assert.Equal("A", f.文字(1))
+        f.Close()
+    End Sub
+
+    ' J40: a format file with only its header line loads nothing and the program goes on (a watch stops the
+    ' repeat if it would not end).
+    <Fact>
+    Public Sub J40_見出しだけのフォーマット()
+        Dim p = IO.Path.Combine(IO.Path.GetTempPath(), "見出しだけのフォーマット.txt")
+        IO.File.WriteAllText(p, "0" & vbCrLf)
+        Dim f = 起動()
+        Dim 止めた = False
+        答える(p, "Cancel", "OK")
+        Using 見張り As New Threading.Timer(Sub()
+                                               止めた = True
+                                               f.i = 2
+                                           End Sub, Nothing, 10000, Threading.Timeout.Infinite)
+            f.短歌等ToolStripMenuItem.PerformClick()
+        End Using
+        Assert.False(止めた)
+        Assert.Equal(0.0F, f.data(5, 1))
+        f.Close()
+    End Sub
+
+    ' J41: at speed 9 the slideshow's note length goes below 0 after its shift; the note still plays and the
+    ' device closes.
+    <Fact>
+    Public Sub J41_速さ9で鳴らす()
+        Dim f = 起動()
+        f.作業フォルダ = "\スライドショー"
+        f.Label5.Text = " 9"
+        f.suu = 1
+        f.data(1, 1) = 60
+        f.data(6, 1) = 10
+        Dim 音 = 演奏(Sub() 呼ぶ(f, "midi"))
+        Assert.Contains("MIDI 128,60,0", 音)
+        Assert.Contains("MIDI close", 音)
+        f.Close()
+    End Sub
+
+    ' J42: a velocity given in hex with a letter plays at that velocity, single notes and chords.
+    <Fact>
+    Public Sub J42_16進の強弱で弾く()
+        Dim f = 起動()
+        f.強弱 = "7F"
+        Dim 音 = 演奏(Sub()
+                        呼ぶ(f, "PlayNote", 60UI, 0)
+                        呼ぶ(f, "PlayHarmony", New UInteger() {64, 67}, 0)
+                    End Sub)
+        Assert.Contains("MIDI 144,60,127", 音)
+        Assert.Contains("MIDI 144,67,127", 音)
+        f.Close()
+    End Sub
+
+    ' J42: a layout file whose header has an empty rotation field still loads its rows.
+    <Fact>
+    Public Sub J42_回転角の空いた鍵盤()
+        Dim p = IO.Path.Combine(IO.Path.GetTempPath(), "回転角の空いた鍵盤.txt")
+        IO.File.WriteAllText(p, "" & vbCrLf & "1,60,0,0,0,100,24,0,0,0,Z" & vbCrLf)
+        Dim f = 起動()
+        f.MIDI拡張設定 = 4
+        f.ファイル名 = p
+        呼ぶ(f, "鍵盤")
+        Assert.Equal({100.0F, 60}, {f.data(5, 20000), f.data(1, 20000)})
+        f.Close()
+    End Sub
+
 End Class
