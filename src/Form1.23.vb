@@ -449,12 +449,11 @@ Partial Public Class Form1
                 ' the skipped line's slot keeps its earlier contents.
                 If Val(stReadString) <> 0 Then
 
-                    ' If the header's first field is empty, every data line is skipped here,
-                    ' because z is re-split only inside this check. After the first loaded line, z
-                    ' holds that line's fields, and their first field is never empty.
+                    ' The line's own fields are tested, so a header with an empty first field
+                    ' skips no data line.
+                    z = stReadString.Split(","c)
                     If z(0) <> "" Then
 
-                        z = stReadString.Split(","c)
 
                         ' Each data line needs at least 11 comma fields. Field 0 is not stored.
                         data(1, i) = Val(z(1))
@@ -597,9 +596,9 @@ Partial Public Class Form1
 
             If Val(stReadString) <> 0 Then
 
+                z = stReadString.Split(","c)
                 If z(0) <> "" Then
 
-                    z = stReadString.Split(","c)
 
                     ' A zero coordinate is not shifted, so a column the file leaves at 0 stays 0
                     ' rather than becoming the offset.
@@ -708,9 +707,9 @@ Partial Public Class Form1
 
             If Val(stReadString) <> 0 Then
 
+                z = stReadString.Split(","c)
                 If z(0) <> "" Then
 
-                    z = stReadString.Split(","c)
 
                     If Val(z(1)) <> 0 Then
                         data(1, i) = Val(z(1)) + x修正

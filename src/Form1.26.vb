@@ -587,12 +587,11 @@ aaa:
             Else
                 GoTo 分離
             End If
-            ' After the first data line, remote_data1 holds that line's fields, and its first
-            ' field is never empty because Val(x) was non-zero. So only the header's first field
-            ' can stop parsing.
+            ' The line's own fields are tested, so a header with an empty first field stops no
+            ' line.
+            a = x
+            remote_data1 = a.Split(","c)
             If remote_data1(0) <> "" Then
-                a = x
-                remote_data1 = a.Split(","c)
                 ' Each data line needs at least 11 fields (0 to 10), and field 0 is not stored.
                 data(1, i) = CSng(Val(remote_data1(1))) : data(2, i) = CSng(Val(remote_data1(2))) : data(3, i) = CSng(Val(remote_data1(3)))
                 data(4, i) = CSng(Val(remote_data1(4))) : data(5, i) = CSng(Val(remote_data1(5))) : data(6, i) = CSng(Val(remote_data1(6)))
@@ -672,9 +671,9 @@ aaa:
             Else
                 GoTo 分離
             End If
+            a = x
+            remote_data1 = a.Split(","c)
             If remote_data1(0) <> "" Then
-                a = x
-                remote_data1 = a.Split(","c)
                 data(1, i) = CSng(Val(remote_data1(1))) : data(2, i) = CSng(Val(remote_data1(2))) : data(3, i) = CSng(Val(remote_data1(3)))
                 data(4, i) = CSng(Val(remote_data1(4))) : data(5, i) = CSng(Val(remote_data1(5))) : data(6, i) = CSng(Val(remote_data1(6)))
                 data(7, i) = CSng(Val(remote_data1(7))) : data(8, i) = CSng(Val(remote_data1(8))) : data(9, i) = CSng(Val(remote_data1(9)))

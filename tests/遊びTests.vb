@@ -474,4 +474,33 @@ Public Class 遊びTests
         f.Close()
     End Sub
 
+    ' J37, J38: board and target files whose header has an empty rotation field still load.
+    <Fact>
+    Public Sub J37_J38_回転角の空いた盤と的()
+        Dim 元 As New Dictionary(Of String, Byte())
+        For Each n In {"碁盤/碁盤.txt", "碁盤/枠線.txt", "射撃/ピストル.txt", "射撃/P大的.txt", "射撃/P小的.txt"}
+            Dim p = IO.Path.Combine(デスク, n)
+            元(p) = IO.File.ReadAllBytes(p)
+            IO.File.WriteAllBytes(p, 元(p).Skip(Array.IndexOf(元(p), CByte(10))).ToArray())
+        Next
+        Try
+            Dim f = 起動()
+            f.碁盤ToolStripMenuItem.PerformClick()
+            Assert.Equal(21.0F, f.data(5, 10000))
+            f.枠線ToolStripMenuItem.PerformClick()
+            Assert.Equal(3.0F, f.data(1, 10002))
+            答える("OK", IO.Path.Combine(デスク, "ピストル.mem"))
+            f.射撃呼出ToolStripMenuItem.PerformClick()
+            Application.DoEvents()
+            Assert.Equal({11.0F, 11, 70}, {f.data(5, 10000), f.data(5, 10028), f.data(5, 10060)})
+            Assert.NotEqual(0.0F, f.data(5, 1))
+            Cursor.Position = Point.Empty
+            f.Close()
+        Finally
+            For Each p In 元.Keys
+                IO.File.WriteAllBytes(p, 元(p))
+            Next
+        End Try
+    End Sub
+
 End Class
