@@ -724,12 +724,12 @@ Partial Public Class Form1
         End If
     End Sub
     ''' <summary>
-    ''' Rotates a fixed span, records 開始 through 開始 + Val(Label5.Text), without stopping at the
-    ''' terminator; e.g. Label5 "5" with 開始 10 touches records 10 to 15. The angle is always 0.1816
+    ''' Rotates a fixed span, the Val(Label5.Text) records from 開始, without stopping at the
+    ''' terminator; e.g. Label5 "5" with 開始 10 touches records 10 to 14. The angle is always 0.1816
     ''' and センタリング is not called.
     ''' </summary>
     Private Sub グラフィクス回転1_2()
-        終了 = Val(Label5.Text) + 開始
+        終了 = Val(Label5.Text) + 開始 - 1
         Dim 変X As Single = PictureBox1.Width / 2
         Dim x As Single
         Dim 変Y As Single = PictureBox1.Height / 2

@@ -14,7 +14,7 @@ Partial Public Class Form1
         Dim cx, cy, x, y As Single
         cx = PictureBox1.Width / 2
         cy = PictureBox1.Height / 2
-        終了 = Val(Label5.Text) + 開始
+        終了 = Val(Label5.Text) + 開始 - 1
         '角度
         If data(5, 開始) = 60 Then
             kx = data(1, 開始 + 1)

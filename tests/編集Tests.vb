@@ -526,6 +526,9 @@ Public Class 編集Tests
         Dim f = 起動()
         クリック(f, 100, 100)
         クリック(f, 150, 120)
+        For c = 1 To 4
+            f.data(c, 4) = 500
+        Next
         f.data(5, 4) = 1
         f.data(6, 4) = 1
         f.data(7, 4) = 1
@@ -537,7 +540,7 @@ Public Class 編集Tests
         移る(f, 400, 300)
         キー(f, Keys.D1)
         Assert.Equal(1, CInt(f.data(5, 3)))
-        Assert.Equal({1.0F, 2, 3}, {f.data(7, 4), f.data(8, 4), f.data(9, 4)})
+        Assert.Equal({500.0F, 500, 1, 2, 3}, {f.data(1, 4), f.data(4, 4), f.data(7, 4), f.data(8, 4), f.data(9, 4)})
         f.Close()
     End Sub
 
