@@ -425,11 +425,10 @@ Partial Public Class Form1
                                 太さ調整 = -(太1 - 太2) / a
                                 赤調整 = (R1 - R2) / a : 緑調整 = (G1 - G2) / a : 青調整 = (B1 - B2) / a
 
-                                ' Mode 1 sets no step here, so d keeps its previous value, and
-                                ' mode 3 steps by 太さ pixels instead of 1.
+                                ' Mode 3 steps by 太さ pixels instead of 1.
                                 Select Case 描画タイプ
                                     Case 0 : d = f
-                                    Case 1
+                                    Case 1 : d = CInt(Val(Label5.Text) + 10)
 
                                     Case 2 : d = 1
 

@@ -683,12 +683,12 @@ kkk:
                             赤調整 = (R1 - R2) / a
                             緑調整 = (G1 - G2) / a
                             青調整 = (B1 - B2) / a
-                            ' The step differs from Case 2: 描画タイプ 1 keeps c from the last stroke,
-                            ' and 3 steps by 太さ.
+                            ' The step differs from Case 2 only in 描画タイプ 3, which steps by 太さ.
                             Select Case 描画タイプ
                                 Case 0
                                     c = e
                                 Case 1
+                                    c = Val(Label5.Text) + 10
                                 Case 2
                                     c = 1
                                 Case 3

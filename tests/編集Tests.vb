@@ -435,4 +435,47 @@ Public Class 編集Tests
         f.Close()
     End Sub
 
+    ' Runs a replay on this thread and fails it if it has not ended within 20 s.
+    Private Sub 時間内に(再生 As Action)
+        Dim t = Threading.Thread.CurrentThread
+        Using 見張り As New Threading.Timer(Sub() t.Abort(), Nothing, 20000, Threading.Timeout.Infinite)
+            Try
+                再生()
+            Catch ex As Threading.ThreadAbortException
+                Threading.Thread.ResetAbort()
+                Assert.True(False, "the replay does not end")
+            End Try
+        End Using
+    End Sub
+
+    ' A freehand stroke: its dots are type 3, each followed by a type 4.
+    Private Sub 自由曲線を引く(f As zalmerix.Form1)
+        f.自由曲線ToolStripMenuItem.PerformClick()
+        For x = 100 To 200 Step 50
+            呼ぶ(f.PictureBox1, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, x, 100, 0))
+        Next
+    End Sub
+
+    ' J22: 間隔 (描画タイプ 1) replays a freehand stroke, whose type 4 records no type 2 comes before.
+    <Fact>
+    Public Sub J22_間隔で自由曲線()
+        Dim f = 起動()
+        自由曲線を引く(f)
+        f.Refresh()
+        時間内に(Sub() f.間隔ToolStripMenuItem7.PerformClick())
+        Assert.NotEqual(灰, 画素(f, 150, 100))
+        f.Close()
+    End Sub
+
+    ' J14, J43: 一つ戻す in 拡張設定 redraws through Paint with 描画タイプ 1, here a freehand stroke.
+    <Fact>
+    Public Sub J14_拡張設定で自由曲線を一つ戻す()
+        Dim f = 起動()
+        自由曲線を引く(f)
+        f.拡張設定ToolStripMenuItem.PerformClick()
+        時間内に(Sub() f.一つ戻すToolStripMenuItem.PerformClick())
+        Assert.NotEqual(灰, 画素(f, 150, 100))
+        f.Close()
+    End Sub
+
 End Class
