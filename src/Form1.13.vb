@@ -963,10 +963,10 @@ Partial Public Class Form1
                             fillB = CInt(data(9, n))
 
                             i = 1
-                            ' This triggers when there are more than 角max + 1 vertex records. In
+                            ' This triggers when there are more than 角max vertex records. In
                             ' that case only the first 角max vertices are used, after a message box
                             ' shown from inside Paint.
-                            If 角max < Suunn - n Then
+                            If 角max <= Suunn - n Then
                                 MessageBox.Show("最大数を超えましたので一部塗りつぶします。", "ガイド", MessageBoxButtons.OK, MessageBoxIcon.None)
 
                                 For suuu As Integer = n To n + 角max - 1

@@ -926,13 +926,13 @@ saisyo15101:
                             '始の青 
                             tbb = M2青
                             i = 1
-                            ' st − n is one less than the vertex count. When it is larger than
-                            ' 角max, a message is shown and only the records from n to 角max − n are
-                            ' copied. A copy that fails shows an error message, and the loop
+                            ' st − n is one less than the vertex count. When the count is larger
+                            ' than 角max, a message is shown and only the first 角max records from n
+                            ' are copied. A copy that fails shows an error message, and the loop
                             ' carries on.
-                            If 角max < st - n Then
+                            If 角max <= st - n Then
                                 MsgBox("最大数を超えましたので一部塗りつぶします。", MsgBoxStyle.Exclamation, "ガイド")
-                                For i1 = n To 角max - n
+                                For i1 = n To n + 角max - 1
                                     Try
                                         bx(i) = data(3, i1) + ずらしX
                                         by(i) = data(4, i1) + ずらしY

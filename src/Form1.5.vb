@@ -1596,9 +1596,9 @@ kkk:
                     緑3 = data(8, shuu)
                     青3 = data(9, shuu)
                     i = 1
-                    ' With more than 角max + 1 vertices, a notice is shown and only the first 角max
+                    ' With more than 角max vertices, a notice is shown and only the first 角max
                     ' are used.
-                    If 角max < k - shuu Then
+                    If 角max <= k - shuu Then
                         MessageBox.Show("最大数を超えましたので一部塗りつぶします。", "ガイド", MessageBoxButtons.OK, MessageBoxIcon.None)
                         For j2 = shuu To shuu + 角max - 1
                             Try

@@ -478,4 +478,30 @@ Public Class 編集Tests
         f.Close()
     End Sub
 
+    ' J11, J22: a line that ペイント変換 makes a polygon of 角max + 1 points (it adds one after the first) fills
+    ' with its first 角max points, in 描画 and 影描画; with 角max + 2 points 影描画 also takes the first 角max.
+    <Fact>
+    Public Sub J11_角maxを超える多角形()
+        Dim f = 起動()
+        Dim 赤 = Color.Red.ToArgb()
+        For Each 頂点数 In {300, 301}
+            f.描画データ初期化()
+            ' The first 角max points make a triangle; with 角max + 2 its last two corners come after point 297.
+            Dim 角 = If(頂点数 = 300, 1, 296)
+            For k = 1 To 頂点数
+                If k <= 角 Then クリック(f, 100, 100) Else If k = 角 + 1 Then クリック(f, 300, 100) Else クリック(f, 200, 300)
+            Next
+            答える("OK")
+            f.ペイント変換ToolStripMenuItem.PerformClick()
+            Assert.Equal(白, 画素(f, 200, 150))
+            f.M2赤 = 255 : f.M2緑 = 0 : f.M2青 = 0
+            答える("OK", "OK")
+            f.影付き描画ToolStripMenuItem2.PerformClick()
+            Assert.Equal(赤, 画素(f, 200, 150))
+            f.M2赤 = 255 : f.M2緑 = 255 : f.M2青 = 255
+        Next
+        Assert.Equal(0, 残りの答え)
+        f.Close()
+    End Sub
+
 End Class
