@@ -82,7 +82,8 @@ Partial Public Class Form1
                 Select Case data(5, suu)  '描画モード 
                     ' Mode 80 uses up every remaining record, up to the terminating 0, in its own
                     ' loop. Each record is drawn as a circle of diameter row 6 at rows 3 and 4,
-                    ' and these circles ignore the pass shift.
+                    ' and these circles ignore the pass shift. suu then steps back, so the step
+                    ' after the Select lands on the 0.
                     Case 80.0F  '-影描 
                         While data(5, suu) <> 0 'インデックス 
                             ' i4 pulls the top-left corner back by half the width plus 影, which
@@ -100,6 +101,7 @@ Partial Public Class Form1
                             g.DrawArc(myPen, data(3, suu) - i4, data(4, suu) - i4, data(6, suu), data(6, suu), CSng(0), CSng(360))
                             suu = suu + 1
                         End While
+                        suu = suu - 1
                     ' A circle (mode 1) and a dot (mode 3) are both filled at rows 1 and 2, with
                     ' diameter row 6, centred on the point. Setting i0 = 1 makes the mode 2
                     ' records that follow draw as a tapered stroke, starting from rows 3 and 4 of

@@ -293,7 +293,9 @@ p1:
                     ' Record 80 consumes every following record, whatever its type, as a circle
                     ' centred on data(3), data(4) with diameter data(6), until the 0 terminator.
                     ' Each circle is filled in its record's colour and outlined in M2赤, M2緑, M2青.
+                    ' At the terminator suu steps back, so the step after the Select lands on it.
                     If data(5, suu) = 0 Then
+                        suu = suu - 1
                         Exit Select
                     End If
                     Dim r2 As Integer

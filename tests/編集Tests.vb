@@ -504,4 +504,19 @@ Public Class 編集Tests
         f.Close()
     End Sub
 
+    ' J22: 円 makes every record a circle (type 80); the replay leaves suu on the last one, so the next click
+    ' goes right after it.
+    <Fact>
+    Public Sub J22_円のあとのクリック()
+        Dim f = 起動()
+        クリック(f, 100, 100)
+        クリック(f, 200, 100)
+        答える("OK")
+        f.円ToolStripMenuItem.PerformClick()
+        Assert.Equal(2, f.suu)
+        クリック(f, 300, 100)
+        Assert.Equal(New PointF(300, 100), 点(f, 3))
+        f.Close()
+    End Sub
+
 End Class
