@@ -31,8 +31,7 @@ Partial Public Class Form1
         For imax = 1 To 回転max
             ' Each pass after the first adds another 回転角 on top of the current transform, so the
             ' rotations add up: with 回転角 = 5, pass 8 draws at 40 degrees. A text record calls
-            ' ResetTransform, which also drops this rotation for the remaining records of that
-            ' pass.
+            ' ResetTransform and then sets this pass's rotation again.
             If 回転max = 8 And imax <> 1 Then
                 g.RotateTransform(回転角)
             End If
@@ -900,10 +899,10 @@ saisyo15101:
                                     Dim フォント務 As New Font(フォント(suu + 1), data(6, suu + 1), FontStyle.Bold)
                                     g.DrawString(文字(suu), フォント務, myBrush, 0, 0, sf)
                             End Select
-                            ' This clears every transform on g, including 回転角. Records after a
-                            ' text record draw unrotated for the rest of the pass, and with eight
-                            ' passes the next pass starts again from a single 回転角.
+                            ' This clears every transform on g, including 回転角, so the pass's
+                            ' rotation, 回転角 once for each pass so far, is set again.
                             g.ResetTransform() '回転を戻す 
+                            g.RotateTransform(回転角 * imax)
                         End If
                     ' Mode 60 opens a polygon. Its vertices are the records after it, read at rows
                     ' 3 and 4, up to the record just before the mode 61 record.

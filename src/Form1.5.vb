@@ -82,9 +82,8 @@ Partial Public Class Form1
         x98 = 緑
         x99 = 青
         suu = 開始 '書き始めの値
-        ' This rotation applies to everything drawn through Graphics1 until a ResetTransform.
-        ' Records 13 and 50 call ResetTransform after their own transform, and that also drops 回転角
-        ' for every record drawn after them in the same run.
+        ' This rotation applies to everything drawn through Graphics1. Records 13 and 50 call
+        ' ResetTransform after their own transform and then set 回転角 again.
         Graphics1.RotateTransform(回転角)
 
         ' The data must end with a record of type 0; each pass reads data(5, suu) before anything
@@ -966,8 +965,9 @@ kkk:
                         Dim pen1 As Pen
                         pen1 = New Pen(LGB, data(6, suu))
                         Graphics1.DrawArc(pen1, x1, y1, Math.Abs(x1 - x2), Math.Abs(y1 - y2), 開始角度, 描画角度)
-                        ' Also clears the 回転角 rotation set before the loop.
+                        ' This also clears 回転角, which is set again for the records that follow.
                         Graphics1.ResetTransform()
+                        Graphics1.RotateTransform(回転角)
                         cha = 13
                     End If
                 Case 14
@@ -1574,8 +1574,9 @@ kkk:
                                 Graphics1.DrawString(文字(suu), 文字フォント1, myBrush, 0, 0, qqq)
                         End Select
 
-                        ' Also clears the 回転角 rotation set before the loop.
+                        ' This also clears 回転角, which is set again for the records that follow.
                         Graphics1.ResetTransform()
+                        Graphics1.RotateTransform(回転角)
                     End If
                 Case 60
                     ' Record 60 marks the first vertex of a polygon, and a later record 61 fills

@@ -519,4 +519,23 @@ Public Class 編集Tests
         f.Close()
     End Sub
 
+    ' J19, J12, J22: 回転 1° turns the whole drawing, the dot after a text record too: (600, 300) goes to (595, 310);
+    ' 影付き描画 turns its shadow, 3 px down and right, with it.
+    <Fact>
+    Public Sub J19_文字のあとも回転()
+        Dim f = 起動()
+        クリック(f, 100, 100)
+        クリック(f, 300, 100)
+        f.TextBox1.Text = "山"
+        答える("OK")
+        f.文字列ToolStripMenuItem.PerformClick()
+        クリック(f, 600, 300)
+        f.回転ToolStripMenuItem1.PerformClick()
+        Assert.Equal(黒, 画素(f, 595, 310))
+        f.M2赤 = 255 : f.M2緑 = 0 : f.M2青 = 0
+        f.影付き描画ToolStripMenuItem2.PerformClick()
+        Assert.Equal(Color.Red.ToArgb(), 画素(f, 600, 316))
+        f.Close()
+    End Sub
+
 End Class
