@@ -1322,6 +1322,7 @@ Partial Public Class Form1
                             ' With Alternate filling, wherever the outline crosses itself, the
                             ' regions enclosed an even number of times stay unfilled.
                             e.Graphics.FillPolygon(myBrush, pa, FillMode.Alternate)
+                            bm.Dispose()
                         End If
                 End Select
 

@@ -1271,6 +1271,7 @@ saisyo15101:
                             ' Alternate is the even-odd rule: where the outline crosses itself,
                             ' the overlapping areas alternate between filled and empty.
                             g.FillPolygon(myBrush, pt, Drawing2D.FillMode.Alternate)
+                            tempBitmap.Dispose()
                         End If
                         '------------------------------------------------------------------------------------------------------
                 End Select

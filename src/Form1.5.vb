@@ -1940,6 +1940,7 @@ kkk:
                     ' Alternate fill leaves regions where a self-crossing outline overlaps itself
                     ' unfilled in alternation.
                     Graphics1.FillPolygon(myBrush, pts, FillMode.Alternate)
+                    bt.Dispose()
             End Select
 ' ペイント描画 = 1 jumps here, skipping the fill but still advancing to the next record.
 tuginohakaki:
