@@ -425,11 +425,10 @@ Partial Public Class Form1
                                 太さ調整 = -(太1 - 太2) / a
                                 赤調整 = (R1 - R2) / a : 緑調整 = (G1 - G2) / a : 青調整 = (B1 - B2) / a
 
-                                ' Mode 1 sets no step here, so d keeps its previous value, and
-                                ' mode 3 steps by 太さ pixels instead of 1.
+                                ' Mode 3 steps by 太さ pixels instead of 1.
                                 Select Case 描画タイプ
                                     Case 0 : d = f
-                                    Case 1
+                                    Case 1 : d = CInt(Val(Label5.Text) + 10)
 
                                     Case 2 : d = 1
 
@@ -964,10 +963,10 @@ Partial Public Class Form1
                             fillB = CInt(data(9, n))
 
                             i = 1
-                            ' This triggers when there are more than 角max + 1 vertex records. In
+                            ' This triggers when there are more than 角max vertex records. In
                             ' that case only the first 角max vertices are used, after a message box
                             ' shown from inside Paint.
-                            If 角max < Suunn - n Then
+                            If 角max <= Suunn - n Then
                                 MessageBox.Show("最大数を超えましたので一部塗りつぶします。", "ガイド", MessageBoxButtons.OK, MessageBoxIcon.None)
 
                                 For suuu As Integer = n To n + 角max - 1
@@ -1323,6 +1322,7 @@ Partial Public Class Form1
                             ' With Alternate filling, wherever the outline crosses itself, the
                             ' regions enclosed an even number of times stay unfilled.
                             e.Graphics.FillPolygon(myBrush, pa, FillMode.Alternate)
+                            bm.Dispose()
                         End If
                 End Select
 

@@ -31,8 +31,7 @@ Partial Public Class Form1
         For imax = 1 To 回転max
             ' Each pass after the first adds another 回転角 on top of the current transform, so the
             ' rotations add up: with 回転角 = 5, pass 8 draws at 40 degrees. A text record calls
-            ' ResetTransform, which also drops this rotation for the remaining records of that
-            ' pass.
+            ' ResetTransform and then sets this pass's rotation again.
             If 回転max = 8 And imax <> 1 Then
                 g.RotateTransform(回転角)
             End If
@@ -82,7 +81,8 @@ Partial Public Class Form1
                 Select Case data(5, suu)  '描画モード 
                     ' Mode 80 uses up every remaining record, up to the terminating 0, in its own
                     ' loop. Each record is drawn as a circle of diameter row 6 at rows 3 and 4,
-                    ' and these circles ignore the pass shift.
+                    ' and these circles ignore the pass shift. suu then steps back, so the step
+                    ' after the Select lands on the 0.
                     Case 80.0F  '-影描 
                         While data(5, suu) <> 0 'インデックス 
                             ' i4 pulls the top-left corner back by half the width plus 影, which
@@ -100,6 +100,7 @@ Partial Public Class Form1
                             g.DrawArc(myPen, data(3, suu) - i4, data(4, suu) - i4, data(6, suu), data(6, suu), CSng(0), CSng(360))
                             suu = suu + 1
                         End While
+                        suu = suu - 1
                     ' A circle (mode 1) and a dot (mode 3) are both filled at rows 1 and 2, with
                     ' diameter row 6, centred on the point. Setting i0 = 1 makes the mode 2
                     ' records that follow draw as a tapered stroke, starting from rows 3 and 4 of
@@ -898,10 +899,10 @@ saisyo15101:
                                     Dim フォント務 As New Font(フォント(suu + 1), data(6, suu + 1), FontStyle.Bold)
                                     g.DrawString(文字(suu), フォント務, myBrush, 0, 0, sf)
                             End Select
-                            ' This clears every transform on g, including 回転角. Records after a
-                            ' text record draw unrotated for the rest of the pass, and with eight
-                            ' passes the next pass starts again from a single 回転角.
+                            ' This clears every transform on g, including 回転角, so the pass's
+                            ' rotation, 回転角 once for each pass so far, is set again.
                             g.ResetTransform() '回転を戻す 
+                            g.RotateTransform(回転角 * imax)
                         End If
                     ' Mode 60 opens a polygon. Its vertices are the records after it, read at rows
                     ' 3 and 4, up to the record just before the mode 61 record.
@@ -926,13 +927,13 @@ saisyo15101:
                             '始の青 
                             tbb = M2青
                             i = 1
-                            ' st − n is one less than the vertex count. When it is larger than
-                            ' 角max, a message is shown and only the records from n to 角max − n are
-                            ' copied. A copy that fails shows an error message, and the loop
+                            ' st − n is one less than the vertex count. When the count is larger
+                            ' than 角max, a message is shown and only the first 角max records from n
+                            ' are copied. A copy that fails shows an error message, and the loop
                             ' carries on.
-                            If 角max < st - n Then
+                            If 角max <= st - n Then
                                 MsgBox("最大数を超えましたので一部塗りつぶします。", MsgBoxStyle.Exclamation, "ガイド")
-                                For i1 = n To 角max - n
+                                For i1 = n To n + 角max - 1
                                     Try
                                         bx(i) = data(3, i1) + ずらしX
                                         by(i) = data(4, i1) + ずらしY
@@ -1270,6 +1271,7 @@ saisyo15101:
                             ' Alternate is the even-odd rule: where the outline crosses itself,
                             ' the overlapping areas alternate between filled and empty.
                             g.FillPolygon(myBrush, pt, Drawing2D.FillMode.Alternate)
+                            tempBitmap.Dispose()
                         End If
                         '------------------------------------------------------------------------------------------------------
                 End Select

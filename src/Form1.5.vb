@@ -82,9 +82,8 @@ Partial Public Class Form1
         x98 = 緑
         x99 = 青
         suu = 開始 '書き始めの値
-        ' This rotation applies to everything drawn through Graphics1 until a ResetTransform.
-        ' Records 13 and 50 call ResetTransform after their own transform, and that also drops 回転角
-        ' for every record drawn after them in the same run.
+        ' This rotation applies to everything drawn through Graphics1. Records 13 and 50 call
+        ' ResetTransform after their own transform and then set 回転角 again.
         Graphics1.RotateTransform(回転角)
 
         ' The data must end with a record of type 0; each pass reads data(5, suu) before anything
@@ -293,7 +292,9 @@ p1:
                     ' Record 80 consumes every following record, whatever its type, as a circle
                     ' centred on data(3), data(4) with diameter data(6), until the 0 terminator.
                     ' Each circle is filled in its record's colour and outlined in M2赤, M2緑, M2青.
+                    ' At the terminator suu steps back, so the step after the Select lands on it.
                     If data(5, suu) = 0 Then
+                        suu = suu - 1
                         Exit Select
                     End If
                     Dim r2 As Integer
@@ -683,12 +684,12 @@ kkk:
                             赤調整 = (R1 - R2) / a
                             緑調整 = (G1 - G2) / a
                             青調整 = (B1 - B2) / a
-                            ' The step differs from Case 2: 描画タイプ 1 keeps c from the last stroke,
-                            ' and 3 steps by 太さ.
+                            ' The step differs from Case 2 only in 描画タイプ 3, which steps by 太さ.
                             Select Case 描画タイプ
                                 Case 0
                                     c = e
                                 Case 1
+                                    c = Val(Label5.Text) + 10
                                 Case 2
                                     c = 1
                                 Case 3
@@ -964,8 +965,9 @@ kkk:
                         Dim pen1 As Pen
                         pen1 = New Pen(LGB, data(6, suu))
                         Graphics1.DrawArc(pen1, x1, y1, Math.Abs(x1 - x2), Math.Abs(y1 - y2), 開始角度, 描画角度)
-                        ' Also clears the 回転角 rotation set before the loop.
+                        ' This also clears 回転角, which is set again for the records that follow.
                         Graphics1.ResetTransform()
+                        Graphics1.RotateTransform(回転角)
                         cha = 13
                     End If
                 Case 14
@@ -1572,8 +1574,9 @@ kkk:
                                 Graphics1.DrawString(文字(suu), 文字フォント1, myBrush, 0, 0, qqq)
                         End Select
 
-                        ' Also clears the 回転角 rotation set before the loop.
+                        ' This also clears 回転角, which is set again for the records that follow.
                         Graphics1.ResetTransform()
+                        Graphics1.RotateTransform(回転角)
                     End If
                 Case 60
                     ' Record 60 marks the first vertex of a polygon, and a later record 61 fills
@@ -1596,9 +1599,9 @@ kkk:
                     緑3 = data(8, shuu)
                     青3 = data(9, shuu)
                     i = 1
-                    ' With more than 角max + 1 vertices, a notice is shown and only the first 角max
+                    ' With more than 角max vertices, a notice is shown and only the first 角max
                     ' are used.
-                    If 角max < k - shuu Then
+                    If 角max <= k - shuu Then
                         MessageBox.Show("最大数を超えましたので一部塗りつぶします。", "ガイド", MessageBoxButtons.OK, MessageBoxIcon.None)
                         For j2 = shuu To shuu + 角max - 1
                             Try
@@ -1937,6 +1940,7 @@ kkk:
                     ' Alternate fill leaves regions where a self-crossing outline overlaps itself
                     ' unfilled in alternation.
                     Graphics1.FillPolygon(myBrush, pts, FillMode.Alternate)
+                    bt.Dispose()
             End Select
 ' ペイント描画 = 1 jumps here, skipping the fill but still advancing to the next record.
 tuginohakaki:

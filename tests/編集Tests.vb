@@ -578,4 +578,107 @@ Public Class 編集Tests
         f.Close()
     End Sub
 
+    ' Runs a replay on this thread and fails it if it has not ended within 20 s.
+    Private Sub 時間内に(再生 As Action)
+        Dim t = Threading.Thread.CurrentThread
+        Using 見張り As New Threading.Timer(Sub() t.Abort(), Nothing, 20000, Threading.Timeout.Infinite)
+            Try
+                再生()
+            Catch ex As Threading.ThreadAbortException
+                Threading.Thread.ResetAbort()
+                Assert.True(False, "the replay does not end")
+            End Try
+        End Using
+    End Sub
+
+    ' A freehand stroke: its dots are type 3, each followed by a type 4.
+    Private Sub 自由曲線を引く(f As zalmerix.Form1)
+        f.自由曲線ToolStripMenuItem.PerformClick()
+        For x = 100 To 200 Step 50
+            呼ぶ(f.PictureBox1, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, x, 100, 0))
+        Next
+    End Sub
+
+    ' J22: 間隔 (描画タイプ 1) replays a freehand stroke, whose type 4 records no type 2 comes before.
+    <Fact>
+    Public Sub J22_間隔で自由曲線()
+        Dim f = 起動()
+        自由曲線を引く(f)
+        f.Refresh()
+        時間内に(Sub() f.間隔ToolStripMenuItem7.PerformClick())
+        Assert.NotEqual(灰, 画素(f, 150, 100))
+        f.Close()
+    End Sub
+
+    ' J14, J43: 一つ戻す in 拡張設定 redraws through Paint with 描画タイプ 1, here a freehand stroke.
+    <Fact>
+    Public Sub J14_拡張設定で自由曲線を一つ戻す()
+        Dim f = 起動()
+        自由曲線を引く(f)
+        f.拡張設定ToolStripMenuItem.PerformClick()
+        時間内に(Sub() f.一つ戻すToolStripMenuItem.PerformClick())
+        Assert.NotEqual(灰, 画素(f, 150, 100))
+        f.Close()
+    End Sub
+
+    ' J11, J22: a line that ペイント変換 makes a polygon of 角max + 1 points (it adds one after the first) fills
+    ' with its first 角max points, in 描画 and 影描画; with 角max + 2 points 影描画 also takes the first 角max.
+    <Fact>
+    Public Sub J11_角maxを超える多角形()
+        Dim f = 起動()
+        Dim 赤 = Color.Red.ToArgb()
+        For Each 頂点数 In {300, 301}
+            f.描画データ初期化()
+            ' The first 角max points make a triangle; with 角max + 2 its last two corners come after point 297.
+            Dim 角 = If(頂点数 = 300, 1, 296)
+            For k = 1 To 頂点数
+                If k <= 角 Then クリック(f, 100, 100) Else If k = 角 + 1 Then クリック(f, 300, 100) Else クリック(f, 200, 300)
+            Next
+            答える("OK")
+            f.ペイント変換ToolStripMenuItem.PerformClick()
+            Assert.Equal(白, 画素(f, 200, 150))
+            f.M2赤 = 255 : f.M2緑 = 0 : f.M2青 = 0
+            答える("OK", "OK")
+            f.影付き描画ToolStripMenuItem2.PerformClick()
+            Assert.Equal(赤, 画素(f, 200, 150))
+            f.M2赤 = 255 : f.M2緑 = 255 : f.M2青 = 255
+        Next
+        Assert.Equal(0, 残りの答え)
+        f.Close()
+    End Sub
+
+    ' J22: 円 makes every record a circle (type 80); the replay leaves suu on the last one, so the next click
+    ' goes right after it.
+    <Fact>
+    Public Sub J22_円のあとのクリック()
+        Dim f = 起動()
+        クリック(f, 100, 100)
+        クリック(f, 200, 100)
+        答える("OK")
+        f.円ToolStripMenuItem.PerformClick()
+        Assert.Equal(2, f.suu)
+        クリック(f, 300, 100)
+        Assert.Equal(New PointF(300, 100), 点(f, 3))
+        f.Close()
+    End Sub
+
+    ' J19, J12, J22: 回転 1° turns the whole drawing, the dot after a text record too: (600, 300) goes to (595, 310);
+    ' 影付き描画 turns its shadow, 3 px down and right, with it.
+    <Fact>
+    Public Sub J19_文字のあとも回転()
+        Dim f = 起動()
+        クリック(f, 100, 100)
+        クリック(f, 300, 100)
+        f.TextBox1.Text = "山"
+        答える("OK")
+        f.文字列ToolStripMenuItem.PerformClick()
+        クリック(f, 600, 300)
+        f.回転ToolStripMenuItem1.PerformClick()
+        Assert.Equal(黒, 画素(f, 595, 310))
+        f.M2赤 = 255 : f.M2緑 = 0 : f.M2青 = 0
+        f.影付き描画ToolStripMenuItem2.PerformClick()
+        Assert.Equal(Color.Red.ToArgb(), 画素(f, 600, 316))
+        f.Close()
+    End Sub
+
 End Class
