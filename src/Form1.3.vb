@@ -541,6 +541,7 @@ Partial Public Class Form1
                             Case 0
                                 刻み = j
                             Case 1
+                                刻み = Val(Label5.Text) + 10
                             Case 2
                                 刻み = 1
                             Case 3

@@ -191,6 +191,7 @@ Partial Public Class Form1
                             Case 0
                                 b = d
                             Case 1
+                                b = Val(Label5.Text) + 10
                             Case 2
                                 b = 1
                             Case 3

@@ -435,4 +435,40 @@ Public Class 編集Tests
         f.Close()
     End Sub
 
+    ' J14, J22: with 拡張設定1, an undo whose replay stops at a 描画後クリア mark leaves 描画タイプ 1, as 間隔 sets
+    ' it. The next click and the next width preset (which adds a point in that mode) still end, and draw their
+    ' segment in dots 10 px apart, as 間隔 does.
+    <Fact>
+    Public Sub 間隔の描画タイプでもクリックと太さの点が終わる()
+        Dim f = 起動()
+        クリック(f, 100, 100)
+        クリック(f, 200, 100)
+        答える("OK")
+        f.最終行のみ変換ToolStripMenuItem.PerformClick()
+        Assert.Equal(0, 残りの答え)
+        クリック(f, 5, 5, MouseButtons.Right)
+        クリック(f, 300, 200)
+        クリック(f, 400, 200)
+        f.拡張設定ToolStripMenuItem.PerformClick()
+        f.一つ戻すToolStripMenuItem.PerformClick()
+        Assert.Equal(1, f.描画タイプ)
+        ' A hang is cut off after 30 s and fails the test instead of stopping the run.
+        Dim 本体 = Threading.Thread.CurrentThread, 止めた = False
+        Using 見張り As New Threading.Timer(Sub() 本体.Abort(), Nothing, 30000, Threading.Timeout.Infinite)
+            Try
+                クリック(f, 500, 200)
+                移る(f, 500, 300)
+                f.ToolStripMenuItem4.PerformClick()
+                見張り.Change(Threading.Timeout.Infinite, Threading.Timeout.Infinite)
+            Catch e As Threading.ThreadAbortException
+                Threading.Thread.ResetAbort()
+                止めた = True
+            End Try
+        End Using
+        Assert.False(止めた)
+        Assert.Equal({New PointF(500, 200), New PointF(500, 300)}, {点(f, f.suu - 1), 点(f, f.suu)})
+        Assert.Equal(黒, 画素(f, 500, 251))
+        f.Close()
+    End Sub
+
 End Class
