@@ -255,6 +255,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub 度ToolStripMenuItem8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 度ToolStripMenuItem8.Click
+        If PictureBox1.Image Is Nothing Then Exit Sub
         With PictureBox1
             ' libgdiplus aborts turning a loaded picture in place, so a clone is turned.
             .Image = CType(.Image.Clone(), Image)
@@ -270,6 +271,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub 度ToolStripMenuItem9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 度ToolStripMenuItem9.Click
+        If PictureBox1.Image Is Nothing Then Exit Sub
         Dim g As Graphics = PictureBox1.CreateGraphics()
         Dim img As Image = PictureBox1.Image
         '回転
@@ -278,7 +280,7 @@ Partial Public Class Form1
         rx = CInt(Val(Label5.Text))
         If rx = 0 Then rx = 1
         ' The angle is in degrees from Label5, with 0 becoming 1. The pivot is the bottom centre
-        ' of the image, and an image must be present.
+        ' of the image.
         mtx.RotateAt(rx, New Point(CInt(img.Width / 2), img.Height))
         g.Transform = mtx
         ' This draws on the control surface only. PictureBox1.Image is unchanged, and the next
@@ -287,6 +289,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub 左右反転ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 左右反転ToolStripMenuItem.Click
+        If PictureBox1.Image Is Nothing Then Exit Sub
         With PictureBox1
             .Image.RotateFlip(RotateFlipType.RotateNoneFlipX)
             .Image = .Image
@@ -294,6 +297,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub 上下反転ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 上下反転ToolStripMenuItem.Click
+        If PictureBox1.Image Is Nothing Then Exit Sub
         With PictureBox1
             ' Rotating 180° and then flipping horizontally equals a vertical flip.
             .Image.RotateFlip(RotateFlipType.Rotate180FlipX)
@@ -302,6 +306,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub 上下左右反転ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 上下左右反転ToolStripMenuItem.Click
+        If PictureBox1.Image Is Nothing Then Exit Sub
         With PictureBox1
             ' A 180° rotation mirrors both axes at once, on a clone as for 90°.
             .Image = CType(.Image.Clone(), Image)
