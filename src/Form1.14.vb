@@ -286,6 +286,8 @@ Partial Public Class Form1
         ' This draws on the control surface only. PictureBox1.Image is unchanged, and the next
         ' repaint of the box erases the result.
         g.DrawImage(img, New Point(0, 0))
+        g.Dispose()
+        mtx.Dispose()
     End Sub
 
     Private Sub 左右反転ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 左右反転ToolStripMenuItem.Click
