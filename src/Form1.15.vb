@@ -60,6 +60,7 @@ Partial Public Class Form1
 
             ' Image.FromFile keeps the file open for as long as the Image is in use.
             Dim img As Image = Image.FromFile(OpenFileDialog1.FileName)
+            If PictureBox2.Image IsNot Nothing Then PictureBox2.Image.Dispose()
             PictureBox2.Image = img
         End If
 
@@ -164,6 +165,7 @@ Partial Public Class Form1
             '選択された画像のファイル名を取得する
             画像ファイル名 = OpenFileDialog1.FileName
             Dim img As Image = Image.FromFile(OpenFileDialog1.FileName)
+            If PictureBox2.Image IsNot Nothing Then PictureBox2.Image.Dispose()
             PictureBox2.Image = img
 
         End If
