@@ -242,6 +242,7 @@ Partial Public Class Form1
         End If
         線情報()
 ひとつ前に戻る:
+        myGraph.Dispose()
     End Sub
     Public Sub マウスクリック2()
         suu = 1
@@ -348,6 +349,9 @@ Partial Public Class Form1
         If 太さ < 1 Then 太さ = 1
         Dim t As Integer = 太さ / 2
         myGraph.FillPie(myBrush, x - t, y - t, 太さ, 太さ, 0, 360)
+        myGraph.Dispose()
+        myPen.Dispose()
+        myBrush.Dispose()
     End Sub
 
     Private Sub PictureBox7_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBox7.Click
