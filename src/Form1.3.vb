@@ -9,6 +9,7 @@ Partial Public Class Form1
         ' data rows are what is kept.
         Dim i, j As Integer, g As Graphics = PictureBox1.CreateGraphics
         Dim jj, kk, 刻み, miycolor As Integer
+        Try
 
         ' Any click while 連続線入力 is set only ends that mode and makes the next click start a new
         ' line.
@@ -1036,6 +1037,9 @@ Partial Public Class Form1
 
         End If
 
+        Finally
+            g.Dispose()
+        End Try
 
     End Sub
 
