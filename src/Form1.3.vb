@@ -735,7 +735,7 @@ Partial Public Class Form1
 
                         Dim pp As Point = New Point(e.X + 50, e.Y - 50)
 
-                        Cursor.Position = pp
+                        Cursor.Position = PictureBox1.PointToScreen(pp)
 
                         Dim [myclass] As Class1 = New Class1
                         [myclass].発射音(stCurrentDir)
