@@ -250,6 +250,7 @@ Partial Public Class Form1
     End Function
 
     Private Sub ネガティブイメージToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles ネガティブイメージToolStripMenuItem.Click
+        If PictureBox1.Image Is Nothing Then Exit Sub
         ' ターゲット変換画像：PictureBox1　反映画像：PictureBox2
         Dim imgTemp As Image
         Dim imgNega As Image
@@ -267,6 +268,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub セピアイメージToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles セピアイメージToolStripMenuItem.Click
+        If PictureBox1.Image Is Nothing Then Exit Sub
         Dim grHighQ As Graphics = PictureBox1.CreateGraphics
 
         '色変換を行うカラーマトリクス変数
@@ -388,6 +390,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub モノイメージToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles モノイメージToolStripMenuItem.Click
+        If PictureBox1.Image Is Nothing Then Exit Sub
 
         Dim pic As Bitmap
         Dim x, y, 高さ, 幅 As Integer

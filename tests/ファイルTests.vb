@@ -421,12 +421,12 @@ Public Class ファイルTests
         f.Close()
     End Sub
 
-    ' J33: after スクリーン初期化 there is no picture; the turn and flip items leave it so and the program goes on.
+    ' J33: after スクリーン初期化 there is no picture; the turn, flip and colour items leave it so and the program goes on.
     <Fact>
     Public Sub J33_画像がない時の回転と反転()
         Dim f = 起動()
         f.スクリーン初期化ToolStripMenuItem.PerformClick()
-        For Each m In {f.度ToolStripMenuItem8, f.度ToolStripMenuItem9, f.左右反転ToolStripMenuItem, f.上下反転ToolStripMenuItem, f.上下左右反転ToolStripMenuItem}
+        For Each m In {f.度ToolStripMenuItem8, f.度ToolStripMenuItem9, f.左右反転ToolStripMenuItem, f.上下反転ToolStripMenuItem, f.上下左右反転ToolStripMenuItem, f.ネガティブイメージToolStripMenuItem, f.セピアイメージToolStripMenuItem, f.モノイメージToolStripMenuItem}
             m.PerformClick()
         Next
         Assert.Null(f.PictureBox1.Image)
