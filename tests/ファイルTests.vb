@@ -272,6 +272,13 @@ Public Class ファイルTests
         Assert.Equal(Color.FromArgb(225, 225, 225).ToArgb(), b.GetPixel(49, 39).ToArgb())
         Assert.Equal(0, b.GetPixel(50, 10).A)
         Assert.Equal(0F, f.data(5, 1))
+        ' The same rectangle when the second corner is above and left of the first.
+        b.SetPixel(110, 60, Color.Red)
+        クリック(f, 150, 90)
+        クリック(f, 100, 50)
+        答える("OK")
+        f.画像切取ToolStripMenuItem.PerformClick()
+        Assert.Equal(Color.Red.ToArgb(), CType(f.PictureBox1.Image, Bitmap).GetPixel(10, 10).ToArgb())
         f.Close()
     End Sub
 
@@ -354,19 +361,6 @@ Public Class ファイルTests
         Dim f = 起動()
         呼び出す(f, 書く("長い線.txt", "0", "1,50,300,50,300,1,10,255,0,0,0", "2,0,0,1100,300,2,10,255,0,0,0"))
         Assert.Equal({Color.Red.ToArgb(), Color.Red.ToArgb()}, {画素(f, 100, 300), 画素(f, 600, 300)})
-        f.Close()
-    End Sub
-
-    ' J33: 画像切取 takes the same rectangle when the second corner is above and left of the first.
-    <Fact>
-    Public Sub J33_画像切取は逆の角からでも()
-        Dim f = 起動()
-        CType(f.PictureBox1.Image, Bitmap).SetPixel(110, 60, Color.Red)
-        クリック(f, 150, 90)
-        クリック(f, 100, 50)
-        答える("OK")
-        f.画像切取ToolStripMenuItem.PerformClick()
-        Assert.Equal(Color.Red.ToArgb(), CType(f.PictureBox1.Image, Bitmap).GetPixel(10, 10).ToArgb())
         f.Close()
     End Sub
 
