@@ -412,9 +412,9 @@ Partial Public Class Form1
                     data(2, i) = 0
                 End If
 
-                ' Only types 1, 2 and 10 are kept. Any other row is stepped back so the next line
-                ' overwrites it, and the checks below then act on the earlier row.
-                If data(5, i) <> 1 And data(5, i) <> 2 And data(5, i) <> 10 Then i = i - 1
+                ' Only types 1, 2 and 10 are kept. Any other row stays where it is, so the next line
+                ' overwrites it.
+                If data(5, i) <> 1 And data(5, i) <> 2 And data(5, i) <> 10 Then Continue Do
                 ' Two consecutive start points are both drawn with thickness 1.
                 If data(5, i) = 1 And data(5, i - 1) = 1 Then
                     data(6, i - 1) = 1

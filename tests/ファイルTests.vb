@@ -344,4 +344,14 @@ Public Class ファイルTests
         f.Close()
     End Sub
 
+    ' J34: 旧呼出 reads an old stick picture whose first data line is blank.
+    <Fact>
+    Public Sub J34_旧呼出は空の行を飛ばす()
+        Dim f = 起動()
+        答える("OK", 書く("旧.mem", "0", "", "1,1400,1400,1400,1400,1,140,0,0,0", "2,0,0,2800,1400,2,140,0,0,0"))
+        f.旧呼出ToolStripMenuItem.PerformClick()
+        Assert.Equal({1.0F, 2.0F, 0F}, {f.data(5, 1), f.data(5, 2), f.data(5, 3)})
+        f.Close()
+    End Sub
+
 End Class
