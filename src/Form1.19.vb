@@ -339,7 +339,7 @@ Partial Public Class Form1
             ' least this header line.
             Line = myStream.ReadLine
 
-            Lin = Line.Split(",")
+            Lin = Split(Line, ",")
             If Lin(0) <> "" Then
                 回転角 = Lin(0)
             Else
@@ -480,7 +480,7 @@ Partial Public Class Form1
                 Line = myStream.ReadLine
             Next
             Line = myStream.ReadLine
-            Lin = Line.Split(",")
+            Lin = Split(Line, ",")
             If Lin(0) <> "" Then
                 サイクル = Lin(0)
             Else

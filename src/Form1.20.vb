@@ -238,7 +238,7 @@ Partial Public Class Form1
 
 
             Dim strdata As String = target.ReadLine()
-            Dim str() As String = strdata.Split(",")
+            Dim str() As String = Split(strdata, ",")
 
             Dim shift As Integer
             If str(0) <> "" Then
@@ -397,7 +397,7 @@ Partial Public Class Form1
 
             Dim strdata As String = target.ReadLine()
 
-            Dim str() As String = strdata.Split(",")
+            Dim str() As String = Split(strdata, ",")
 
             Dim shift As Integer
             If str(0) <> "" Then
@@ -541,7 +541,7 @@ Partial Public Class Form1
 
 
             Dim strdata As String = target.ReadLine()
-            Dim str() As String = strdata.Split(",")
+            Dim str() As String = Split(strdata, ",")
 
             Dim shift As Integer
             If str(0) <> "" Then

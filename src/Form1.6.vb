@@ -53,7 +53,7 @@ Partial Public Class Form1
 
             ' The first line is a header whose first field is the line width. If that field is
             ' empty, the loop below reads every line but stores none of them.
-            d = s.Split(",")
+            d = Split(s, ",")
             If d(0) <> "" Then
                 太さ = d(0)
             End If

@@ -344,6 +344,20 @@ Public Class ファイルTests
         f.Close()
     End Sub
 
+    ' J26: 連続呼び出し of an empty file appends nothing and keeps the drawing.
+    <Fact>
+    Public Sub J26_空のファイルを追加で呼び出す()
+        Dim f = 起動()
+        呼び出す(f, 書く("追加前.txt", 見本))
+        f.Label5.Text = "0"
+        Dim 空 = 書く("空.txt")
+        IO.File.WriteAllText(空, "")
+        答える(空, "OK")
+        f.連続呼び出しToolStripMenuItem.PerformClick()
+        Assert.Equal({1.0F, 0F}, {f.data(5, 1), f.data(5, 5)})
+        f.Close()
+    End Sub
+
     ' J34: 旧呼出 reads an old stick picture whose first data line is blank.
     <Fact>
     Public Sub J34_旧呼出は空の行を飛ばす()
