@@ -305,9 +305,6 @@ Partial Public Class Form1
 
         Do While data(5, i) <> 0
             If data(5, i) = 70 Then
-                ' Skipping past the marker means the record after it is written without its type
-                ' being re-checked.
-                i += 1
                 FileClose(1)
                 保存開始 = 保存開始 + 1
                 ファイル名 = stCurrentDir & "\" & 保存開始 & ".txt"
@@ -319,8 +316,7 @@ Partial Public Class Form1
                 Else
                     PrintLine(1, 回転角)
                 End If
-            End If
-            If data(5, i) = 50 Or data(5, i) >= 90 Or data(5, i) = 100 Then
+            ElseIf data(5, i) = 50 Or data(5, i) >= 90 Or data(5, i) = 100 Then
                 PrintLine(1, i & "," & data(1, i) & "," & data(2, i) & "," & data(3, i) & "," & data(4, i) & "," & data(5, i) & "," & data(6, i) & "," & data(7, i) & "," & data(8, i) & "," & data(9, i) & "," & 文字(i))
             Else
 

@@ -344,6 +344,22 @@ Public Class ファイルTests
         f.Close()
     End Sub
 
+    ' J24: 分割保存 leaves out marks that follow each other or end the drawing; a file between two marks gets
+    ' only its header.
+    <Fact>
+    Public Sub J24_分割保存は続く印も最後の印も書かない()
+        Dim f = 起動()
+        呼び出す(f, 書く("分割2.txt", "0", "1,100,100,100,100,1,10,0,0,0,0", "2,0,0,0,0,70,10,0,0,0,0", "3,0,0,0,0,70,10,0,0,0,0",
+            "4,200,200,200,200,1,10,0,0,0,0", "5,0,0,0,0,70,10,0,0,0,0"))
+        f.Label5.Text = "71"
+        答える("Yes")
+        f.SaveToolStripMenuItem.PerformClick()
+        Assert.Equal({"0"}, IO.File.ReadAllLines(IO.Path.Combine(デスクトップ, "72.txt")))
+        Assert.Equal({"0", "4,200,200,200,200,1,10,0,0,0,"}, IO.File.ReadAllLines(IO.Path.Combine(デスクトップ, "73.txt")))
+        Assert.Equal({"0"}, IO.File.ReadAllLines(IO.Path.Combine(デスクトップ, "74.txt")))
+        f.Close()
+    End Sub
+
     ' J26: 連続呼び出し of an empty file appends nothing and keeps the drawing.
     <Fact>
     Public Sub J26_空のファイルを追加で呼び出す()
