@@ -225,7 +225,9 @@ Partial Public Class Form1
                 ' written.
                 Do While data(5, i) <> 0
                     If data(5, i) = 101 Or data(5, i) = 102 Then
-                        PrintLine(1, i & "," & data(1, i) & "," & data(2, i) & "," & data(3, i) & "," & data(4, i) & "," & data(5, i) & "," & data(6, i) & "," & data(7, i) & "," & data(8, i) & "," & data(9, i) & "," & 文字(i))
+                        ' Stored instrument records are kept only when no instrument code is set;
+                        ' otherwise the pair is written again from 楽器コード1/2 below.
+                        If 楽器コード1 = "" Then PrintLine(1, i & "," & data(1, i) & "," & data(2, i) & "," & data(3, i) & "," & data(4, i) & "," & data(5, i) & "," & data(6, i) & "," & data(7, i) & "," & data(8, i) & "," & data(9, i) & "," & 文字(i))
                     Else
                         ' The two instrument-code lines are written only once, just before the
                         ' first type-100 record. That record's field 9 is overwritten with the

@@ -54,8 +54,9 @@ Partial Public Class Form1
                                 L = 1
                             End If
                             ' With 碁盤 = 1, or REN 50 or at least 90, the last column is the 文字
-                            ' text instead of a number or font.
-                            If 碁盤 = 1 Or data(5, i) = 50 Or data(5, i) >= 90 Or data(5, i) = 100 Then
+                            ' text instead of a number or font. Stored 101/102 records go on to the
+                            ' skip below, since the pair is written again from 楽器コード1/2.
+                            If (碁盤 = 1 Or data(5, i) = 50 Or data(5, i) >= 90 Or data(5, i) = 100) And data(5, i) <> 101 And data(5, i) <> 102 Then
                                 PrintLine(1, CStr(i) + "," + CStr(data(1, i)) + "," + CStr(data(2, i)) + "," + CStr(data(3, i)) + "," + CStr(data(4, i)) + "," + CStr(data(5, i)) + "," + CStr(data(6, i)) + "," + CStr(data(7, i)) + "," + CStr(data(8, i)) + "," + CStr(data(9, i)) + "," + 文字(i))
                             Else
 

@@ -360,6 +360,21 @@ Public Class ファイルTests
         f.Close()
     End Sub
 
+    ' J24: a drawing with stored instrument records (101/102) is saved with one pair of them, written from
+    ' the instrument codes before the first note.
+    <Fact>
+    Public Sub J24_楽器の行は一度だけ保存する()
+        Dim f = 起動()
+        呼び出す(f, 書く("楽器.txt", "0", "1,0,0,0,0,101,0,0,0,0,5056", "2,0,0,0,0,102,0,0,0,0,192", "3,60,0,0,0,100,10,0,0,0,0"))
+        f.楽器コード1 = "5056"
+        f.楽器コード2 = "192"
+        Dim 先 = 書く("楽器保存.txt")
+        答える(先)
+        f.SaveToolStripMenuItem.PerformClick()
+        Assert.Equal(1, IO.File.ReadAllLines(先).Count(Function(l) l.Contains(",101,")))
+        f.Close()
+    End Sub
+
     ' J26: 連続呼び出し of an empty file appends nothing and keeps the drawing.
     <Fact>
     Public Sub J26_空のファイルを追加で呼び出す()
