@@ -439,6 +439,8 @@ Partial Public Class Form1
 
                 i = i + 1
             Loop
+            ' A dropped last row is not overwritten by a later line, so it is cleared here.
+            data(5, i) = 0
             myStream.Close()
             拡大縮小()
             センタリング()
