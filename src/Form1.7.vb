@@ -197,6 +197,7 @@ Partial Public Class Form1
             ' Image.FromFile keeps the file open while the image is alive.
             Dim a1 As System.Drawing.Image = System.Drawing.Image.FromFile( _
                 OpenFileDialog1.FileName)
+            If PictureBox1.Image Is Nothing = False Then PictureBox1.Image.Dispose()
             PictureBox1.Image = a1
         End If
         ' Can be negative when the picture is smaller than the form. For example, 1200 - 800 gives
@@ -214,6 +215,7 @@ Partial Public Class Form1
         画像ファイル名 = stCurrentDir + "\" & mei & ".jpg"
         ' Throws when the file is missing; the caller relies on that to stop the sequence.
         Dim a1 As System.Drawing.Image = System.Drawing.Image.FromFile(画像ファイル名.Replace("\"c, System.IO.Path.DirectorySeparatorChar))
+        If PictureBox1.Image Is Nothing = False Then PictureBox1.Image.Dispose()
         PictureBox1.Image = a1
         x_max = PictureBox1.Width - Me.Width
         y_max = PictureBox1.Height - Me.Height
