@@ -24,12 +24,11 @@ Partial Public Class Form1
     Private stCurrentDir As String
 
     Public Sub 色変更()
-        ' The redraw happens before the line width is re-read, so it uses the previous width.
         ' Converting the Decimal spinner value to Integer rounds half to even, so 2.5 becomes 2.
+        太さ = NumericUpDown1.Value
         If チェックリスト = 1 Then
             描画()
         End If
-        太さ = NumericUpDown1.Value
     End Sub
     Private Sub 旧連続データToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
