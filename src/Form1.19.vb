@@ -339,7 +339,7 @@ Partial Public Class Form1
             ' least this header line.
             Line = myStream.ReadLine
 
-            Lin = Line.Split(",")
+            Lin = Split(Line, ",")
             If Lin(0) <> "" Then
                 回転角 = Lin(0)
             Else
@@ -412,9 +412,9 @@ Partial Public Class Form1
                     data(2, i) = 0
                 End If
 
-                ' Only types 1, 2 and 10 are kept. Any other row is stepped back so the next line
-                ' overwrites it, and the checks below then act on the earlier row.
-                If data(5, i) <> 1 And data(5, i) <> 2 And data(5, i) <> 10 Then i = i - 1
+                ' Only types 1, 2 and 10 are kept. Any other row stays where it is, so the next line
+                ' overwrites it.
+                If data(5, i) <> 1 And data(5, i) <> 2 And data(5, i) <> 10 Then Continue Do
                 ' Two consecutive start points are both drawn with thickness 1.
                 If data(5, i) = 1 And data(5, i - 1) = 1 Then
                     data(6, i - 1) = 1
@@ -439,6 +439,8 @@ Partial Public Class Form1
 
                 i = i + 1
             Loop
+            ' A dropped last row is not overwritten by a later line, so it is cleared here.
+            data(5, i) = 0
             myStream.Close()
             拡大縮小()
             センタリング()
@@ -480,7 +482,7 @@ Partial Public Class Form1
                 Line = myStream.ReadLine
             Next
             Line = myStream.ReadLine
-            Lin = Line.Split(",")
+            Lin = Split(Line, ",")
             If Lin(0) <> "" Then
                 サイクル = Lin(0)
             Else

@@ -24,12 +24,11 @@ Partial Public Class Form1
     Private stCurrentDir As String
 
     Public Sub 色変更()
-        ' The redraw happens before the line width is re-read, so it uses the previous width.
         ' Converting the Decimal spinner value to Integer rounds half to even, so 2.5 becomes 2.
+        太さ = NumericUpDown1.Value
         If チェックリスト = 1 Then
             描画()
         End If
-        太さ = NumericUpDown1.Value
     End Sub
     Private Sub 旧連続データToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
@@ -53,7 +52,7 @@ Partial Public Class Form1
 
             ' The first line is a header whose first field is the line width. If that field is
             ' empty, the loop below reads every line but stores none of them.
-            d = s.Split(",")
+            d = Split(s, ",")
             If d(0) <> "" Then
                 太さ = d(0)
             End If
@@ -225,7 +224,9 @@ Partial Public Class Form1
                 ' written.
                 Do While data(5, i) <> 0
                     If data(5, i) = 101 Or data(5, i) = 102 Then
-                        PrintLine(1, i & "," & data(1, i) & "," & data(2, i) & "," & data(3, i) & "," & data(4, i) & "," & data(5, i) & "," & data(6, i) & "," & data(7, i) & "," & data(8, i) & "," & data(9, i) & "," & 文字(i))
+                        ' Stored instrument records are kept only when no instrument code is set;
+                        ' otherwise the pair is written again from 楽器コード1/2 below.
+                        If 楽器コード1 = "" Then PrintLine(1, i & "," & data(1, i) & "," & data(2, i) & "," & data(3, i) & "," & data(4, i) & "," & data(5, i) & "," & data(6, i) & "," & data(7, i) & "," & data(8, i) & "," & data(9, i) & "," & 文字(i))
                     Else
                         ' The two instrument-code lines are written only once, just before the
                         ' first type-100 record. That record's field 9 is overwritten with the
@@ -305,9 +306,6 @@ Partial Public Class Form1
 
         Do While data(5, i) <> 0
             If data(5, i) = 70 Then
-                ' Skipping past the marker means the record after it is written without its type
-                ' being re-checked.
-                i += 1
                 FileClose(1)
                 保存開始 = 保存開始 + 1
                 ファイル名 = stCurrentDir & "\" & 保存開始 & ".txt"
@@ -319,8 +317,7 @@ Partial Public Class Form1
                 Else
                     PrintLine(1, 回転角)
                 End If
-            End If
-            If data(5, i) = 50 Or data(5, i) >= 90 Or data(5, i) = 100 Then
+            ElseIf data(5, i) = 50 Or data(5, i) >= 90 Or data(5, i) = 100 Then
                 PrintLine(1, i & "," & data(1, i) & "," & data(2, i) & "," & data(3, i) & "," & data(4, i) & "," & data(5, i) & "," & data(6, i) & "," & data(7, i) & "," & data(8, i) & "," & data(9, i) & "," & 文字(i))
             Else
 

@@ -54,8 +54,9 @@ Partial Public Class Form1
                                 L = 1
                             End If
                             ' With 碁盤 = 1, or REN 50 or at least 90, the last column is the 文字
-                            ' text instead of a number or font.
-                            If 碁盤 = 1 Or data(5, i) = 50 Or data(5, i) >= 90 Or data(5, i) = 100 Then
+                            ' text instead of a number or font. Stored 101/102 records go on to the
+                            ' skip below, since the pair is written again from 楽器コード1/2.
+                            If (碁盤 = 1 Or data(5, i) = 50 Or data(5, i) >= 90 Or data(5, i) = 100) And data(5, i) <> 101 And data(5, i) <> 102 Then
                                 PrintLine(1, CStr(i) + "," + CStr(data(1, i)) + "," + CStr(data(2, i)) + "," + CStr(data(3, i)) + "," + CStr(data(4, i)) + "," + CStr(data(5, i)) + "," + CStr(data(6, i)) + "," + CStr(data(7, i)) + "," + CStr(data(8, i)) + "," + CStr(data(9, i)) + "," + 文字(i))
                             Else
 
@@ -196,6 +197,7 @@ Partial Public Class Form1
             ' Image.FromFile keeps the file open while the image is alive.
             Dim a1 As System.Drawing.Image = System.Drawing.Image.FromFile( _
                 OpenFileDialog1.FileName)
+            If PictureBox1.Image Is Nothing = False Then PictureBox1.Image.Dispose()
             PictureBox1.Image = a1
         End If
         ' Can be negative when the picture is smaller than the form. For example, 1200 - 800 gives
@@ -213,6 +215,7 @@ Partial Public Class Form1
         画像ファイル名 = stCurrentDir + "\" & mei & ".jpg"
         ' Throws when the file is missing; the caller relies on that to stop the sequence.
         Dim a1 As System.Drawing.Image = System.Drawing.Image.FromFile(画像ファイル名.Replace("\"c, System.IO.Path.DirectorySeparatorChar))
+        If PictureBox1.Image Is Nothing = False Then PictureBox1.Image.Dispose()
         PictureBox1.Image = a1
         x_max = PictureBox1.Width - Me.Width
         y_max = PictureBox1.Height - Me.Height

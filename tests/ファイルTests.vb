@@ -427,4 +427,59 @@ Public Class ファイルTests
         f.Close()
     End Sub
 
+    ' J24: 分割保存 leaves out marks that follow each other or end the drawing; a file between two marks gets
+    ' only its header.
+    <Fact>
+    Public Sub J24_分割保存は続く印も最後の印も書かない()
+        Dim f = 起動()
+        呼び出す(f, 書く("分割2.txt", "0", "1,100,100,100,100,1,10,0,0,0,0", "2,0,0,0,0,70,10,0,0,0,0", "3,0,0,0,0,70,10,0,0,0,0",
+            "4,200,200,200,200,1,10,0,0,0,0", "5,0,0,0,0,70,10,0,0,0,0"))
+        f.Label5.Text = "71"
+        答える("Yes")
+        f.SaveToolStripMenuItem.PerformClick()
+        Assert.Equal({"0"}, IO.File.ReadAllLines(IO.Path.Combine(デスクトップ, "72.txt")))
+        Assert.Equal({"0", "4,200,200,200,200,1,10,0,0,0,"}, IO.File.ReadAllLines(IO.Path.Combine(デスクトップ, "73.txt")))
+        Assert.Equal({"0"}, IO.File.ReadAllLines(IO.Path.Combine(デスクトップ, "74.txt")))
+        f.Close()
+    End Sub
+
+    ' J24: a drawing with stored instrument records (101/102) is saved with one pair of them, written from
+    ' the instrument codes before the first note.
+    <Fact>
+    Public Sub J24_楽器の行は一度だけ保存する()
+        Dim f = 起動()
+        呼び出す(f, 書く("楽器.txt", "0", "1,0,0,0,0,101,0,0,0,0,5056", "2,0,0,0,0,102,0,0,0,0,192", "3,60,0,0,0,100,10,0,0,0,0"))
+        f.楽器コード1 = "5056"
+        f.楽器コード2 = "192"
+        Dim 先 = 書く("楽器保存.txt")
+        答える(先)
+        f.SaveToolStripMenuItem.PerformClick()
+        Assert.Equal(1, IO.File.ReadAllLines(先).Count(Function(l) l.Contains(",101,")))
+        f.Close()
+    End Sub
+
+    ' J26: 連続呼び出し of an empty file appends nothing and keeps the drawing.
+    <Fact>
+    Public Sub J26_空のファイルを追加で呼び出す()
+        Dim f = 起動()
+        呼び出す(f, 書く("追加前.txt", 見本))
+        f.Label5.Text = "0"
+        Dim 空 = 書く("空.txt")
+        IO.File.WriteAllText(空, "")
+        答える(空, "OK")
+        f.連続呼び出しToolStripMenuItem.PerformClick()
+        Assert.Equal({1.0F, 0F}, {f.data(5, 1), f.data(5, 5)})
+        f.Close()
+    End Sub
+
+    ' J34: 旧呼出 reads an old stick picture whose first data line is blank.
+    <Fact>
+    Public Sub J34_旧呼出は空の行を飛ばす()
+        Dim f = 起動()
+        答える("OK", 書く("旧.mem", "0", "", "1,1400,1400,1400,1400,1,140,0,0,0", "2,0,0,2800,1400,2,140,0,0,0"))
+        f.旧呼出ToolStripMenuItem.PerformClick()
+        Assert.Equal({1.0F, 2.0F, 0F}, {f.data(5, 1), f.data(5, 2), f.data(5, 3)})
+        f.Close()
+    End Sub
+
 End Class
