@@ -86,13 +86,13 @@ Partial Public Class Form1
                 ' A line whose first field is 0, blank or not numeric is not stored, but i still
                 ' advances below, so its slot is left as it was.
                 If Val(strdata) <> 0 Then
-                    ' On the first pass str still holds the split header, and afterwards the
-                    ' previous row, so an empty first header field means no row is ever parsed.
+                    ' The line's own fields are tested, so an empty first header field skips no
+                    ' row.
+                    str = strdata.Split(",")
                     If str(0) <> "" Then
 
                         ' Each stored line needs at least eleven fields (indexes 0 to 10); field 0
                         ' is only the record marker and is not copied.
-                        str = strdata.Split(",")
                         data(1, i) = CSng(Val(str(1)))
                         data(2, i) = CSng(Val(str(2)))
                         data(3, i) = CSng(Val(str(3)))
@@ -273,9 +273,9 @@ Partial Public Class Form1
             開始 = i
             Do While IsNothing(strdata) = False And Val(strdata) <> 99999
                 If Val(strdata) <> 0 Then
+                    str = strdata.Split(",")
                     If str(0) <> "" Then
 
-                        str = strdata.Split(",")
 
                         data(1, i) = CSng(Val(str(1)))
                         data(2, i) = CSng(Val(str(2)))
@@ -426,8 +426,8 @@ Partial Public Class Form1
             Do While IsNothing(strdata) = False
 
                 If Val(strdata) <> 0 Then
+                    str = strdata.Split(",")
                     If str(0) <> "" Then
-                        str = strdata.Split(",")
 
                         data(1, i) = CSng(Val(str(1)))
                         data(2, i) = CSng(Val(str(2)))
@@ -564,9 +564,9 @@ Partial Public Class Form1
             開始 = i
             Do While IsNothing(strdata) = False
                 If Val(strdata) <> 0 Then
+                    str = strdata.Split(",")
                     If str(0) <> "" Then
 
-                        str = strdata.Split(",")
 
                         楽器名 = str(10)
                     End If
@@ -630,9 +630,9 @@ Partial Public Class Form1
 
 
             If Val(strdata) <> 0 Then
+                str = strdata.Split(",")
                 If str(0) <> "" Then
 
-                    str = strdata.Split(",")
                     ' Val gives a Double that is narrowed to Single here; there is no depth clamp,
                     ' and only types 60, 61 and 70 lose their second coordinates.
                     data(1, i) = Val(str(1))

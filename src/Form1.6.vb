@@ -72,9 +72,9 @@ Partial Public Class Form1
                 ' A line whose value is 99999 is skipped, but i still advances, so that slot keeps
                 ' whatever it held before.
                 If Val(line) <> 99999 Then
+                    Dim s2 As String = line
+                    d = s2.Split(",")
                     If d(0) <> "" Then
-                        Dim s2 As String = line
-                        d = s2.Split(",")
 
                         ' Each data line needs at least 11 comma-separated fields, because field
                         ' 10 is read below.

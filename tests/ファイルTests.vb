@@ -377,6 +377,21 @@ Public Class ファイルTests
         f.Close()
     End Sub
 
+    ' J26: 初回呼び出し and 連続呼び出し read files whose header has no angle.
+    <Fact>
+    Public Sub J26_角度のない見出しでも読む()
+        Dim f = 起動()
+        呼び出す(f, 書く("角度なし.txt", ",2", "1,100,100,100,100,1,10,0,0,0,0"))
+        Assert.Equal(1.0F, f.data(5, 1))
+        書く(IO.Path.Combine(デスクトップ, "結合用", "63.txt"), ",2", "1,300,100,300,100,1,10,0,0,0,0")
+        書く(IO.Path.Combine(デスクトップ, "結合用", "64.txt"), ",2", "1,400,100,400,100,1,10,0,0,0,0")
+        f.Label5.Text = "63"
+        答える("Yes", "No", "OK")
+        f.連続呼び出しToolStripMenuItem.PerformClick()
+        Assert.Equal({300.0F, 400.0F}, {f.data(1, 1), f.data(1, 2)})
+        f.Close()
+    End Sub
+
     ' J27: 背景呼出 reads a file whose header is a cycle count with no angle.
     <Fact>
     Public Sub J27_角度のない見出しでも背景に読む()
