@@ -287,7 +287,7 @@ Partial Public Class Form1
             Using objReader As New System.IO.StreamReader(OpenFileDialog1.FileName, System.Text.Encoding.GetEncoding("shift-jis"))
             描画データ初期化()
             strLine = objReader.ReadLine()
-            Dim words() As String = strLine.Split(CType(",", Char))
+            Dim words() As String = Split(strLine, ",")
 
             If words(0) <> "" Then
                 回転角 = words(0)
@@ -461,7 +461,7 @@ Partial Public Class Form1
             Using objReader As New System.IO.StreamReader(OpenFileDialog1.FileName, System.Text.Encoding.GetEncoding("shift-jis"))
 
             strLine = objReader.ReadLine()
-            Dim words() As String = strLine.Split(CType(",", Char))
+            Dim words() As String = Split(strLine, ",")
 
             If words(0) <> "" Then
                 回転角 = words(0)

@@ -388,7 +388,7 @@ Partial Public Class Form1
             objReader = New System.IO.StreamReader(OpenFileDialog1.FileName, System.Text.Encoding.GetEncoding("shift-jis"))
             Call 描画データ初期化()
             s1 = objReader.ReadLine()
-            mondai = s1.Split(",")
+            mondai = Split(s1, ",")
             ' An empty first field leaves the current rotation angle unchanged.
             If mondai(0) <> "" Then
                 回転角 = mondai(0)
@@ -484,7 +484,7 @@ Partial Public Class Form1
             上書ファイル名 = ファイル名
             objReader = New System.IO.StreamReader(OpenFileDialog1.FileName, System.Text.Encoding.GetEncoding("shift-jis"))
             srt = objReader.ReadLine()
-            mondai = srt.Split(",")
+            mondai = Split(srt, ",")
             If mondai(0) <> "" Then
                 回転角 = mondai(0)
             End If

@@ -438,7 +438,7 @@ Partial Public Class Form1
             上書ファイル名 = ファイル名
             stReader = New System.IO.StreamReader(OpenFileDialog1.FileName, System.Text.Encoding.GetEncoding("shift-jis"))
             d = stReader.ReadLine()
-            stBuffer = d.Split(",")
+            stBuffer = Split(d, ",")
             If stBuffer(0) <> "" Then
                 回転角 = stBuffer(0)
             End If
