@@ -230,6 +230,7 @@ Partial Public Class Form1
                     ' A missing or unreadable file makes Image.FromFile throw, and nothing in this
                     ' method catches it.
                     Dim img As Image = Image.FromFile(画像ファイル名.Replace("\"c, System.IO.Path.DirectorySeparatorChar))
+                    If PictureBox1.Image IsNot Nothing Then PictureBox1.Image.Dispose()
                     PictureBox1.Image = img
                     ' x_max and y_max are the size differences between PictureBox1 and the form,
                     ' and turn negative when the box is smaller.
@@ -256,6 +257,7 @@ p:
 
                         Dim img2 As Image = Image.FromFile(画像ファイル名.Replace("\"c, System.IO.Path.DirectorySeparatorChar))
 
+                        If PictureBox1.Image IsNot Nothing Then PictureBox1.Image.Dispose()
                         PictureBox1.Image = img2
 
                         ' Measured before the resize below, so these reflect the old box size.
