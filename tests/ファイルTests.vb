@@ -383,11 +383,12 @@ Public Class ファイルTests
         Dim f = 起動()
         呼び出す(f, 書く("角度なし.txt", ",2", "1,100,100,100,100,1,10,0,0,0,0"))
         Assert.Equal(1.0F, f.data(5, 1))
-        書く(IO.Path.Combine(デスクトップ, "結合用", "63.txt"), ",2", "1,300,100,300,100,1,10,0,0,0,0")
-        書く(IO.Path.Combine(デスクトップ, "結合用", "64.txt"), ",2", "1,400,100,400,100,1,10,0,0,0,0")
-        f.Label5.Text = "63"
+        Dim p = {書く(IO.Path.Combine(デスクトップ, "結合用", "81.txt"), ",2", "1,300,100,300,100,1,10,0,0,0,0"),
+                 書く(IO.Path.Combine(デスクトップ, "結合用", "82.txt"), ",2", "1,400,100,400,100,1,10,0,0,0,0")}
+        f.Label5.Text = "81"
         答える("Yes", "No", "OK")
         f.連続呼び出しToolStripMenuItem.PerformClick()
+        Array.ForEach(p, AddressOf IO.File.Delete)
         Assert.Equal({300.0F, 400.0F}, {f.data(1, 1), f.data(1, 2)})
         f.Close()
     End Sub
