@@ -331,6 +331,7 @@ Partial Public Class Form1
             ファイル名 = OpenFileDialog1.FileName
 
             myStream = New System.IO.StreamReader(OpenFileDialog1.FileName, System.Text.Encoding.GetEncoding("shift-jis"))
+            Using myStream
             Me.Refresh()
 
 
@@ -441,7 +442,7 @@ Partial Public Class Form1
             Loop
             ' A dropped last row is not overwritten by a later line, so it is cleared here.
             data(5, i) = 0
-            myStream.Close()
+            End Using
             拡大縮小()
             センタリング()
 
@@ -471,6 +472,7 @@ Partial Public Class Form1
             ファイル名 = OpenFileDialog1.FileName
 
             myStream = New System.IO.StreamReader(OpenFileDialog1.FileName, System.Text.Encoding.GetEncoding("shift-jis"))
+            Using myStream
             Me.Refresh()
 
 
@@ -581,7 +583,7 @@ Partial Public Class Form1
                 End If
                 Line = myStream.ReadLine
             Loop
-            myStream.Close()
+            End Using
 
             Do While data(5, i) <> 0
                 data(6, i) = 10

@@ -43,7 +43,7 @@ Partial Public Class Form1
             ファイル名 = OpenFileDialog1.FileName
             上書ファイル名 = ファイル名
 
-            Dim target As System.IO.StreamReader = New System.IO.StreamReader(OpenFileDialog1.FileName, System.Text.Encoding.GetEncoding("shift-jis"))
+            Using target As System.IO.StreamReader = New System.IO.StreamReader(OpenFileDialog1.FileName, System.Text.Encoding.GetEncoding("shift-jis"))
 
             If 拡張設定 = 1 Then
                 MsgBox("描画後クリアを削除して呼び出します。", MsgBoxStyle.Exclamation, "ガイド")
@@ -187,7 +187,7 @@ Partial Public Class Form1
                 直前のデータを追加ToolStripMenuItem.BackColor = Color.White
                 Label5.BackColor = Color.White
             End If
-            target.Close()
+            End Using
             書太郎 = 0
             'Ｚ座標の表示2 
             If XZ比率 <> 0 Then

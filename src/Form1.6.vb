@@ -42,6 +42,7 @@ Partial Public Class Form1
             ' Legacy .mem files are read as Shift-JIS so that Japanese text fields decode
             ' correctly.
             cw = New System.IO.StreamReader(OpenFileDialog1.FileName, System.Text.Encoding.GetEncoding("shift-jis"))
+            Using cw
 
             Dim line As String
             Dim d() As String
@@ -136,7 +137,7 @@ Partial Public Class Form1
                 line = cw.ReadLine()
                 i += 1
             Loop
-            cw.Close()
+            End Using
 
             描画タイプ = 0
             描画()
