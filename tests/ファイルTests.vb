@@ -364,7 +364,7 @@ Public Class ファイルTests
         f.Close()
     End Sub
 
-    ' J29: 結合呼出 and 移動呼出 read a file whose header has no angle, as Save writes it before one is set.
+    ' J29: 結合呼出 and 移動呼出 read a file whose header has no angle.
     <Fact>
     Public Sub J29_角度のない見出しでも読む()
         Dim f = 起動()
