@@ -305,7 +305,7 @@ Public Class 編集Tests
     End Sub
 
     ' Issue 7: 左上移動 moves an x of 2 like any other x; 右上移動 and 右下移動 put a value that lands on 0 at 0.01,
-    ' as every move does (11.vb:380), not at the point's x + 0.01.
+    ' as every move does (Form1.移動.vb:380), not at the point's x + 0.01.
     <Fact>
     Public Sub 斜め移動で0や2に着く値()
         Dim f = 起動()
