@@ -38,10 +38,10 @@ Public Class ファイルTests
         Return s
     End Function
 
-    ' J24: Save writes the drawing in the program's format in Shift-JIS, and 初回呼び出し reads back the same
-    ' records, 文字 and フォント (issue 5).
+    ' Save writes the drawing in the program's format in Shift-JIS, and 初回呼び出し reads back the same
+    ' records, 文字 and フォント.
     <Fact>
-    Public Sub J24_保存して読み戻す()
+    Public Sub 保存して読み戻す()
         Dim f = 起動()
         呼び出す(f, 書く("元.txt", 見本))
         Dim 前 = 記録(f, 5)
@@ -56,10 +56,10 @@ Public Class ファイルTests
         f.Close()
     End Sub
 
-    ' J24: with Label5 <> 0 and Yes, Save splits the drawing at each frame mark (70) into Label5.txt,
+    ' With Label5 <> 0 and Yes, Save splits the drawing at each frame mark (70) into Label5.txt,
     ' Label5+1.txt... on the Desktop, leaving the mark out, and Label5 goes back to 0.
     <Fact>
-    Public Sub J24_分割保存()
+    Public Sub 分割保存()
         Dim f = 起動()
         呼び出す(f, 書く("分割.txt", "0", "1,100,100,100,100,1,10,0,0,0,0", "2,0,0,0,0,70,10,0,0,0,0", "3,200,200,200,200,1,10,0,0,0,0"))
         f.Label5.Text = "51"
@@ -71,10 +71,10 @@ Public Class ファイルTests
         f.Close()
     End Sub
 
-    ' J25, J27, J34: without a licence 上書き保存, Shift+F9, 背景保存 and 連続作成保存 only show the refusal:
+    ' Without a licence 上書き保存, Shift+F9, 背景保存 and 連続作成保存 only show the refusal:
     ' the open file is not rewritten, no background file is written, the drawing is not cleared.
     <Fact>
-    Public Sub J25_J27_J34_ライセンスなしでは保存しない()
+    Public Sub ライセンスなしでは保存しない()
         Dim f = 起動()
         Dim p = 書く("上書.txt", 見本)
         呼び出す(f, p)
@@ -93,9 +93,9 @@ Public Class ファイルTests
         f.Close()
     End Sub
 
-    ' J26: a second 初回呼び出し leaves none of the first file's records (全クリア) and loads its own.
+    ' A second 初回呼び出し leaves none of the first file's records (全クリア) and loads its own.
     <Fact>
-    Public Sub J26_初回呼び出しは前の記録を消す()
+    Public Sub 初回呼び出しは前の記録を消す()
         Dim f = 起動()
         呼び出す(f, 書く("前.txt", 見本))
         呼び出す(f, 書く("後.txt", "0", "1,50,60,50,60,1,8,0,0,255,0"))
@@ -105,10 +105,10 @@ Public Class ファイルTests
         f.Close()
     End Sub
 
-    ' J26: 連続呼び出し appends the numbered 結合用 files from Label5 on; 連続呼出描画後クリア also closes each
+    ' 連続呼び出し appends the numbered 結合用 files from Label5 on; 連続呼出描画後クリア also closes each
     ' file with a frame mark (70).
     <Fact>
-    Public Sub J26_連続呼び出し()
+    Public Sub 連続呼び出し()
         Dim f = 起動()
         書く(IO.Path.Combine(デスクトップ, "結合用", "61.txt"), "0", "1,100,100,100,100,1,10,0,0,0,0")
         書く(IO.Path.Combine(デスクトップ, "結合用", "62.txt"), "0", "1,200,200,200,200,1,10,0,0,0,0")
@@ -124,10 +124,10 @@ Public Class ファイルTests
         f.Close()
     End Sub
 
-    ' J27: 背景に移動 moves the drawing to 10000.., 背景と入替 swaps it with the new strokes, 背景から戻す
+    ' 背景に移動 moves the drawing to 10000.., 背景と入替 swaps it with the new strokes, 背景から戻す
     ' appends the background after the drawing, and 背景呼出 puts a file alone in the background block.
     <Fact>
-    Public Sub J27_背景の層()
+    Public Sub 背景の層()
         Dim f = 起動()
         Dim p = 書く("背景.txt", 見本)
         呼び出す(f, p)
@@ -147,10 +147,10 @@ Public Class ファイルTests
         f.Close()
     End Sub
 
-    ' J28: サイズ調整呼び出し scales the file to 90% of the canvas on its tighter side and centres it;
+    ' サイズ調整呼び出し scales the file to 90% of the canvas on its tighter side and centres it;
     ' 手書き風呼び出し fits it the same way, in 手書き風描画.
     <Fact>
-    Public Sub J28_画面に合わせて呼び出す()
+    Public Sub 画面に合わせて呼び出す()
         Dim f = 起動()
         Dim p = 書く("小.txt", "0", "1,100,100,100,100,1,10,0,0,0,0", "2,0,0,300,150,2,10,0,0,0,0")
         答える(p)
@@ -167,9 +167,9 @@ Public Class ファイルTests
         f.Close()
     End Sub
 
-    ' J29: 移動呼出 shifts each frame after a mark (70) right by 太さ more than the one before.
+    ' 移動呼出 shifts each frame after a mark (70) right by 太さ more than the one before.
     <Fact>
-    Public Sub J29_移動呼出()
+    Public Sub 移動呼出()
         Dim f = 起動()
         答える(書く("移動.txt", "0", "1,100,100,100,100,1,10,0,0,0,0", "2,0,0,0,0,70,10,0,0,0,0",
             "3,100,100,100,100,1,10,0,0,0,0", "4,0,0,0,0,70,10,0,0,0,0", "5,100,100,100,100,1,10,0,0,0,0"))
@@ -179,9 +179,9 @@ Public Class ファイルTests
         f.Close()
     End Sub
 
-    ' J30: 文字入替呼出 gives the text records (50), in order, the lines of a text file; the strokes stay.
+    ' 文字入替呼出 gives the text records (50), in order, the lines of a text file; the strokes stay.
     <Fact>
-    Public Sub J30_文字入替呼出()
+    Public Sub 文字入替呼出()
         Dim f = 起動()
         Dim 行 As New Collections.Generic.List(Of String)(見本)
         行.AddRange({"5,100,300,100,300,50,10,0,0,255,一郎", "6,0,0,300,300,2,20,0,0,255,ＭＳ ゴシック"})
@@ -193,10 +193,10 @@ Public Class ファイルTests
         f.Close()
     End Sub
 
-    ' J31: 直前のデータを追加 turns append mode on (gold), and a digit key then copies the last Label5
+    ' 直前のデータを追加 turns append mode on (gold), and a digit key then copies the last Label5
     ' records to the mouse (行追加5).
     <Fact>
-    Public Sub J31_直前のデータを追加()
+    Public Sub 直前のデータを追加()
         Dim f = 起動()
         クリック(f, 100, 100)
         クリック(f, 150, 120)
@@ -211,10 +211,10 @@ Public Class ファイルTests
         f.Close()
     End Sub
 
-    ' J32: Load1 with Label5 <> 0 shows the numbered pictures Label5.jpg, Label5+1.jpg... in turn; Save1
+    ' Load1 with Label5 <> 0 shows the numbered pictures Label5.jpg, Label5+1.jpg... in turn; Save1
     ' hands the picture and records to Form2, which writes an image holding the drawn strokes.
     <Fact>
-    Public Sub J32_連番画像と画像保存()
+    Public Sub 連番画像と画像保存()
         Dim f = 起動()
         For Each n In {41, 42}
             Using b As New Bitmap(300 + n, 200)
@@ -242,9 +242,9 @@ Public Class ファイルTests
         f.Close()
     End Sub
 
-    ' J33: 左右反転 mirrors the picture, ネガティブイメージ inverts its pixels.
+    ' 左右反転 mirrors the picture, ネガティブイメージ inverts its pixels.
     <Fact>
-    Public Sub J33_左右反転とネガ()
+    Public Sub 左右反転とネガ()
         Dim f = 起動()
         Dim b As New Bitmap(40, 30)
         b.SetPixel(0, 0, Color.Red)
@@ -257,10 +257,10 @@ Public Class ファイルTests
         f.Close()
     End Sub
 
-    ' J33: 画像切取 copies the rectangle between the last two points to the top left of a new picture and
+    ' 画像切取 copies the rectangle between the last two points to the top left of a new picture and
     ' removes the two points.
     <Fact>
-    Public Sub J33_画像切取()
+    Public Sub 画像切取()
         Dim f = 起動()
         CType(f.PictureBox1.Image, Bitmap).SetPixel(110, 60, Color.Red)
         クリック(f, 100, 50)
@@ -282,10 +282,10 @@ Public Class ファイルTests
         f.Close()
     End Sub
 
-    ' J34: スティックピクチャー呼出 loads the cycles (header 回転角,サイクル), and マニュアル設定 gives point Label5
+    ' スティックピクチャー呼出 loads the cycles (header 回転角,サイクル), and マニュアル設定 gives point Label5
     ' of every cycle the current colour.
     <Fact>
-    Public Sub J34_スティックピクチャー()
+    Public Sub スティックピクチャー()
         Dim f = 起動()
         答える(書く("棒.txt", "0,2", "1,100,100,100,100,1,10,0,0,0,0", "2,0,0,150,150,2,10,0,0,0,0", "3,0,0,0,0,70,10,0,0,0,0",
             "4,110,100,110,100,1,10,0,0,0,0", "5,0,0,160,150,2,10,0,0,0,0", "6,0,0,0,0,70,10,0,0,0,0"))
@@ -299,9 +299,9 @@ Public Class ファイルTests
         f.Close()
     End Sub
 
-    ' J33: 上下左右反転 turns a loaded picture by 180°, 度8 by 90°, again and again (issue 11).
+    ' 上下左右反転 turns a loaded picture by 180°, 度8 by 90°, again and again.
     <Fact>
-    Public Sub J33_上下左右反転と90度()
+    Public Sub 上下左右反転と90度()
         Dim f = 起動()
         Dim p = 書く("回す.jpg")
         Using b As New Bitmap(300, 200), g = Graphics.FromImage(b)
@@ -318,16 +318,16 @@ Public Class ファイルTests
         Assert.True(CType(f.PictureBox1.Image, Bitmap).GetPixel(290, 190).B > 200)
         f.度ToolStripMenuItem8.PerformClick()
         Assert.Equal(New Size(200, 300), f.PictureBox1.Image.Size)
-        ' 左右反転 and 上下反転 flip the turned picture too (issue 16).
+        ' 左右反転 and 上下反転 flip the turned picture too.
         f.左右反転ToolStripMenuItem.PerformClick()
         f.上下反転ToolStripMenuItem.PerformClick()
         Assert.True(CType(f.PictureBox1.Image, Bitmap).GetPixel(190, 10).B > 200)
         f.Close()
     End Sub
 
-    ' J29: 結合呼出 joins the background's frames, the file's and the drawing frame by frame, each ending in a mark (70) (issue 12).
+    ' 結合呼出 joins the background's frames, the file's and the drawing frame by frame, each ending in a mark (70).
     <Fact>
-    Public Sub J29_結合呼出()
+    Public Sub 結合呼出()
         Dim f = 起動()
         答える(書く("結合A.txt", "0", "1,100,100,100,100,1,10,0,0,0,0", "2,0,0,200,100,2,10,0,0,0,0", "3,0,0,0,0,70,10,0,0,0,0",
             "4,100,150,100,150,1,10,0,0,0,0", "5,0,0,200,150,2,10,0,0,0,0", "6,0,0,0,0,70,10,0,0,0,0"))
@@ -342,9 +342,9 @@ Public Class ファイルTests
         f.Close()
     End Sub
 
-    ' J29: a file of fewer frames than the background ends each later frame of the background with a mark too.
+    ' A file of fewer frames than the background ends each later frame of the background with a mark too.
     <Fact>
-    Public Sub J29_結合呼出の短いファイル()
+    Public Sub 結合呼出の短いファイル()
         Dim f = 起動()
         答える(書く("結合C.txt", "0", "1,100,100,100,100,1,10,0,0,0,0", "2,0,0,0,0,70,10,0,0,0,0", "3,100,150,100,150,1,10,0,0,0,0",
             "4,0,0,0,0,70,10,0,0,0,0", "5,100,200,100,200,1,10,0,0,0,0", "6,0,0,0,0,70,10,0,0,0,0"))
@@ -355,18 +355,18 @@ Public Class ファイルTests
         f.Close()
     End Sub
 
-    ' J26: the line 初回呼び出し loads stays whole on screen where its file dialog was (issue 11).
+    ' The line 初回呼び出し loads stays whole on screen where its file dialog was.
     <Fact>
-    Public Sub J26_読んだ線はダイアログの跡にも残る()
+    Public Sub 読んだ線はダイアログの跡にも残る()
         Dim f = 起動()
         呼び出す(f, 書く("長い線.txt", "0", "1,50,300,50,300,1,10,255,0,0,0", "2,0,0,1100,300,2,10,255,0,0,0"))
         Assert.Equal({Color.Red.ToArgb(), Color.Red.ToArgb()}, {画素(f, 100, 300), 画素(f, 600, 300)})
         f.Close()
     End Sub
 
-    ' J29: 結合呼出 and 移動呼出 read a file whose header has no angle.
+    ' 結合呼出 and 移動呼出 read a file whose header has no angle.
     <Fact>
-    Public Sub J29_角度のない見出しでも読む()
+    Public Sub 結合呼出と移動呼出は角度のない見出しでも読む()
         Dim f = 起動()
         答える(書く("角度なし結合.txt", "", "1,100,100,100,100,1,10,0,0,0,0", "2,0,0,200,100,2,10,0,0,0,0"))
         f.結合呼出ToolStripMenuItem.PerformClick()
@@ -377,9 +377,9 @@ Public Class ファイルTests
         f.Close()
     End Sub
 
-    ' J26: 初回呼び出し and 連続呼び出し read files whose header has no angle.
+    ' 初回呼び出し and 連続呼び出し read files whose header has no angle.
     <Fact>
-    Public Sub J26_角度のない見出しでも読む()
+    Public Sub 初回呼び出しと連続呼び出しは角度のない見出しでも読む()
         Dim f = 起動()
         呼び出す(f, 書く("角度なし.txt", ",2", "1,100,100,100,100,1,10,0,0,0,0"))
         Assert.Equal(1.0F, f.data(5, 1))
@@ -393,9 +393,9 @@ Public Class ファイルTests
         f.Close()
     End Sub
 
-    ' J27: 背景呼出 reads a file whose header is a cycle count with no angle.
+    ' 背景呼出 reads a file whose header is a cycle count with no angle.
     <Fact>
-    Public Sub J27_角度のない見出しでも背景に読む()
+    Public Sub 角度のない見出しでも背景に読む()
         Dim f = 起動()
         答える(書く("角度なし背景.txt", ",2", "1,100,100,100,100,1,10,0,0,0,0"))
         f.背景呼出ToolStripMenuItem.PerformClick()
@@ -403,9 +403,9 @@ Public Class ファイルTests
         f.Close()
     End Sub
 
-    ' J28: サイズ調整呼び出し and 手書き風呼び出し read a file whose header is a cycle count with no angle.
+    ' サイズ調整呼び出し and 手書き風呼び出し read a file whose header is a cycle count with no angle.
     <Fact>
-    Public Sub J28_角度のない見出しでも読む()
+    Public Sub サイズ調整と手書き風の呼び出しは角度のない見出しでも読む()
         Dim f = 起動()
         Dim p = 書く("角度なし小.txt", ",2", "1,100,100,100,100,1,10,0,0,0,0", "2,0,0,300,150,2,10,0,0,0,0")
         答える(p)
@@ -417,9 +417,9 @@ Public Class ファイルTests
         f.Close()
     End Sub
 
-    ' J34: スティックピクチャー呼出 and ポイント色結合 read files whose header is the cycle count with no angle.
+    ' スティックピクチャー呼出 and ポイント色結合 read files whose header is the cycle count with no angle.
     <Fact>
-    Public Sub J34_角度のない見出しでも読む()
+    Public Sub スティックピクチャーとポイント色結合は角度のない見出しでも読む()
         Dim f = 起動()
         答える(書く("角度なし棒.txt", ",2", "1,100,100,100,100,1,10,0,0,0,0", "2,0,0,150,150,2,10,0,0,0,0", "3,0,0,0,0,70,10,0,0,0,0",
             "4,110,100,110,100,1,10,0,0,0,0", "5,0,0,160,150,2,10,0,0,0,0", "6,0,0,0,0,70,10,0,0,0,0"))
@@ -431,9 +431,9 @@ Public Class ファイルTests
         f.Close()
     End Sub
 
-    ' J33: after スクリーン初期化 there is no picture; the turn, flip and colour items leave it so and the program goes on.
+    ' After スクリーン初期化 there is no picture; the turn, flip and colour items leave it so and the program goes on.
     <Fact>
-    Public Sub J33_画像がない時の回転と反転()
+    Public Sub 画像がない時の回転と反転()
         Dim f = 起動()
         f.スクリーン初期化ToolStripMenuItem.PerformClick()
         For Each m In {f.度ToolStripMenuItem8, f.度ToolStripMenuItem9, f.左右反転ToolStripMenuItem, f.上下反転ToolStripMenuItem, f.上下左右反転ToolStripMenuItem, f.ネガティブイメージToolStripMenuItem, f.セピアイメージToolStripMenuItem, f.モノイメージToolStripMenuItem}
@@ -443,10 +443,10 @@ Public Class ファイルTests
         f.Close()
     End Sub
 
-    ' J24: 分割保存 leaves out marks that follow each other or end the drawing; a file between two marks gets
+    ' 分割保存 leaves out marks that follow each other or end the drawing; a file between two marks gets
     ' only its header.
     <Fact>
-    Public Sub J24_分割保存は続く印も最後の印も書かない()
+    Public Sub 分割保存は続く印も最後の印も書かない()
         Dim f = 起動()
         呼び出す(f, 書く("分割2.txt", "0", "1,100,100,100,100,1,10,0,0,0,0", "2,0,0,0,0,70,10,0,0,0,0", "3,0,0,0,0,70,10,0,0,0,0",
             "4,200,200,200,200,1,10,0,0,0,0", "5,0,0,0,0,70,10,0,0,0,0"))
@@ -459,10 +459,10 @@ Public Class ファイルTests
         f.Close()
     End Sub
 
-    ' J24: a drawing with stored instrument records (101/102) is saved with one pair of them, written from
+    ' A drawing with stored instrument records (101/102) is saved with one pair of them, written from
     ' the instrument codes before the first note.
     <Fact>
-    Public Sub J24_楽器の行は一度だけ保存する()
+    Public Sub 楽器の行は一度だけ保存する()
         Dim f = 起動()
         呼び出す(f, 書く("楽器.txt", "0", "1,0,0,0,0,101,0,0,0,0,5056", "2,0,0,0,0,102,0,0,0,0,192", "3,60,0,0,0,100,10,0,0,0,0"))
         f.楽器コード1 = "5056"
@@ -474,9 +474,9 @@ Public Class ファイルTests
         f.Close()
     End Sub
 
-    ' J26: 連続呼び出し of an empty file appends nothing and keeps the drawing.
+    ' 連続呼び出し of an empty file appends nothing and keeps the drawing.
     <Fact>
-    Public Sub J26_空のファイルを追加で呼び出す()
+    Public Sub 空のファイルを追加で呼び出す()
         Dim f = 起動()
         呼び出す(f, 書く("追加前.txt", 見本))
         f.Label5.Text = "0"
@@ -488,9 +488,9 @@ Public Class ファイルTests
         f.Close()
     End Sub
 
-    ' J34: 旧呼出 reads an old stick picture whose first data line is blank.
+    ' 旧呼出 reads an old stick picture whose first data line is blank.
     <Fact>
-    Public Sub J34_旧呼出は空の行を飛ばす()
+    Public Sub 旧呼出は空の行を飛ばす()
         Dim f = 起動()
         答える("OK", 書く("旧.mem", "0", "", "1,1400,1400,1400,1400,1,140,0,0,0", "2,0,0,2800,1400,2,140,0,0,0"))
         f.旧呼出ToolStripMenuItem.PerformClick()

@@ -2,11 +2,11 @@ Public Class 描画Tests
 
     Private ReadOnly 地 As Integer = Color.FromArgb(225, 225, 225).ToArgb()
 
-    ' J2: the quit item asks Yes/No and No keeps the window. Yes runs End, which ends the process, so it
+    ' The quit item asks Yes/No and No keeps the window. Yes runs End, which ends the process, so it
     ' is given to the built program started on its own and driven by xdotool, which waits for each window
-    ' it drives: the form, the menu (one more top window shown) and the 終了確認 box's Yes (issue 19).
+    ' it drives: the form, the menu (one more top window shown) and the 終了確認 box's Yes.
     <Fact>
-    Public Sub J2_終了()
+    Public Sub 終了()
         Dim f = 起動()
         答える("No")
         f.アプリケーションの終了ToolStripMenuItem.PerformClick()
@@ -40,9 +40,9 @@ Public Class 描画Tests
         End Try
     End Sub
 
-    ' J3: the help item and the Home key each open a help window owned by the form.
+    ' The help item and the Home key each open a help window owned by the form.
     <Fact>
-    Public Sub J3_ヘルプ()
+    Public Sub ヘルプ()
         Dim f = 起動()
         f.ヘルプToolStripMenuItem.PerformClick()
         キー(f, Keys.Home)
@@ -54,10 +54,10 @@ Public Class 描画Tests
         f.Close()
     End Sub
 
-    ' J4: registration shows the Readme folder; the check refuses without Coro.ini, and with a Coro.ini
+    ' Registration shows the Readme folder; the check refuses without Coro.ini, and with a Coro.ini
     ' of other text it also hides Save and 背景保存.
     <Fact>
-    Public Sub J4_ライセンス()
+    Public Sub ライセンス()
         Dim f = 起動()
         Assert.Equal(0, f.ライセンス)
         f.ライセンス登録ToolStripMenuItem.PerformClick()
@@ -83,10 +83,10 @@ Public Class 描画Tests
         f.Close()
     End Sub
 
-    ' J5: left clicks join points in the current colour and width; a right click ends the stroke. A
-    ' click on the last point again draws just that point (issue 19).
+    ' Left clicks join points in the current colour and width; a right click ends the stroke. A
+    ' click on the last point again draws just that point.
     <Fact>
-    Public Sub J5_クリックで線を引く()
+    Public Sub クリックで線を引く()
         Dim f = 起動()
         クリック(f, 100, 100)
         クリック(f, 200, 100)
@@ -106,9 +106,9 @@ Public Class 描画Tests
         f.Close()
     End Sub
 
-    ' J6: in 自由曲線 mode a drag with the left button leaves a trail of dots; a plain move does not.
+    ' In 自由曲線 mode a drag with the left button leaves a trail of dots; a plain move does not.
     <Fact>
-    Public Sub J6_自由曲線()
+    Public Sub 自由曲線()
         Dim f = 起動()
         f.自由曲線ToolStripMenuItem.PerformClick()
         For x = 100 To 140 Step 2
@@ -124,10 +124,10 @@ Public Class 描画Tests
         f.Close()
     End Sub
 
-    ' J7: N, M, Ctrl+H and Space put points at the mouse, N and Ctrl+H one wider, M one thinner; S, F2
+    ' N, M, Ctrl+H and Space put points at the mouse, N and Ctrl+H one wider, M one thinner; S, F2
     ' and A step the width; a click after them only ends the key drawing.
     <Fact>
-    Public Sub J7_キーで点を打つ()
+    Public Sub キーで点を打つ()
         Dim f = 起動()
         移る(f, 100, 150)
         キー(f, Keys.N)
@@ -151,9 +151,9 @@ Public Class 描画Tests
         f.Close()
     End Sub
 
-    ' J7: Shift+Q stores the width and Q brings it back, into 太さ and the width box.
+    ' Shift+Q stores the width and Q brings it back, into 太さ and the width box.
     <Fact>
-    Public Sub J7_記憶した太さを呼び出す()
+    Public Sub 記憶した太さを呼び出す()
         Dim f = 起動()
         キー(f, Keys.F2)
         キー(f, Keys.F2)
@@ -169,10 +169,10 @@ Public Class 描画Tests
         f.Close()
     End Sub
 
-    ' J8: each preset sets the width; the first and last widths are read back; the whole drawing takes
+    ' Each preset sets the width; the first and last widths are read back; the whole drawing takes
     ' the current width.
     <Fact>
-    Public Sub J8_線の太さ()
+    Public Sub 線の太さ()
         Dim f = 起動()
         For Each m As ToolStripMenuItem In f.線の太さ取得ToolStripMenuItem.DropDownItems
             m.PerformClick()
@@ -195,10 +195,10 @@ Public Class 描画Tests
         f.Close()
     End Sub
 
-    ' J9: the colour items, the M1 swatch, the palette and F11 (the dialog's choice taken), the first
+    ' The colour items, the M1 swatch, the palette and F11 (the dialog's choice taken), the first
     ' and last colours and the colour picked from the screen become the current colour.
     <Fact>
-    Public Sub J9_色を選ぶ()
+    Public Sub 色メニューで色を選ぶ()
         Dim f = 起動()
         Dim 色 = Function() Color.FromArgb(f.赤, f.緑, f.青).ToArgb()
         Dim 項目 = {f.黒ToolStripMenuItem, f.青ToolStripMenuItem, f.赤ToolStripMenuItem, f.ピンクToolStripMenuItem, f.水色ToolStripMenuItem, f.緑ToolStripMenuItem, f.黄色ToolStripMenuItem, f.白ToolStripMenuItem}
@@ -231,10 +231,10 @@ Public Class 描画Tests
         f.Close()
     End Sub
 
-    ' J9: M1 to M2 and back, and the current colour over the whole drawing, in the records and on screen;
+    ' M1 to M2 and back, and the current colour over the whole drawing, in the records and on screen;
     ' M1M2リセット brings back black, white and width 10.
     <Fact>
-    Public Sub J9_図の色を替える()
+    Public Sub 図の色を替える()
         Dim f = 起動()
         クリック(f, 100, 100)
         クリック(f, 200, 100)
@@ -257,10 +257,10 @@ Public Class 描画Tests
         f.Close()
     End Sub
 
-    ' J9: with 入力時交互に色を on, each left click switches the next point between M1 and M2; off, the
+    ' With 入力時交互に色を on, each left click switches the next point between M1 and M2; off, the
     ' colour stays.
     <Fact>
-    Public Sub J9_入力時交互に色を()
+    Public Sub 入力時交互に色を()
         Dim f = 起動()
         f.入力時交互に色をToolStripMenuItem.PerformClick()
         クリック(f, 100, 100)
@@ -274,10 +274,10 @@ Public Class 描画Tests
         f.Close()
     End Sub
 
-    ' J13: 真横 and 真縦1 snap the last point, 入り1 and はね1 thin its ends, 枠付き outlines the last
+    ' 真横 and 真縦1 snap the last point, 入り1 and はね1 thin its ends, 枠付き outlines the last
     ' segment in M2 around a thinner copy.
     <Fact>
-    Public Sub J13_最後の線を直す()
+    Public Sub 最後の線を直す()
         Dim f = 起動()
         クリック(f, 100, 100)
         クリック(f, 200, 130)
@@ -300,9 +300,9 @@ Public Class 描画Tests
         f.Close()
     End Sub
 
-    ' J13: F3, the F3補助 item, 5 and numpad 5 put a dot at the mouse after the last record; the next click follows it.
+    ' F3, the F3補助 item, 5 and numpad 5 put a dot at the mouse after the last record; the next click follows it.
     <Fact>
-    Public Sub J13_F3で点を打つ()
+    Public Sub F3で点を打つ()
         Dim f = 起動()
         クリック(f, 100, 100)
         クリック(f, 200, 100)
@@ -320,9 +320,9 @@ Public Class 描画Tests
         f.Close()
     End Sub
 
-    ' J14: 一つ戻す, X, Back and Escape each remove the last record, and the redraw no longer shows it.
+    ' 一つ戻す, X, Back and Escape each remove the last record, and the redraw no longer shows it.
     <Fact>
-    Public Sub J14_一つ戻す()
+    Public Sub 一つ戻す()
         Dim f = 起動()
         For x = 100 To 400 Step 50
             クリック(f, x, 100)
@@ -342,9 +342,9 @@ Public Class 描画Tests
         f.Close()
     End Sub
 
-    ' J14: Ctrl+X and Ctrl+Back each remove the last stroke but its start, on screen too; the next click goes on from it.
+    ' Ctrl+X and Ctrl+Back each remove the last stroke but its start, on screen too; the next click goes on from it.
     <Fact>
-    Public Sub J14_連続線を消す()
+    Public Sub 連続線を消す()
         Dim f = 起動()
         For y = 100 To 200 Step 100
             For x = 100 To 300 Step 100
@@ -364,9 +364,9 @@ Public Class 描画Tests
         f.Close()
     End Sub
 
-    ' J15: スクリーン初期化 drops the picture and redraws the records; 描画データ初期化 clears them.
+    ' スクリーン初期化 drops the picture and redraws the records; 描画データ初期化 clears them.
     <Fact>
-    Public Sub J15_クリア()
+    Public Sub クリア()
         Dim f = 起動()
         クリック(f, 100, 100)
         クリック(f, 200, 100)
@@ -406,9 +406,9 @@ Public Class 描画Tests
         Next
     End Sub
 
-    ' J8: 最初の太さを取得 with nothing drawn keeps the width.
+    ' 最初の太さを取得 with nothing drawn keeps the width.
     <Fact>
-    Public Sub J8_何もない時の最初の太さ()
+    Public Sub 何もない時の最初の太さ()
         Dim f = 起動()
         f.最初の太さを取得ToolStripMenuItem1.PerformClick()
         Assert.Equal(10D, f.NumericUpDown1.Value)

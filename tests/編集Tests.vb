@@ -13,9 +13,9 @@ Public Class 編集Tests
         Return Enumerable.Range(1, n).Select(Function(r) CInt(f.data(5, r))).ToArray()
     End Function
 
-    ' J10: each 円1/四角1/線1 item turns the last two points into its shape: its type on the first, 2 on the second.
+    ' Each 円1/四角1/線1 item turns the last two points into its shape: its type on the first, 2 on the second.
     <Fact>
-    Public Sub J10_図形()
+    Public Sub 図形()
         Dim f = 起動()
         Dim 画像 = IO.Path.Combine(IO.Path.GetTempPath(), "編集Tests.png")
         Using b As New Bitmap(8, 8)
@@ -37,10 +37,10 @@ Public Class 編集Tests
         f.Close()
     End Sub
 
-    ' J11: 多角形塗りつぶし opens (60) and closes (61) an outline filled in M2; ペイント描画無効 hides the fill;
+    ' 多角形塗りつぶし opens (60) and closes (61) an outline filled in M2; ペイント描画無効 hides the fill;
     ' ペイント変換 turns a plain line into the same records.
     <Fact>
-    Public Sub J11_多角形塗りつぶし()
+    Public Sub 多角形塗りつぶし()
         Dim f = 起動()
         答える("OK")
         f.多角形塗りつぶしToolStripMenuItem.PerformClick()
@@ -61,10 +61,10 @@ Public Class 編集Tests
         f.Close()
     End Sub
 
-    ' J12: 文字列 with an empty box opens it in font mode, where PgUp picks the style; with text, after the
+    ' 文字列 with an empty box opens it in font mode, where PgUp picks the style; with text, after the
     ' FontDialog, the last line becomes a text record (50) with the style and the line's angle. Enter does the same.
     <Fact>
-    Public Sub J12_文字列()
+    Public Sub 文字列()
         Dim f = 起動()
         クリック(f, 100, 100)
         クリック(f, 300, 100)
@@ -86,10 +86,10 @@ Public Class 編集Tests
         f.Close()
     End Sub
 
-    ' J16: the drawing moves by Label5 px through the 移動 menu and the arrows (turned by 回転角); ピンポイント移動
+    ' The drawing moves by Label5 px through the 移動 menu and the arrows (turned by 回転角); ピンポイント移動
     ' puts its first point on the next click, ピンポイント移動1 makes it follow the mouse until a click drops it.
     <Fact>
-    Public Sub J16_移動()
+    Public Sub 移動()
         Dim f = 起動()
         クリック(f, 100, 100)
         クリック(f, 150, 120)
@@ -110,11 +110,11 @@ Public Class 編集Tests
         f.Close()
     End Sub
 
-    ' J17: センタリング puts the drawing's middle on the canvas' middle; 拡大/縮小 scale it by 1 ± Label5/1000 about
+    ' センタリング puts the drawing's middle on the canvas' middle; 拡大/縮小 scale it by 1 ± Label5/1000 about
     ' its first point; 下反転/右反転 mirror it; 下コピー1/右コピー1 add a mirrored copy; 拡大縮小 fits a stroke to the
     ' canvas from edge to edge.
     <Fact>
-    Public Sub J17_センタリング拡大縮小反転コピー()
+    Public Sub センタリング拡大縮小反転コピー()
         Dim f = 起動()
         Dim w = f.PictureBox1.Width, h = f.PictureBox1.Height
         クリック(f, 100, 100)
@@ -141,10 +141,10 @@ Public Class 編集Tests
         f.Close()
     End Sub
 
-    ' J18: a グラデーション diagonal item does nothing with nothing drawn; it and Ctrl+arrows copy the last segment
+    ' A グラデーション diagonal item does nothing with nothing drawn; it and Ctrl+arrows copy the last segment
     ' Label5 times after it, each 太さ × 0.6 further on.
     <Fact>
-    Public Sub J18_グラデーション()
+    Public Sub グラデーション()
         Dim f = 起動()
         f.左上ToolStripMenuItem.PerformClick()
         Assert.Equal(0, CInt(f.data(5, 1)))
@@ -161,11 +161,11 @@ Public Class 編集Tests
         f.Close()
     End Sub
 
-    ' J19: 時計方向９０度 turns the records a quarter clockwise; 時計方向/反時計方向 turn them about 10° about the
+    ' 時計方向９０度 turns the records a quarter clockwise; 時計方向/反時計方向 turn them about 10° about the
     ' first point and back; 回転 sets the display angle; each angle item and 太さを角度指定 show the drawing turned by
     ' its angle about the canvas' middle.
     <Fact>
-    Public Sub J19_回転()
+    Public Sub 回転()
         Dim f = 起動()
         クリック(f, 100, 100)
         クリック(f, 200, 100)
@@ -188,10 +188,10 @@ Public Class 編集Tests
         f.Close()
     End Sub
 
-    ' J20: after 全体追加 (z 100), the D回転 item 時計方向1 turns the figure about the vertical axis: y stays, the
+    ' After 全体追加 (z 100), the D回転 item 時計方向1 turns the figure about the vertical axis: y stays, the
     ' x span shrinks, z spreads, and 距離計測 still shows a length of 100.
     <Fact>
-    Public Sub J20_D回転()
+    Public Sub D回転()
         Dim f = 起動()
         クリック(f, 100, 100)
         クリック(f, 200, 100)
@@ -207,9 +207,9 @@ Public Class 編集Tests
         f.Close()
     End Sub
 
-    ' J20: with 個別追加 each click takes Label5 as its z; 距離計測 shows the 3D length and ＺToＸ lays z on x.
+    ' With 個別追加 each click takes Label5 as its z; 距離計測 shows the 3D length and ＺToＸ lays z on x.
     <Fact>
-    Public Sub J20_個別追加()
+    Public Sub 個別追加()
         Dim f = 起動()
         f.個別追加ToolStripMenuItem.PerformClick()
         Assert.Equal("Ｚ値=", f.Label1.Text)
@@ -224,10 +224,10 @@ Public Class 編集Tests
         f.Close()
     End Sub
 
-    ' J21: ソリッド/ブラシ make line starts 40/41 and 戻す gives 1 back; 太さを変換 thins each point by 0.8 of its
+    ' ソリッド/ブラシ make line starts 40/41 and 戻す gives 1 back; 太さを変換 thins each point by 0.8 of its
     ' segments' mean length; 前後入れ替え reverses the strokes; 線に変換 joins everything into one line.
     <Fact>
-    Public Sub J21_Line変換()
+    Public Sub Line変換()
         Dim f = 起動()
         クリック(f, 100, 100)
         クリック(f, 110, 100)
@@ -251,9 +251,9 @@ Public Class 編集Tests
         f.Close()
     End Sub
 
-    ' J22: every replay item draws the records again after the screen was cleared, and leaves them as they were.
+    ' Every replay item draws the records again after the screen was cleared, and leaves them as they were.
     <Fact>
-    Public Sub J22_再生()
+    Public Sub 再生()
         Dim f = 起動()
         クリック(f, 100, 100)
         クリック(f, 300, 100)
@@ -269,10 +269,10 @@ Public Class 編集Tests
         f.Close()
     End Sub
 
-    ' J22: 最終行のみ変換 ends the drawing with a 描画後クリア mark (70); 中間のみ変換 gives the marks before the last
+    ' 最終行のみ変換 ends the drawing with a 描画後クリア mark (70); 中間のみ変換 gives the marks before the last
     ' Label5's wait; コマ送り描画 stops at a mark and goes on after it.
     <Fact>
-    Public Sub J22_描画後クリア()
+    Public Sub 描画後クリア()
         Dim f = 起動()
         クリック(f, 100, 100)
         クリック(f, 200, 100)
@@ -292,9 +292,9 @@ Public Class 編集Tests
         f.Close()
     End Sub
 
-    ' J23: 升目 draws the grid, dark every second line and pale pink between, and takes it away again.
+    ' 升目 draws the grid, dark every second line and pale pink between, and takes it away again.
     <Fact>
-    Public Sub J23_升目()
+    Public Sub 升目()
         Dim f = 起動()
         Dim kk = CInt(f.PictureBox1.Width / 40)
         f.升目ToolStripMenuItem.PerformClick()
@@ -304,7 +304,7 @@ Public Class 編集Tests
         f.Close()
     End Sub
 
-    ' Issue 7: 左上移動 moves an x of 2 like any other x; 右上移動 and 右下移動 put a value that lands on 0 at 0.01,
+    ' 左上移動 moves an x of 2 like any other x; 右上移動 and 右下移動 put a value that lands on 0 at 0.01,
     ' as every move does (Form1.移動.vb:380), not at the point's x + 0.01.
     <Fact>
     Public Sub 斜め移動で0や2に着く値()
@@ -328,7 +328,7 @@ Public Class 編集Tests
         f.Close()
     End Sub
 
-    ' Issue 7: at 回転角 45 the numpad turns one step like the arrows, so NumPad7 moves straight up.
+    ' At 回転角 45 the numpad turns one step like the arrows, so NumPad7 moves straight up.
     <Fact>
     Public Sub 回転角45のテンキー7は上移動()
         Dim f = 起動()
@@ -342,7 +342,7 @@ Public Class 編集Tests
         f.Close()
     End Sub
 
-    ' Issue 7: with 拡張設定 2 the numbered join of 連続呼び出し reads \結合用\n.csv.
+    ' With 拡張設定 2 the numbered join of 連続呼び出し reads \結合用\n.csv.
     <Fact>
     Public Sub 拡張設定2の連続呼び出しはcsvを結合()
         Dim f = 起動()
@@ -361,7 +361,7 @@ Public Class 編集Tests
         f.Close()
     End Sub
 
-    ' J20: 距離計測 counts every segment of a stroke: (100,100)-(130,140)-(160,180) is 100, not 50.
+    ' 距離計測 counts every segment of a stroke: (100,100)-(130,140)-(160,180) is 100, not 50.
     <Fact>
     Public Sub 距離計測は線の全区間()
         Dim f = 起動()
@@ -373,7 +373,7 @@ Public Class 編集Tests
         f.Close()
     End Sub
 
-    ' J20, J22: 通常描画, and 再描画 through Paint (issue 16), draw a segment whose two ends coincide as that point,
+    ' 通常描画, and 再描画 through Paint, draw a segment whose two ends coincide as that point,
     ' not as a copy of the one before.
     <Fact>
     Public Sub 通常描画も再描画も重なる2点を点で()
@@ -390,18 +390,18 @@ Public Class 編集Tests
         f.Close()
     End Sub
 
-    ' J10: 四角1 > グラデーション with nothing drawn changes nothing.
+    ' 四角1 > グラデーション with nothing drawn changes nothing.
     <Fact>
-    Public Sub J10_何もない時のグラデーション()
+    Public Sub 何もない時のグラデーション()
         Dim f = 起動()
         f.グラデーションToolStripMenuItem3.PerformClick()
         Assert.Equal({0, 0}, 型(f, 2))
         f.Close()
     End Sub
 
-    ' J12: a 5 typed into the text box adds no dot, and the text goes on the user's line.
+    ' A 5 typed into the text box adds no dot, and the text goes on the user's line.
     <Fact>
-    Public Sub J12_文字列に5を打つ()
+    Public Sub 文字列に5を打つ()
         Dim f = 起動()
         クリック(f, 100, 100)
         クリック(f, 300, 100)
@@ -416,9 +416,9 @@ Public Class 編集Tests
         f.Close()
     End Sub
 
-    ' J22: in コマ送り mode, clicking the 描画 and 描画1 parents leaves the frame where it was.
+    ' In コマ送り mode, clicking the 描画 and 描画1 parents leaves the frame where it was.
     <Fact>
-    Public Sub J22_描画の親メニューでコマが進まない()
+    Public Sub 描画の親メニューでコマが進まない()
         Dim f = 起動()
         クリック(f, 100, 100)
         クリック(f, 200, 100)
@@ -435,9 +435,9 @@ Public Class 編集Tests
         f.Close()
     End Sub
 
-    ' J11: ペイント変換 turns a dot followed by a line into two filled outlines; the line after the dot is not skipped.
+    ' ペイント変換 turns a dot followed by a line into two filled outlines; the line after the dot is not skipped.
     <Fact>
-    Public Sub J11_点の次の線もペイント変換()
+    Public Sub 点の次の線もペイント変換()
         Dim f = 起動()
         クリック(f, 100, 100)
         クリック(f, 5, 5, MouseButtons.Right)
@@ -448,9 +448,9 @@ Public Class 編集Tests
         f.Close()
     End Sub
 
-    ' J19: 時計方向 and 反時計方向 turn a ソリッド line without bending it: its start row keeps one point and its length stays 100.
+    ' 時計方向 and 反時計方向 turn a ソリッド line without bending it: its start row keeps one point and its length stays 100.
     <Fact>
-    Public Sub J19_座標回転は形を保つ()
+    Public Sub 座標回転は形を保つ()
         Dim f = 起動()
         クリック(f, 100, 100)
         クリック(f, 200, 100)
@@ -464,9 +464,9 @@ Public Class 編集Tests
         f.Close()
     End Sub
 
-    ' J19: with 直前のデータを追加, keys 1 and 3 add the first Label5 rows turned about 40° one way or the other; the copy keeps its length.
+    ' With 直前のデータを追加, keys 1 and 3 add the first Label5 rows turned about 40° one way or the other; the copy keeps its length.
     <Fact>
-    Public Sub J19_行追加の回転は長さを保つ()
+    Public Sub 行追加の回転は長さを保つ()
         Dim f = 起動()
         クリック(f, 100, 100)
         クリック(f, 200, 100)
@@ -481,10 +481,10 @@ Public Class 編集Tests
         f.Close()
     End Sub
 
-    ' J17: 拡大縮小, and the 90 percent fit that follows a load, leave a circle's settings row out of the width
+    ' 拡大縮小, and the 90 percent fit that follows a load, leave a circle's settings row out of the width
     ' whatever row suu is on: a dot after the circle does not shrink the fit.
     <Fact>
-    Public Sub J17_拡大縮小は図形の設定値を幅に数えない()
+    Public Sub 拡大縮小は図形の設定値を幅に数えない()
         Dim f = 起動()
         Dim w = f.PictureBox1.Width, h = f.PictureBox1.Height
         For Each 割合 In {1.0, 0.9}
@@ -502,9 +502,9 @@ Public Class 編集Tests
         f.Close()
     End Sub
 
-    ' J31: with the record table full, each digit of 直前のデータを追加 says so, and the program goes on.
+    ' With the record table full, each digit of 直前のデータを追加 says so, and the program goes on.
     <Fact>
-    Public Sub J31_表が一杯なら追加しない()
+    Public Sub 表が一杯なら追加しない()
         Dim f = 起動()
         f.直前のデータを追加ToolStripMenuItem.PerformClick()
         f.Label5.Text = "1"
@@ -520,9 +520,9 @@ Public Class 編集Tests
         f.Close()
     End Sub
 
-    ' J31: a copy that fills a gap leaves the record after it as it was (拡張設定 2 recolours the copies only).
+    ' A copy that fills a gap leaves the record after it as it was (拡張設定 2 recolours the copies only).
     <Fact>
-    Public Sub J31_隙間を埋めた写しの次は変えない()
+    Public Sub 隙間を埋めた写しの次は変えない()
         Dim f = 起動()
         クリック(f, 100, 100)
         クリック(f, 150, 120)
@@ -544,9 +544,9 @@ Public Class 編集Tests
         f.Close()
     End Sub
 
-    ' J21: 前後入れ替え carries a text's string along with its record.
+    ' 前後入れ替え carries a text's string along with its record.
     <Fact>
-    Public Sub J21_前後入れ替えは文字も運ぶ()
+    Public Sub 前後入れ替えは文字も運ぶ()
         Dim f = 起動()
         クリック(f, 100, 100)
         クリック(f, 300, 100)
@@ -559,9 +559,9 @@ Public Class 編集Tests
         f.Close()
     End Sub
 
-    ' J21: after a longer list was reversed and undone, a shorter one reverses alone.
+    ' After a longer list was reversed and undone, a shorter one reverses alone.
     <Fact>
-    Public Sub J21_短い列の前後入れ替え()
+    Public Sub 短い列の前後入れ替え()
         Dim f = 起動()
         クリック(f, 100, 100)
         クリック(f, 150, 120)
@@ -599,9 +599,9 @@ Public Class 編集Tests
         Next
     End Sub
 
-    ' J22: 間隔 (描画タイプ 1) replays a freehand stroke, whose type 4 records no type 2 comes before.
+    ' 間隔 (描画タイプ 1) replays a freehand stroke, whose type 4 records no type 2 comes before.
     <Fact>
-    Public Sub J22_間隔で自由曲線()
+    Public Sub 間隔で自由曲線()
         Dim f = 起動()
         自由曲線を引く(f)
         f.Refresh()
@@ -610,9 +610,9 @@ Public Class 編集Tests
         f.Close()
     End Sub
 
-    ' J14, J43: 一つ戻す in 拡張設定 redraws through Paint with 描画タイプ 1, here a freehand stroke.
+    ' 一つ戻す in 拡張設定 redraws through Paint with 描画タイプ 1, here a freehand stroke.
     <Fact>
-    Public Sub J14_拡張設定で自由曲線を一つ戻す()
+    Public Sub 拡張設定で自由曲線を一つ戻す()
         Dim f = 起動()
         自由曲線を引く(f)
         f.拡張設定ToolStripMenuItem.PerformClick()
@@ -621,10 +621,10 @@ Public Class 編集Tests
         f.Close()
     End Sub
 
-    ' J11, J22: a line that ペイント変換 makes a polygon of 角max + 1 points (it adds one after the first) fills
+    ' A line that ペイント変換 makes a polygon of 角max + 1 points (it adds one after the first) fills
     ' with its first 角max points, in 描画 and 影描画; with 角max + 2 points 影描画 also takes the first 角max.
     <Fact>
-    Public Sub J11_角maxを超える多角形()
+    Public Sub 角maxを超える多角形()
         Dim f = 起動()
         Dim 赤 = Color.Red.ToArgb()
         For Each 頂点数 In {300, 301}
@@ -647,10 +647,10 @@ Public Class 編集Tests
         f.Close()
     End Sub
 
-    ' J22: 円 makes every record a circle (type 80); the replay leaves suu on the last one, so the next click
+    ' 円 makes every record a circle (type 80); the replay leaves suu on the last one, so the next click
     ' goes right after it.
     <Fact>
-    Public Sub J22_円のあとのクリック()
+    Public Sub 円のあとのクリック()
         Dim f = 起動()
         クリック(f, 100, 100)
         クリック(f, 200, 100)
@@ -662,10 +662,10 @@ Public Class 編集Tests
         f.Close()
     End Sub
 
-    ' J19, J12, J22: 回転 1° turns the whole drawing, the dot after a text record too: (600, 300) goes to (595, 310);
+    ' 回転 1° turns the whole drawing, the dot after a text record too: (600, 300) goes to (595, 310);
     ' 影付き描画 turns its shadow, 3 px down and right, with it.
     <Fact>
-    Public Sub J19_文字のあとも回転()
+    Public Sub 文字のあとも回転()
         Dim f = 起動()
         クリック(f, 100, 100)
         クリック(f, 300, 100)
@@ -681,7 +681,7 @@ Public Class 編集Tests
         f.Close()
     End Sub
 
-    ' J14, J22: with 拡張設定1, an undo whose replay stops at a 描画後クリア mark leaves 描画タイプ 1, as 間隔 sets
+    ' With 拡張設定1, an undo whose replay stops at a 描画後クリア mark leaves 描画タイプ 1, as 間隔 sets
     ' it. The next click and the next width preset (which adds a point in that mode) still end, and draw their
     ' segment in dots 10 px apart, as 間隔 does.
     <Fact>

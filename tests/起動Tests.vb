@@ -1,8 +1,8 @@
 Public Class 起動Tests
 
-    ' J1: the window opens with its menus, the grey canvas sized from the form, width 10 and the swatches.
+    ' The window opens with its menus, the grey canvas sized from the form, width 10 and the swatches.
     <Fact>
-    Public Sub J1_起動()
+    Public Sub 起動すると描画面が出る()
         Dim f = 起動()
         Assert.Equal("ﾌｧｲﾙ", f.MenuStrip1.Items(0).Text)
         Assert.Equal(f.ﾌｧｲﾙToolStripMenuItem, f.SaveToolStripMenuItem.OwnerItem)

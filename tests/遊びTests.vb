@@ -44,9 +44,9 @@ Public Class 遊びTests
         Return 記録.ToString()
     End Function
 
-    ' J35: the calendar picture is loaded; a day written on a line is added again at the mouse by Insert.
+    ' The calendar picture is loaded; a day written on a line is added again at the mouse by Insert.
     <Fact>
-    Public Sub J35_カレンダーに日を足す()
+    Public Sub カレンダーに日を足す()
         Dim f = 起動()
         f.カレンダー呼び出しToolStripMenuItem.PerformClick()
         Assert.Equal(Image.FromFile(IO.Path.Combine(デスク, "カレンダー", "カレンダー.jpg")).Size, f.PictureBox1.Image.Size)
@@ -63,9 +63,9 @@ Public Class 遊びTests
         f.Close()
     End Sub
 
-    ' J36: the table tennis court is loaded, clicks record the ball frame by frame and F6 (時間描画) replays them.
+    ' The table tennis court is loaded, clicks record the ball frame by frame and F6 (時間描画) replays them.
     <Fact>
-    Public Sub J36_卓球のラリーを再生する()
+    Public Sub 卓球のラリーを再生する()
         Dim ラリー = IO.Path.Combine(IO.Path.GetTempPath(), "ラリー.txt")
         IO.File.WriteAllText(ラリー, "0" & vbCrLf)
         Dim f = 起動()
@@ -85,9 +85,9 @@ Public Class 遊びTests
         f.Close()
     End Sub
 
-    ' J37: the board is laid from 10000; a click puts a stone on the nearest point and writes the move in the list.
+    ' The board is laid from 10000; a click puts a stone on the nearest point and writes the move in the list.
     <Fact>
-    Public Sub J37_碁盤に石を置く()
+    Public Sub 碁盤に石を置く()
         Dim f = 起動()
         f.碁盤ToolStripMenuItem.PerformClick()
         Application.DoEvents()
@@ -105,10 +105,10 @@ Public Class 遊びTests
         f.Close()
     End Sub
 
-    ' J38: the pistol and the targets are loaded; the gun follows the mouse, and a shot on the small target
+    ' The pistol and the targets are loaded; the gun follows the mouse, and a shot on the small target
     ' leaves its hit on the big one, which Paint keeps, and plays the shot sound through Class1.
     <Fact>
-    Public Sub J38_射撃で撃つ()
+    Public Sub 射撃で撃つ()
         Dim f = 起動()
         答える("OK", IO.Path.Combine(デスク, "ピストル.mem"))
         f.射撃呼出ToolStripMenuItem.PerformClick()
@@ -126,9 +126,9 @@ Public Class 遊びTests
         f.Close()
     End Sub
 
-    ' J39: a click ticks an item of Sample.txt; under 拡張設定 1 a click shows that slot's text large.
+    ' A click ticks an item of Sample.txt; under 拡張設定 1 a click shows that slot's text large.
     <Fact>
-    Public Sub J39_チェックリストに印を付け拡大する()
+    Public Sub チェックリストに印を付け拡大する()
         Dim f = 起動()
         答える(IO.Path.Combine(デスク, "チェックリスト", "Sample.txt"))
         f.チェックリスト呼出ToolStripMenuItem.PerformClick()
@@ -143,9 +143,9 @@ Public Class 遊びTests
         f.Close()
     End Sub
 
-    ' J40: the 5-7-5-7-7 format on its backing paper takes the poem's lines, shown by the slideshow keys.
+    ' The 5-7-5-7-7 format on its backing paper takes the poem's lines, shown by the slideshow keys.
     <Fact>
-    Public Sub J40_短歌を台紙に載せる()
+    Public Sub 短歌を台紙に載せる()
         Dim f = 起動()
         答える(IO.Path.Combine(デスク, "短歌等", "フォーマット", "５７５７７フォーマット.txt"), IO.Path.Combine(デスク, "短歌等", "短歌.txt"), "OK")
         f.短歌等ToolStripMenuItem.PerformClick()
@@ -157,10 +157,10 @@ Public Class 遊びTests
         f.Close()
     End Sub
 
-    ' J41: サンプル.txt's three frames (red, green, blue discs) shown one by one by a click, Space, Home,
+    ' サンプル.txt's three frames (red, green, blue discs) shown one by one by a click, Space, Home,
     ' Down, Right and Left.
     <Fact>
-    Public Sub J41_スライドショーをコマ送りする()
+    Public Sub スライドショーをコマ送りする()
         Dim f = 起動()
         答える(IO.Path.Combine(デスク, "スライドショー", "サンプル.txt"), "OK")
         f.スライドショーToolStripMenuItem.PerformClick()
@@ -175,10 +175,10 @@ Public Class 遊びTests
         f.Close()
     End Sub
 
-    ' J42: with the keyboard up, keys play their notes (the stand-in logs them) and are recorded from 10000;
+    ' With the keyboard up, keys play their notes (the stand-in logs them) and are recorded from 10000;
     ' Back takes the last one off and Alt+C clears them while the layout at 20000 stays.
     <Fact>
-    Public Sub J42_鍵盤で弾いて記録し戻す()
+    Public Sub 鍵盤で弾いて記録し戻す()
         Dim ピアノ = IO.Path.Combine(デスク, "MIDI関係", "ピアノ.txt")
         Dim f = 起動()
         答える(ピアノ, ピアノ, "OK")
@@ -197,10 +197,10 @@ Public Class 遊びTests
         f.Close()
     End Sub
 
-    ' J42: 楽器呼出 sets both instruments from their files; MIDI plays the recorded notes after the
+    ' 楽器呼出 sets both instruments from their files; MIDI plays the recorded notes after the
     ' program change of the first.
     <Fact>
-    Public Sub J42_楽器を選んで再生する()
+    Public Sub 楽器を選んで再生する()
         Dim ピアノ = IO.Path.Combine(デスク, "MIDI関係", "ピアノ.txt")
         Dim f = 起動()
         答える(ピアノ, ピアノ, "OK")
@@ -214,10 +214,10 @@ Public Class 遊びTests
         f.Close()
     End Sub
 
-    ' J43: 拡張設定 and 拡張２設定 light their lamps (1 gold, then 3 with 拡張２ yellow-green); Ctrl+0 turns both
+    ' 拡張設定 and 拡張２設定 light their lamps (1 gold, then 3 with 拡張２ yellow-green); Ctrl+0 turns both
     ' off and Ctrl+2 lights the second alone.
     <Fact>
-    Public Sub J43_拡張設定のランプ()
+    Public Sub 拡張設定のランプ()
         Dim f = 起動()
         f.拡張設定ToolStripMenuItem.PerformClick()
         Assert.Equal({1, Color.Gold.ToArgb(), Color.White.ToArgb()}, ランプ(f))
@@ -230,10 +230,10 @@ Public Class 遊びTests
         f.Close()
     End Sub
 
-    ' J43: under a mode Enter toggles the stroke start (ren 1 cross / 2 default); Ren1 sets it back to 1.
+    ' Under a mode Enter toggles the stroke start (ren 1 cross / 2 default); Ren1 sets it back to 1.
     ' A loader then ends the mode through 拡張設定クリア: both lamps white again.
     <Fact>
-    Public Sub J43_線の始まりと設定クリア()
+    Public Sub 線の始まりと設定クリア()
         Dim f = 起動()
         キー(f, Keys.D5 Or Keys.Control)
         f.Ren1ToolStripMenuItem.PerformClick()
@@ -249,9 +249,9 @@ Public Class 遊びTests
         f.Close()
     End Sub
 
-    ' J35: Insert with nothing drawn on the calendar adds nothing.
+    ' Insert with nothing drawn on the calendar adds nothing.
     <Fact>
-    Public Sub J35_何もない時のInsert()
+    Public Sub 何もない時のInsert()
         Dim f = 起動()
         f.カレンダー呼び出しToolStripMenuItem.PerformClick()
         移る(f, 300, 400)
@@ -260,9 +260,9 @@ Public Class 遊びTests
         f.Close()
     End Sub
 
-    ' J39: a right click un-ticks in the background colour after the earlier tick, and the next tick has the tick colour.
+    ' A right click un-ticks in the background colour after the earlier tick, and the next tick has the tick colour.
     <Fact>
-    Public Sub J39_チェックリストの印を消す()
+    Public Sub チェックリストの印を消す()
         Dim f = 起動()
         答える(IO.Path.Combine(デスク, "チェックリスト", "Sample.txt"))
         f.チェックリスト呼出ToolStripMenuItem.PerformClick()
@@ -275,9 +275,9 @@ Public Class 遊びTests
         f.Close()
     End Sub
 
-    ' J40: with the format dialog cancelled on a fresh start the program goes on with no backdrop.
+    ' With the format dialog cancelled on a fresh start the program goes on with no backdrop.
     <Fact>
-    Public Sub J40_フォーマットを選ばずに進む()
+    Public Sub フォーマットを選ばずに進む()
         Dim f = 起動()
         答える("Cancel", "Cancel", "OK")
         f.短歌等ToolStripMenuItem.PerformClick()
@@ -286,9 +286,9 @@ Public Class 遊びTests
         f.Close()
     End Sub
 
-    ' J42: after 楽器呼出 the next key sounds at once.
+    ' After 楽器呼出 the next key sounds at once.
     <Fact>
-    Public Sub J42_楽器呼出の後の鍵が鳴る()
+    Public Sub 楽器呼出の後の鍵が鳴る()
         Dim ピアノ = IO.Path.Combine(デスク, "MIDI関係", "ピアノ.txt")
         Dim f = 起動()
         答える(ピアノ, ピアノ, "OK")
@@ -299,9 +299,9 @@ Public Class 遊びTests
         f.Close()
     End Sub
 
-    ' J38: all five small targets are loaded one after another and drawn.
+    ' All five small targets are loaded one after another and drawn.
     <Fact>
-    Public Sub J38_小的が五つとも見える()
+    Public Sub 小的が五つとも見える()
         Dim f = 起動()
         答える("OK", IO.Path.Combine(デスク, "ピストル.mem"))
         f.射撃呼出ToolStripMenuItem.PerformClick()
@@ -314,9 +314,9 @@ Public Class 遊びTests
         f.Close()
     End Sub
 
-    ' J41: End shows the last of サンプル.txt's three frames.
+    ' End shows the last of サンプル.txt's three frames.
     <Fact>
-    Public Sub J41_スライドショーの最後へ()
+    Public Sub スライドショーの最後へ()
         Dim f = 起動()
         答える(IO.Path.Combine(デスク, "スライドショー", "サンプル.txt"), "OK")
         f.スライドショーToolStripMenuItem.PerformClick()
@@ -325,9 +325,9 @@ Public Class 遊びTests
         f.Close()
     End Sub
 
-    ' J42: Q then Z plays a three-note chord and records it, as a four-note one is.
+    ' Q then Z plays a three-note chord and records it, as a four-note one is.
     <Fact>
-    Public Sub J42_三和音を弾いて記録する()
+    Public Sub 三和音を弾いて記録する()
         Dim ピアノ = IO.Path.Combine(デスク, "MIDI関係", "ピアノ.txt")
         Dim f = 起動()
         答える(ピアノ, ピアノ, "OK")
@@ -341,9 +341,9 @@ Public Class 遊びTests
         f.Close()
     End Sub
 
-    ' J37: a repaint of the board between moves keeps the numbering: ● is move 1 and ○ move 2.
+    ' A repaint of the board between moves keeps the numbering: ● is move 1 and ○ move 2.
     <Fact>
-    Public Sub J37_再描画しても手数が続く()
+    Public Sub 再描画しても手数が続く()
         Dim f = 起動()
         f.碁盤ToolStripMenuItem.PerformClick()
         f.PictureBox1.Refresh()
@@ -355,9 +355,9 @@ Public Class 遊びTests
         f.Close()
     End Sub
 
-    ' J38: a hit stays after the canvas is repainted (issue 16).
+    ' A hit stays after the canvas is repainted.
     <Fact>
-    Public Sub J38_当たりが再描画後も残る()
+    Public Sub 当たりが再描画後も残る()
         Dim f = 起動()
         答える("OK", IO.Path.Combine(デスク, "ピストル.mem"))
         f.射撃呼出ToolStripMenuItem.PerformClick()
@@ -370,9 +370,9 @@ Public Class 遊びTests
         f.Close()
     End Sub
 
-    ' J37: a repaint between moves keeps the turn's colour: ○ (move 2) takes M1's white, not the board's black (issue 16).
+    ' A repaint between moves keeps the turn's colour: ○ (move 2) takes M1's white, not the board's black.
     <Fact>
-    Public Sub J37_再描画しても石の色が交互()
+    Public Sub 再描画しても石の色が交互()
         Dim f = 起動()
         f.碁盤ToolStripMenuItem.PerformClick()
         クリック(f, 100, 100)
@@ -382,9 +382,9 @@ Public Class 遊びTests
         f.Close()
     End Sub
 
-    ' J37: with 拡張設定2 undo on the board only says so, without a redraw; the next stone still follows the kept ones.
+    ' With 拡張設定2 undo on the board only says so, without a redraw; the next stone still follows the kept ones.
     <Fact>
-    Public Sub J37_待ったの次の石は続きに()
+    Public Sub 待ったの次の石は続きに()
         Dim f = 起動()
         f.碁盤ToolStripMenuItem.PerformClick()
         For n = 1 To 5
@@ -398,9 +398,9 @@ Public Class 遊びTests
         f.Close()
     End Sub
 
-    ' J40: a format file whose header has an empty rotation field still loads its lines.
+    ' A format file whose header has an empty rotation field still loads its lines.
     <Fact>
-    Public Sub J40_回転角の空いたフォーマット()
+    Public Sub 回転角の空いたフォーマット()
         Dim p = IO.Path.Combine(IO.Path.GetTempPath(), "回転角の空いたフォーマット.txt")
         IO.File.WriteAllText(p, ",0" & vbCrLf & "1,100,100,0,0,50,10,0,0,0,A" & vbCrLf & "2,0,0,0,0,70,10,0,0,0,0" & vbCrLf)
         Dim f = 起動()
@@ -411,10 +411,10 @@ Public Class 遊びTests
         f.Close()
     End Sub
 
-    ' J40: a format file with only its header line loads nothing and the program goes on (a watch stops the
+    ' A format file with only its header line loads nothing and the program goes on (a watch stops the
     ' repeat if it would not end).
     <Fact>
-    Public Sub J40_見出しだけのフォーマット()
+    Public Sub 見出しだけのフォーマット()
         Dim p = IO.Path.Combine(IO.Path.GetTempPath(), "見出しだけのフォーマット.txt")
         IO.File.WriteAllText(p, "0" & vbCrLf)
         Dim f = 起動()
@@ -431,10 +431,10 @@ Public Class 遊びTests
         f.Close()
     End Sub
 
-    ' J41: at speed 9 the slideshow's note length goes below 0 after its shift; the note still plays and the
+    ' At speed 9 the slideshow's note length goes below 0 after its shift; the note still plays and the
     ' device closes.
     <Fact>
-    Public Sub J41_速さ9で鳴らす()
+    Public Sub 速さ9で鳴らす()
         Dim f = 起動()
         f.作業フォルダ = "\スライドショー"
         f.Label5.Text = " 9"
@@ -447,9 +447,9 @@ Public Class 遊びTests
         f.Close()
     End Sub
 
-    ' J42: a velocity given in hex with a letter plays at that velocity, single notes and chords.
+    ' A velocity given in hex with a letter plays at that velocity, single notes and chords.
     <Fact>
-    Public Sub J42_16進の強弱で弾く()
+    Public Sub 強弱を16進で読んで弾く()
         Dim f = 起動()
         f.強弱 = "7F"
         Dim 音 = 演奏(Sub()
@@ -461,9 +461,9 @@ Public Class 遊びTests
         f.Close()
     End Sub
 
-    ' J42: a layout file whose header has an empty rotation field still loads its rows.
+    ' A layout file whose header has an empty rotation field still loads its rows.
     <Fact>
-    Public Sub J42_回転角の空いた鍵盤()
+    Public Sub 回転角の空いた鍵盤()
         Dim p = IO.Path.Combine(IO.Path.GetTempPath(), "回転角の空いた鍵盤.txt")
         IO.File.WriteAllText(p, "" & vbCrLf & "1,60,0,0,0,100,24,0,0,0,Z" & vbCrLf)
         Dim f = 起動()
@@ -474,9 +474,9 @@ Public Class 遊びTests
         f.Close()
     End Sub
 
-    ' J37, J38: board and target files whose header has an empty rotation field still load.
+    ' Board and target files whose header has an empty rotation field still load.
     <Fact>
-    Public Sub J37_J38_回転角の空いた盤と的()
+    Public Sub 回転角の空いた盤と的()
         Dim 元 As New Dictionary(Of String, Byte())
         For Each n In {"碁盤/碁盤.txt", "碁盤/枠線.txt", "射撃/ピストル.txt", "射撃/P大的.txt", "射撃/P小的.txt"}
             Dim p = IO.Path.Combine(デスク, n)
