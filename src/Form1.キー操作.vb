@@ -27,9 +27,6 @@ Partial Public Class Form1
         ' presets and point moves below are therefore not reached there.
         If 作業フォルダ = "\３Ｄ図形" Or 作業フォルダ = "手書き風描画" Then
 
-            Dim kk As Integer
-            kk = e.KeyCode
-
             ' NumPad0 and NumPad5 rotate without the axis calls and finish with ピンポイント移動 instead
             ' of paint描画.
             If e.KeyCode = Keys.NumPad0 Then
