@@ -68,7 +68,7 @@ Partial Public Class Form1
         my = data(2, 1)
         ' The scan stops at the first type-0 record. The list must contain that terminator,
         ' because the Do While loop below has no upper bound.
-        For j As Integer = 1 To 60000
+        For j As Integer = 1 To data_suu
             i = j
             If data(5, i) = 0 Then Exit For
             ' A zero coordinate counts as unset and is neither scaled nor moved. Type 2 records
@@ -173,7 +173,7 @@ Partial Public Class Form1
         ky = data(2, 1)
         mx = data(1, 1)
         my = data(2, 1)
-        For j As Integer = 1 To 60000
+        For j As Integer = 1 To data_suu
             i = j
             If data(5, i) = 0 Then Exit For
             If data(1, i) <> 0 And data(5, i) <> 2 And 拡張設定 = 0 Then  'X座標
