@@ -177,9 +177,9 @@ Partial Public Class Form1
             '回転方向 反転
             n = 開始
             Do Until data(5, n) = 0
-                ' For types 10 to 39, the end x of this record and of the next are swapped. The
-                ' next record's field 1 becomes 180 minus its fields 1 and 2, so 30 and 60 give
-                ' 90.
+                ' For types 10 to 39, this record's end x takes the next record's end x, and the
+                ' next record's end x takes this record's start x. The next record's field 1
+                ' becomes 180 minus its fields 1 and 2, so 30 and 60 give 90.
                 If data(5, n) > 9 And data(5, n) < 40 Then
                     x1 = data(1, n)
                     x2 = data(3, n + 1)
@@ -455,7 +455,8 @@ aaa:
     Sub カレンダー行追加()
         Dim i As Integer
         If suu > 1 Then
-            ' This copies fields 1 to 6 only and puts the current colour on both new records.
+            ' For a text pair this copies fields 1 to 6 only and puts the current colour on both
+            ' new records.
             If 文字(suu - 1) <> "" Then
                 i = 1
                 Do
