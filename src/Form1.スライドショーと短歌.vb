@@ -471,7 +471,8 @@ Partial Public Class Form1
                     data(7, i) = Val(stBuffer(7))
                     data(8, i) = Val(stBuffer(8))
                     data(9, i) = Val(stBuffer(9))
-                    ' These types carry no position, so their Y and X rows are forced to 0.
+                    ' These types keep only their first two coordinates, so rows 3 and 4 are
+                    ' forced to 0.
                     If data(5, i) = 60 Or data(5, i) = 61 Or data(5, i) = 70 Or data(5, i) = 90 Or data(5, i) = 91 Or data(5, i) = 96 Then
                         data(3, i) = 0
                         data(4, i) = 0
