@@ -256,7 +256,7 @@ Partial Public Class Form1
 
             strdata = target.ReadLine()
             ' Here the empty check is on the first data line, not the header, so an empty header
-            ' gives one empty field and no row is parsed.
+            ' gives one empty field and leaves 回転角 as it was.
             If strdata = "" Then
                 書太郎 = 1
                 strdata = "0"
