@@ -56,7 +56,7 @@ Partial Public Class Form1
                 書太郎 = 1
                 strLine = "0"
             End If
-            Dim words() As String = strLine.Split(CType(",", Char))
+            Dim words() As String = strLine.Split(","c)
 
             If words(0) <> "" Then
                 回転角 = words(0)
@@ -71,7 +71,7 @@ Partial Public Class Form1
             ' always matches the i-th line after the header.
             While Not (IsNothing(strLine) Or Val(strLine) = 99999)
                 If Val(strLine) <> 0 Then
-                    words = strLine.Split(CType(",", Char))
+                    words = strLine.Split(","c)
                     If words(0) <> "" Then
                         data(1, i) = Val(words(1))
                         data(2, i) = Val(words(2))
@@ -313,7 +313,7 @@ Partial Public Class Form1
             ' file is read. Lines of value 0 are skipped while i still advances.
             While IsNothing(strLine) <> True
                 If Val(strLine) <> 0 Then
-                    words = strLine.Split(CType(",", Char))
+                    words = strLine.Split(","c)
                     If words(0) <> "" Then
                         data(1, i) = Val(words(1))
                         data(2, i) = Val(words(2))
@@ -487,7 +487,7 @@ Partial Public Class Form1
             ' 10, so columns 1 to 4 of the loaded drawing stay. The file needs at least サイクル lines
             ' after the header, or Split gets Nothing.
             While i <> サイクル + 1
-                words = strLine.Split(CType(",", Char))
+                words = strLine.Split(","c)
                 If words(0) <> "" Then
                     data(5, i) = Val(words(5))
                     data(6, i) = Val(words(6))
