@@ -434,9 +434,8 @@ Partial Public Class Form1
         i = 1
         ' i ends as the comma count plus one. サイクル is read only when the header has exactly
         ' one comma, as in "90,3" giving 3.
-        Dim LL = Len(S)
         Dim rr As Integer
-        For rr = 1 To LL
+        For rr = 1 To Len(S)
             If Mid(S, rr, 1) = "," Then
                 i = i + 1
             End If
