@@ -504,7 +504,7 @@ Partial Public Class Form1
 
     Private Sub MIDIToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MIDIToolStripMenuItem.Click
 
-        Dim i As Integer, k As Integer, PictureBox1Bb As Image
+        Dim i As Integer, k As Integer, img As Image
 
         鍵盤()
 
@@ -523,8 +523,8 @@ Partial Public Class Form1
 
         If MIDI拡張設定 <> 4 And MIDI拡張設定 <> 8 Then
 
-            PictureBox1Bb = Image.FromFile(画像ファイル名.Replace("\"c, System.IO.Path.DirectorySeparatorChar))
-            PictureBox1.Image = PictureBox1Bb
+            img = Image.FromFile(画像ファイル名.Replace("\"c, System.IO.Path.DirectorySeparatorChar))
+            PictureBox1.Image = img
             x_max = PictureBox1.Width - Me.Width
             y_max = PictureBox1.Height - Me.Height
 
@@ -584,10 +584,10 @@ Partial Public Class Form1
                 If 拡張設定 <> 1 Then
                     If MIDI拡張設定 <> 6 And 文字(i) <> "" Then
                         画像ファイル名 = stCurrentDir + "\スライドショー\" + 文字(i)
-                        Dim PictureBox1Bb = Image.FromFile(画像ファイル名.Replace("\"c, System.IO.Path.DirectorySeparatorChar))
+                        Dim img = Image.FromFile(画像ファイル名.Replace("\"c, System.IO.Path.DirectorySeparatorChar))
                         ' The previous slide is released before the next takes its place.
                         If PictureBox1.Image IsNot Nothing Then PictureBox1.Image.Dispose()
-                        PictureBox1.Image = PictureBox1Bb
+                        PictureBox1.Image = img
                         x_max = PictureBox1.Width - Me.Width
                         y_max = PictureBox1.Height - Me.Height
                         If 画像縦変換 = 1 Then
