@@ -82,24 +82,24 @@ Partial Public Class Form1
                 座標文 = "0"
             End If
 
-            Dim 文置換 As Integer
+            Dim 項目数 As Integer
             座標 = 座標文.Split(","c)
             If 座標(0) <> "" Then
                 回転角 = 座標(0)
             End If
-            文置換 = 1
+            項目数 = 1
             ' Fields are counted as commas plus one. Only a header of exactly two fields, e.g.
             ' "30,2", sets サイクル (2) besides 回転角 ("30").
             For 位置 = 1 To Len(座標文)
                 If Mid(座標文, 位置, 1) = "," Then
-                    文置換 = 文置換 + 1
+                    項目数 = 項目数 + 1
                 End If
             Next 位置
 
             ' ****************
             ' 裏面用線情報を読込む行を追加
             ' ****************
-            If 文置換 = 2 Then
+            If 項目数 = 2 Then
                 '裏面を含むファイル
                 サイクル = Val(座標(1))
             End If
