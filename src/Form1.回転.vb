@@ -661,7 +661,7 @@ Partial Public Class Form1
         ' データ追加 = 1 overrides both with half.
         Dim 角度 As Object
         If 拡張設定 = 1 Then
-            角度 = 0.018160000000000003
+            角度 = 0.1816 / 10
         Else
             角度 = 0.1816
 
@@ -813,7 +813,7 @@ Partial Public Class Form1
 
         Dim 角度 As Object
         If 拡張設定 = 1 Then
-            角度 = 0.018160000000000003
+            角度 = 0.1816 / 10
         Else
             角度 = 0.1816
 
