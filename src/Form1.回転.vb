@@ -659,7 +659,7 @@ Partial Public Class Form1
 
         ' Radians per step: 0.1816 is about 10.4 degrees; 拡張設定 = 1 gives a tenth of that, and
         ' データ追加 = 1 overrides both with half.
-        Dim 角度 As Object
+        Dim 角度 As Double
         If 拡張設定 = 1 Then
             角度 = 0.1816 / 10
         Else
@@ -745,7 +745,7 @@ Partial Public Class Form1
         End If
 
 
-        Dim 角度 As Object
+        Dim 角度 As Double
         角度 = 0.1816 '度 * π / 180度.
 
         If データ追加 = 1 Then
@@ -811,7 +811,7 @@ Partial Public Class Form1
         End If
 
 
-        Dim 角度 As Object
+        Dim 角度 As Double
         If 拡張設定 = 1 Then
             角度 = 0.1816 / 10
         Else
