@@ -544,15 +544,15 @@ Partial Public Class Form1
 
                 Dim a As Double
                 ' Atan2 takes the X difference first, so the angle is measured from the Y axis;
-                ' 57.2957... converts radians to degrees.
+                ' 180 / Math.PI converts radians to degrees.
                 a = Math.Atan2((data(1, suu - 1) - data(3, suu)), (data(2, suu - 1) - data(4, suu)))
                 ' Atan2 gives -180 to 180 degrees, so the mode-12 branch yields 0 to 360 and the
                 ' other yields 90 to 450, which the wrap below folds back to 0 to 360. Example: dx
                 ' = 0 with dy > 0 gives 270, or 180 in mode 12.
                 If data(1, suu) = 12 Then
-                    a = 90 - 57.29577951308232 * a + 90
+                    a = 90 - 180 / Math.PI * a + 90
                 Else
-                    a = 90 - 57.29577951308232 * a + 180
+                    a = 90 - 180 / Math.PI * a + 180
                 End If
                 If a > 360 Then
                     a -= 360
