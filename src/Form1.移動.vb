@@ -793,30 +793,30 @@ Partial Public Class Form1
                 If i = 1 Then
                     h = j
                     myBrush.Color = System.Drawing.Color.FromArgb(赤2, 緑2, 青2)
-                    g.FillPie(myBrush, x1, y1, 太1, 太1, 0.0F, 360.0F)
+                    g.FillPie(myBrush, x1, y1, 太1, 太1, 0, 360)
                 End If
                 If x1 < x2 And y1 > y2 Then
                     myBrush.Color = System.Drawing.Color.FromArgb(赤2, 緑2, 青2)
-                    g.FillPie(myBrush, x1 + (xx * i), y1 - yy * i, 太1, 太1, 0.0F, 360.0F)
+                    g.FillPie(myBrush, x1 + (xx * i), y1 - yy * i, 太1, 太1, 0, 360)
                 ElseIf x1 > x2 And y1 > y2 Then
                     myBrush.Color = System.Drawing.Color.FromArgb(赤2, 緑2, 青2)
-                    g.FillPie(myBrush, x1 - (xx * i), y1 - yy * i, data(6, suu - 2) + (太さ調整 * i), data(6, suu - 2) + (太さ調整 * i), 0.0F, 360.0F)
+                    g.FillPie(myBrush, x1 - (xx * i), y1 - yy * i, data(6, suu - 2) + (太さ調整 * i), data(6, suu - 2) + (太さ調整 * i), 0, 360)
                     myBrush.Color = System.Drawing.Color.FromArgb(赤2, 緑2, 青2)
-                    g.FillPie(myBrush, x1 - xx * i, y1 - yy * i, 太1, 太1, 0.0F, 360.0F)
+                    g.FillPie(myBrush, x1 - xx * i, y1 - yy * i, 太1, 太1, 0, 360)
                 ElseIf x1 > x2 And y1 < y2 Then
                     myBrush.Color = System.Drawing.Color.FromArgb(赤2, 緑2, 青2)
-                    g.FillPie(myBrush, x1 - (xx * i), y1 + yy * i, 太1, 太1, 0.0F, 360.0F)
+                    g.FillPie(myBrush, x1 - (xx * i), y1 + yy * i, 太1, 太1, 0, 360)
                 ElseIf y1 = y2 And x1 > x2 Then
                     myBrush.Color = System.Drawing.Color.FromArgb(赤2, 緑2, 青2)
-                    g.FillPie(myBrush, x1 - xx * i - ((太1 + (太さ調整 * i)) / 2), y1 - yy * i - ((太1 + (太さ調整 * i)) / 2), 太1 + (太さ調整 * i), 太1 + (太さ調整 * i), 0.0F, 360.0F)
+                    g.FillPie(myBrush, x1 - xx * i - ((太1 + (太さ調整 * i)) / 2), y1 - yy * i - ((太1 + (太さ調整 * i)) / 2), 太1 + (太さ調整 * i), 太1 + (太さ調整 * i), 0, 360)
                 ElseIf x1 = x2 And y1 > y2 Then
                     myBrush.Color = System.Drawing.Color.FromArgb(赤2, 緑2, 青2)
-                    g.FillPie(myBrush, x1, y1 - yy * i, data(6, suu - 2) + (太さ調整 * i), data(6, suu - 2) + (太さ調整 * i), 0.0F, 360.0F)
+                    g.FillPie(myBrush, x1, y1 - yy * i, data(6, suu - 2) + (太さ調整 * i), data(6, suu - 2) + (太さ調整 * i), 0, 360)
                     myBrush.Color = System.Drawing.Color.FromArgb(赤2, 緑2, 青2)
-                    g.FillPie(myBrush, x1, y1 - yy * i, 太1, 太1, 0.0F, 360.0F)
+                    g.FillPie(myBrush, x1, y1 - yy * i, 太1, 太1, 0, 360)
                 Else
                     myBrush.Color = System.Drawing.Color.FromArgb(赤2, 緑2, 青2)
-                    g.FillPie(myBrush, x1 + (xx * i), y1 + yy * i, data(6, suu - 2) + (太さ調整 * i), data(6, suu - 2) + (太さ調整 * i), 0.0F, 360.0F)
+                    g.FillPie(myBrush, x1 + (xx * i), y1 + yy * i, data(6, suu - 2) + (太さ調整 * i), data(6, suu - 2) + (太さ調整 * i), 0, 360)
                 End If
 
             Next
