@@ -536,21 +536,21 @@ Partial Public Class Form1
         Dim fy As Single
         ' Uses the form's size, not the picture box's. Rows 1 and 3 move by minus half the form
         ' width, and rows 2 and 4 by minus half the form height.
-        fx = (-Me.Height) / 2
-        fy = (-Me.Width) / 2
+        fy = (-Me.Height) / 2
+        fx = (-Me.Width) / 2
         i = 1
         While data(5, i) <> 0
             If data(1, i) <> 0 And data(5, i) <> 2 Then
-                data(1, i) = data(1, i) + fy
+                data(1, i) = data(1, i) + fx
             End If
             If data(2, i) <> 0 And data(5, i) <> 2 Then
-                data(2, i) = data(2, i) + fx
+                data(2, i) = data(2, i) + fy
             End If
             If data(3, i) <> 0 Then
-                data(3, i) = data(3, i) + fy
+                data(3, i) = data(3, i) + fx
             End If
             If data(4, i) <> 0 Then
-                data(4, i) = data(4, i) + fx
+                data(4, i) = data(4, i) + fy
             End If
             i = i + 1
         End While
