@@ -504,7 +504,7 @@ Partial Public Class Form1
         PictureBox1.CreateGraphics.Clear(PictureBox1.BackColor)
     End Sub
 
-    Private Sub TexBox1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox1.KeyPress
+    Private Sub TextBox1_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox1.KeyPress
         ' Enter with an empty box opens text entry; with fewer than two records it asks for a line
         ' first; otherwise it turns the last line into a text record.
         If e.KeyChar = ChrW(Keys.Return) Then
