@@ -311,7 +311,7 @@ Partial Public Class Form1
                                 End If
 
 
-                                myBrush.Color = Color.FromArgb(CInt(赤2), CInt(緑2), CInt(青2))
+                                myBrush.Color = Color.FromArgb(赤2, 緑2, 青2)
 
 
                                 ' xx and yy are unsigned, so each branch restores the sign for its
@@ -455,7 +455,7 @@ Partial Public Class Form1
                                         e.Graphics.FillPie(myBrush, x1 - 太1 / 2, y1 - 太1 / 2, 太1, 太1, 0, 360)
                                     End If
 
-                                    myBrush.Color = Color.FromArgb(CInt(赤2), CInt(緑2), CInt(青2))
+                                    myBrush.Color = Color.FromArgb(赤2, 緑2, 青2)
                                     If x1 < x2 And y1 > y2 Then
                                         e.Graphics.FillPie(myBrush, x1 + xx * i - (太1 + 太さ調整 * i) / 2, y1 - yy * i - (太1 + 太さ調整 * i) / 2, 太1 + 太さ調整 * i, 太1 + 太さ調整 * i, 0, 360)
                                     ElseIf x1 > x2 And y1 > y2 Then
@@ -548,7 +548,7 @@ Partial Public Class Form1
                             End If
                             myBrush.Color = Color.FromArgb(赤, 緑, 青)
 
-                            e.Graphics.FillPie(myBrush, x1, y1, Abs(x1 - x2), Abs(y1 - y2), CSng(開始角度), CSng(描画角度))
+                            e.Graphics.FillPie(myBrush, x1, y1, Abs(x1 - x2), Abs(y1 - y2), 開始角度, 描画角度)
                             m = 11
                         End If
 
@@ -579,7 +579,7 @@ Partial Public Class Form1
                             ' its background from the partner record's colour.
                             Dim hb As HatchBrush = New HatchBrush(HatchStyle.Weave, Color.FromArgb(CInt(R1), CInt(G1), CInt(B1)), Color.FromArgb(CInt(R2), CInt(G2), CInt(B2)))
 
-                            e.Graphics.FillPie(hb, x1, y1, Abs(x1 - x2), Abs(y1 - y2), CSng(開始角度), CSng(描画角度))
+                            e.Graphics.FillPie(hb, x1, y1, Abs(x1 - x2), Abs(y1 - y2), 開始角度, 描画角度)
                             m = 12
                         End If
 
@@ -817,8 +817,8 @@ Partial Public Class Form1
                             ' With a height of 400, a rectangle from y = 100 to 300 shows only the
                             ' middle half of the blend.
                             Dim pnt1, pnt2 As Point
-                            pnt1 = New Point(CInt(0), CInt(0))
-                            pnt2 = New Point(CInt(0), CInt(PictureBox1.Height))
+                            pnt1 = New Point(0, 0)
+                            pnt2 = New Point(0, PictureBox1.Height)
 
                             Dim lgb As LinearGradientBrush = New LinearGradientBrush(pnt1, pnt2, Color.FromArgb(CInt(R1), CInt(G1), CInt(B1)), _
                                      Color.FromArgb(CInt(R2), CInt(G2), CInt(B2)))
@@ -987,22 +987,22 @@ Partial Public Class Form1
                                 ' filled shape is then the real outline closed back to the first
                                 ' vertex.
                                 For suuu As Integer = i To 角max
-                                    xsa(suuu) = CSng(data(3, Suunn))
-                                    ysa(suuu) = CSng(data(4, Suunn))
+                                    xsa(suuu) = data(3, Suunn)
+                                    ysa(suuu) = data(4, Suunn)
                                 Next
                             Else
                                 i = 1
                                 For suuu As Integer = n To Suunn
-                                    xsa(i) = CSng(data(3, suuu))
-                                    ysa(i) = CSng(data(4, suuu))
+                                    xsa(i) = data(3, suuu)
+                                    ysa(i) = data(4, suuu)
                                     i = i + 1
                                 Next
                                 ' For example, with n = 21 and the 61 at record 26, xsa(1) to
                                 ' xsa(5) come from records 21 to 25, and every later slot is a
                                 ' copy of record 25.
                                 For suuu As Integer = i To 角max
-                                    xsa(suuu) = CSng(data(3, Suunn))
-                                    ysa(suuu) = CSng(data(4, Suunn))
+                                    xsa(suuu) = data(3, Suunn)
+                                    ysa(suuu) = data(4, Suunn)
                                 Next
                             End If
 
@@ -1343,7 +1343,7 @@ Partial Public Class Form1
                 e.Graphics.FillPie(myBrush, _
                  (点位置X), _
                  (点位置Y), _
-                 CSng(太さ), CSng(太さ), 0, 360)
+                 太さ, 太さ, 0, 360)
             End If
 
         End If
