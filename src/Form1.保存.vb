@@ -49,11 +49,10 @@ Partial Public Class Form1
 
             i = 1
             line = cw.ReadLine()
-            Dim s As String = line
 
             ' The first line is a header whose first field is the line width. If that field is
             ' empty, the loop below reads every line but stores none of them.
-            d = Split(s, ",")
+            d = Split(line, ",")
             If d(0) <> "" Then
                 太さ = d(0)
             End If
@@ -73,8 +72,7 @@ Partial Public Class Form1
                 ' A line whose value is 99999 is skipped, but i still advances, so that slot keeps
                 ' whatever it held before.
                 If Val(line) <> 99999 Then
-                    Dim s2 As String = line
-                    d = s2.Split(",")
+                    d = line.Split(",")
                     If d(0) <> "" Then
 
                         ' Each data line needs at least 11 comma-separated fields, because field
