@@ -398,11 +398,11 @@ kkk:
                                 If オカリナ = 1 Then
                                 Else
                                     myBrush.Color = Color.FromArgb(0, 0, 0)
-                                    Graphics1.FillRectangle(myBrush, data(1, suu) + 5, data(2, suu) - 45, Math.Abs(+8), Math.Abs(+60))
+                                    Graphics1.FillRectangle(myBrush, data(1, suu) + 5, data(2, suu) - 45, 8, 60)
                                     myBrush.Color = Color.FromArgb(255, 255, 213)
-                                    Graphics1.FillRectangle(myBrush, data(1, suu) - 25, data(2, suu) - 131, Math.Abs(+45), Math.Abs(+10))
+                                    Graphics1.FillRectangle(myBrush, data(1, suu) - 25, data(2, suu) - 131, 45, 10)
                                     myBrush.Color = Color.FromArgb(255, 255, 213)
-                                    Graphics1.FillRectangle(myBrush, data(1, suu) - 25, data(2, suu) + 28, Math.Abs(+45), Math.Abs(+10))
+                                    Graphics1.FillRectangle(myBrush, data(1, suu) - 25, data(2, suu) + 28, 45, 10)
                                     myBrush.Color = Color.FromArgb(data(7, suu), data(8, suu), data(9, suu))
                                 End If
                                 ' 鍵盤位置表示停止 = 0 draws the circle white and 3 pixels to the left.
@@ -422,7 +422,7 @@ kkk:
                                 If オカリナ = 1 Then
                                 Else
                                     myBrush.Color = Color.FromArgb(255, 255, 213)
-                                    Graphics1.FillRectangle(myBrush, data(1, suu) - 27, data(2, suu) + 70, Math.Abs(+54), Math.Abs(+10))
+                                    Graphics1.FillRectangle(myBrush, data(1, suu) - 27, data(2, suu) + 70, 54, 10)
                                     myBrush.Color = Color.FromArgb(data(7, suu), data(8, suu), data(9, suu))
                                 End If
                                 If 鍵盤位置表示停止 = 0 Then
