@@ -92,9 +92,8 @@ Partial Public Class Form1
                         Label5.Text = Str(Val(Label5.Text) - 1)
                         If Val(Label5.Text) = 0 Then
                             MsgBox("指定範囲を超えましたのでペイントを終了します。", MsgBoxStyle.Exclamation, "ガイド")
-                            ' The 61 marker sits one past the last record only while 描画() runs;
-                            ' suu is stepped back afterwards, so the point added below overwrites
-                            ' it.
+                            ' The 61 marker goes one past the last record and stays: 描画() leaves
+                            ' suu on it, so the point added below goes after it.
                             suu = suu + 1
                             多角形 = 0
                             data(5, suu) = 61
