@@ -92,12 +92,12 @@ Partial Public Class Form1
                             ' and then 6.
                             i4 = CInt(data(6, suu) / 2 + 影)
                             myBrush.Color = Color.FromArgb(M2赤, M2緑, M2青)
-                            g.FillPie(myBrush, data(3, suu) - i4, data(4, suu) - i4, data(6, suu), data(6, suu), CSng(0), CSng(360))
+                            g.FillPie(myBrush, data(3, suu) - i4, data(4, suu) - i4, data(6, suu), data(6, suu), 0, 360)
                             myPen.Color = Color.FromArgb(M2赤, M2緑, M2青)
                             ' The pen width here is the Label5 value itself, without the 3 that is
                             ' added to the shift.
                             myPen.Width = Val(Label5.Text)
-                            g.DrawArc(myPen, data(3, suu) - i4, data(4, suu) - i4, data(6, suu), data(6, suu), CSng(0), CSng(360))
+                            g.DrawArc(myPen, data(3, suu) - i4, data(4, suu) - i4, data(6, suu), data(6, suu), 0, 360)
                             suu = suu + 1
                         End While
                         suu = suu - 1
@@ -107,7 +107,7 @@ Partial Public Class Form1
                     ' the record before each of them.
                     Case 1.0F '丸 
                         myBrush.Color = Color.FromArgb(M2赤, M2緑, M2青)
-                        g.FillPie(myBrush, data(1, suu) - data(6, suu) / 2 + ずらしX, data(2, suu) - data(6, suu) / 2 + ずらしY, data(6, suu), data(6, suu), CSng(0), CSng(360))
+                        g.FillPie(myBrush, data(1, suu) - data(6, suu) / 2 + ずらしX, data(2, suu) - data(6, suu) / 2 + ずらしY, data(6, suu), data(6, suu), 0, 360)
                         i0 = 1
                     ' Mode 2 is a continuation record. What it draws depends on i0 and on the
                     ' record before it, which it reads at suu − 1, so a mode 2 record relies on
@@ -200,7 +200,7 @@ saisyo15101:
                                 ' point, so the stroke begins there rather than one step along.
                                 If i = 1 Then
                                     myBrush.Color = Color.FromArgb(M2赤, M2緑, M2青)
-                                    g.FillPie(myBrush, CSng(x1 - 太1 / 2), CSng(y1 - 太1 / 2), CSng(太1), CSng(太1), CSng(0), CSng(360))
+                                    g.FillPie(myBrush, CSng(x1 - 太1 / 2), CSng(y1 - 太1 / 2), CSng(太1), CSng(太1), 0, 360)
                                 End If
                                 myBrush.Color = Color.FromArgb(M2赤, M2緑, M2青)
                                 ' The quadrant names follow screen rows: y1 > y2 means the end
@@ -208,17 +208,17 @@ saisyo15101:
                                 ' one going down, falls through to the last branch, which steps in
                                 ' +x and +y; the zero step keeps it on its line.
                                 If x1 < x2 And y1 > y2 Then
-                                    g.FillPie(myBrush, CSng(x1 + xx * i - (太1 + 太さ調整 * i) / 2), CSng(y1 - yy * i - (太1 + 太さ調整 * i) / 2), CSng(太1 + 太さ調整 * i), CSng(太1 + 太さ調整 * i), CSng(0), CSng(360)) '第1象限(右上)
+                                    g.FillPie(myBrush, CSng(x1 + xx * i - (太1 + 太さ調整 * i) / 2), CSng(y1 - yy * i - (太1 + 太さ調整 * i) / 2), CSng(太1 + 太さ調整 * i), CSng(太1 + 太さ調整 * i), 0, 360) '第1象限(右上)
                                 ElseIf x1 > x2 And y1 > y2 Then
-                                    g.FillPie(myBrush, CSng(x1 - xx * i - (太1 + 太さ調整 * i) / 2), CSng(y1 - yy * i - (太1 + 太さ調整 * i) / 2), CSng(太1 + 太さ調整 * i), CSng(太1 + 太さ調整 * i), CSng(0), CSng(360)) '第2象限(左上)
+                                    g.FillPie(myBrush, CSng(x1 - xx * i - (太1 + 太さ調整 * i) / 2), CSng(y1 - yy * i - (太1 + 太さ調整 * i) / 2), CSng(太1 + 太さ調整 * i), CSng(太1 + 太さ調整 * i), 0, 360) '第2象限(左上)
                                 ElseIf x1 > x2 And y1 < y2 Then
-                                    g.FillPie(myBrush, CSng(x1 - xx * i - (太1 + 太さ調整 * i) / 2), CSng(y1 + yy * i - (太1 + 太さ調整 * i) / 2), CSng(太1 + 太さ調整 * i), CSng(太1 + 太さ調整 * i), CSng(0), CSng(360)) '第3象限(左下)
+                                    g.FillPie(myBrush, CSng(x1 - xx * i - (太1 + 太さ調整 * i) / 2), CSng(y1 + yy * i - (太1 + 太さ調整 * i) / 2), CSng(太1 + 太さ調整 * i), CSng(太1 + 太さ調整 * i), 0, 360) '第3象限(左下)
                                 ElseIf y1 = y2 And x1 > x2 Then '第x軸
-                                    g.FillPie(myBrush, CSng(x1 - xx * i - (太1 + 太さ調整 * i) / 2), CSng(y1 - yy * i - (太1 + 太さ調整 * i) / 2), CSng(太1 + 太さ調整 * i), CSng(太1 + 太さ調整 * i), CSng(0), CSng(360)) '第x軸
+                                    g.FillPie(myBrush, CSng(x1 - xx * i - (太1 + 太さ調整 * i) / 2), CSng(y1 - yy * i - (太1 + 太さ調整 * i) / 2), CSng(太1 + 太さ調整 * i), CSng(太1 + 太さ調整 * i), 0, 360) '第x軸
                                 ElseIf x1 = x2 And y1 > y2 Then '第y軸
-                                    g.FillPie(myBrush, CSng(x1 - (太1 + 太さ調整 * i) / 2), CSng(y1 - yy * i - (太1 + 太さ調整 * i) / 2), CSng(太1 + 太さ調整 * i), CSng(太1 + 太さ調整 * i), CSng(0), CSng(360)) '第y軸
+                                    g.FillPie(myBrush, CSng(x1 - (太1 + 太さ調整 * i) / 2), CSng(y1 - yy * i - (太1 + 太さ調整 * i) / 2), CSng(太1 + 太さ調整 * i), CSng(太1 + 太さ調整 * i), 0, 360) '第y軸
                                 Else
-                                    g.FillPie(myBrush, CSng(x1 + xx * i - (太1 + 太さ調整 * i) / 2), CSng(y1 + yy * i - (太1 + 太さ調整 * i) / 2), CSng(太1 + 太さ調整 * i), CSng(太1 + 太さ調整 * i), CSng(0), CSng(360)) '第4象限(右下)
+                                    g.FillPie(myBrush, CSng(x1 + xx * i - (太1 + 太さ調整 * i) / 2), CSng(y1 + yy * i - (太1 + 太さ調整 * i) / 2), CSng(太1 + 太さ調整 * i), CSng(太1 + 太さ調整 * i), 0, 360) '第4象限(右下)
                                 End If
                             Next
                             '-----------------------------------------------------------------------------------------------------
@@ -253,7 +253,7 @@ saisyo15101:
                         End If
                     Case 3.0F  '点 
                         myBrush.Color = Color.FromArgb(M2赤, M2緑, M2青)
-                        g.FillPie(myBrush, data(1, suu) - data(6, suu) / 2 + ずらしX, data(2, suu) - data(6, suu) / 2 + ずらしY, data(6, suu), data(6, suu), CSng(0), CSng(360))
+                        g.FillPie(myBrush, data(1, suu) - data(6, suu) / 2 + ずらしX, data(2, suu) - data(6, suu) / 2 + ずらしY, data(6, suu), data(6, suu), 0, 360)
                         i0 = 1
                     ' Mode 4 follows the same rules as mode 2. i0 = 1 gives a tapered stroke from
                     ' the previous record, and i0 = 40 or 41 gives a straight segment when the
@@ -325,21 +325,21 @@ saisyo15101:
                                 End If
                                 If i = 1 Then
                                     myBrush.Color = Color.FromArgb(M2赤, M2緑, M2青)
-                                    g.FillPie(myBrush, CSng(x1 - 太1 / 2), CSng(y1 - 太1 / 2), CSng(太1), CSng(太1), CSng(0), CSng(360))
+                                    g.FillPie(myBrush, CSng(x1 - 太1 / 2), CSng(y1 - 太1 / 2), CSng(太1), CSng(太1), 0, 360)
                                 End If
                                 myBrush.Color = Color.FromArgb(M2赤, M2緑, M2青)
                                 If x1 < x2 And y1 > y2 Then
-                                    g.FillPie(myBrush, CSng(x1 + xx * i - (太1 + 太さ調整 * i) / 2), CSng(y1 - yy * i - (太1 + 太さ調整 * i) / 2), CSng(太1 + 太さ調整 * i), CSng(太1 + 太さ調整 * i), CSng(0), CSng(360)) '第1象限(右上)
+                                    g.FillPie(myBrush, CSng(x1 + xx * i - (太1 + 太さ調整 * i) / 2), CSng(y1 - yy * i - (太1 + 太さ調整 * i) / 2), CSng(太1 + 太さ調整 * i), CSng(太1 + 太さ調整 * i), 0, 360) '第1象限(右上)
                                 ElseIf x1 > x2 And y1 > y2 Then
-                                    g.FillPie(myBrush, CSng(x1 - xx * i - (太1 + 太さ調整 * i) / 2), CSng(y1 - yy * i - (太1 + 太さ調整 * i) / 2), CSng(太1 + 太さ調整 * i), CSng(太1 + 太さ調整 * i), CSng(0), CSng(360)) '第2象限(左上)
+                                    g.FillPie(myBrush, CSng(x1 - xx * i - (太1 + 太さ調整 * i) / 2), CSng(y1 - yy * i - (太1 + 太さ調整 * i) / 2), CSng(太1 + 太さ調整 * i), CSng(太1 + 太さ調整 * i), 0, 360) '第2象限(左上)
                                 ElseIf x1 > x2 And y1 < y2 Then
-                                    g.FillPie(myBrush, CSng(x1 - xx * i - (太1 + 太さ調整 * i) / 2), CSng(y1 + yy * i - (太1 + 太さ調整 * i) / 2), CSng(太1 + 太さ調整 * i), CSng(太1 + 太さ調整 * i), CSng(0), CSng(360)) '第3象限(左下)
+                                    g.FillPie(myBrush, CSng(x1 - xx * i - (太1 + 太さ調整 * i) / 2), CSng(y1 + yy * i - (太1 + 太さ調整 * i) / 2), CSng(太1 + 太さ調整 * i), CSng(太1 + 太さ調整 * i), 0, 360) '第3象限(左下)
                                 ElseIf y1 = y2 And x1 > x2 Then '第x軸
-                                    g.FillPie(myBrush, CSng(x1 - xx * i - (太1 + 太さ調整 * i) / 2), CSng(y1 - yy * i - (太1 + 太さ調整 * i) / 2), CSng(太1 + 太さ調整 * i), CSng(太1 + 太さ調整 * i), CSng(0), CSng(360)) '第x軸
+                                    g.FillPie(myBrush, CSng(x1 - xx * i - (太1 + 太さ調整 * i) / 2), CSng(y1 - yy * i - (太1 + 太さ調整 * i) / 2), CSng(太1 + 太さ調整 * i), CSng(太1 + 太さ調整 * i), 0, 360) '第x軸
                                 ElseIf x1 = x2 And y1 > y2 Then '第y軸
-                                    g.FillPie(myBrush, CSng(x1 - (太1 + 太さ調整 * i) / 2), CSng(y1 - yy * i - (太1 + 太さ調整 * i) / 2), CSng(太1 + 太さ調整 * i), CSng(太1 + 太さ調整 * i), CSng(0), CSng(360)) '第y軸
+                                    g.FillPie(myBrush, CSng(x1 - (太1 + 太さ調整 * i) / 2), CSng(y1 - yy * i - (太1 + 太さ調整 * i) / 2), CSng(太1 + 太さ調整 * i), CSng(太1 + 太さ調整 * i), 0, 360) '第y軸
                                 Else
-                                    g.FillPie(myBrush, CSng(x1 + xx * i - (太1 + 太さ調整 * i) / 2), CSng(y1 + yy * i - (太1 + 太さ調整 * i) / 2), CSng(太1 + 太さ調整 * i), CSng(太1 + 太さ調整 * i), CSng(0), CSng(360)) '第4象限(右下)
+                                    g.FillPie(myBrush, CSng(x1 + xx * i - (太1 + 太さ調整 * i) / 2), CSng(y1 + yy * i - (太1 + 太さ調整 * i) / 2), CSng(太1 + 太さ調整 * i), CSng(太1 + 太さ調整 * i), 0, 360) '第4象限(右下)
                                 End If
                             Next
                         End If
@@ -558,7 +558,7 @@ saisyo15101:
                                 x2 = xx
                             End If
                             myBrush.Color = Color.FromArgb(M2赤, M2緑, M2青)
-                            g.FillPie(myBrush, CSng(x1), CSng(y1), CSng(Math.Abs(x1 - x2)), CSng(Math.Abs(y1 - y2)), CSng(0), CSng(360)) '楕円輪郭  
+                            g.FillPie(myBrush, CSng(x1), CSng(y1), CSng(Math.Abs(x1 - x2)), CSng(Math.Abs(y1 - y2)), 0, 360) '楕円輪郭  
                             i0 = 14
                         End If
                     Case 15.0F  '楕円(グランデーション)   
