@@ -83,7 +83,7 @@ Partial Public Class Form1
                     ' loop. Each record is drawn as a circle of diameter row 6 at rows 3 and 4,
                     ' and these circles ignore the pass shift. suu then steps back, so the step
                     ' after the Select lands on the 0.
-                    Case 80.0F  '-影描 
+                    Case 80  '-影描 
                         While data(5, suu) <> 0 'インデックス 
                             ' i4 pulls the top-left corner back by half the width plus 影, which
                             ' moves the circle's centre up and left by 影. Example: width 10 with 影
@@ -105,14 +105,14 @@ Partial Public Class Form1
                     ' diameter row 6, centred on the point. Setting i0 = 1 makes the mode 2
                     ' records that follow draw as a tapered stroke, starting from rows 3 and 4 of
                     ' the record before each of them.
-                    Case 1.0F '丸 
+                    Case 1 '丸 
                         myBrush.Color = Color.FromArgb(M2赤, M2緑, M2青)
                         g.FillPie(myBrush, data(1, suu) - data(6, suu) / 2 + ずらしX, data(2, suu) - data(6, suu) / 2 + ずらしY, data(6, suu), data(6, suu), 0, 360)
                         i0 = 1
                     ' Mode 2 is a continuation record. What it draws depends on i0 and on the
                     ' record before it, which it reads at suu − 1, so a mode 2 record relies on
                     ' having a record in front of it.
-                    Case 2.0F  '線 
+                    Case 2  '線 
                         If (i0 = 1) Then
                             x1 = data(3, suu - 1) + ずらしX '開始X座標 
                             y1 = data(4, suu - 1) + ずらしY '開始Y座標 
@@ -251,14 +251,14 @@ saisyo15101:
                             Dim rpen001 As New Pen(rbrush001, data(6, suu))
                             g.DrawLine(rpen001, x1, y1, x2, y2) '描画(線) 
                         End If
-                    Case 3.0F  '点 
+                    Case 3  '点 
                         myBrush.Color = Color.FromArgb(M2赤, M2緑, M2青)
                         g.FillPie(myBrush, data(1, suu) - data(6, suu) / 2 + ずらしX, data(2, suu) - data(6, suu) / 2 + ずらしY, data(6, suu), data(6, suu), 0, 360)
                         i0 = 1
                     ' Mode 4 follows the same rules as mode 2. i0 = 1 gives a tapered stroke from
                     ' the previous record, and i0 = 40 or 41 gives a straight segment when the
                     ' previous record is mode 2.
-                    Case 4.0F  '細矢印 
+                    Case 4  '細矢印 
                         If (i0 = 1) Then
                             x1 = data(3, suu - 1) + ずらしX '開始X座標 
                             y1 = data(4, suu - 1) + ずらしY '開始Y座標 
@@ -368,7 +368,7 @@ saisyo15101:
                     ' rows 1 and 2 of this record, and the opposite corner is at rows 3 and 4 of
                     ' the next record, which must be mode 2. If it is not, nothing is drawn and i0
                     ' keeps its earlier value.
-                    Case 10.0F  '弧(線) 
+                    Case 10  '弧(線) 
                         '-----------------------------------------------------------------------------------------------
                         If data(5, suu + 1) = 2 Then
                             x1 = data(1, suu) + ずらしX '開始X座標 
@@ -415,7 +415,7 @@ saisyo15101:
                             ' the end record in the mode 2 branch from drawing anything.
                             i0 = 10
                         End If 'data(5,suu+1)=2
-                    Case 11.0F  '弧(塗) 
+                    Case 11  '弧(塗) 
                         If (data(5, suu + 1) = 2) Then
                             x1 = data(1, suu) + ずらしX '開始X座標 
                             y1 = data(2, suu) + ずらしY '開始Y座標 
@@ -450,7 +450,7 @@ saisyo15101:
                             g.FillPie(myBrush, CSng(x1), CSng(y1), CSng(Math.Abs(x1 - x2)), CSng(Math.Abs(y1 - y2)), CSng(開始角度), CSng(描画角度)) '(円)輪郭 
                             i0 = 11
                         End If
-                    Case 12.0F  '弧( 塗)
+                    Case 12  '弧( 塗)
                         If (data(5, suu + 1) = 2) Then
                             x1 = data(1, suu) + ずらしX '開始X座標 
                             y1 = data(2, suu) + ずらしY '開始Y座標 
@@ -494,7 +494,7 @@ saisyo15101:
                             g.FillPie(hbrush001, CSng(x1), CSng(y1), CSng(Math.Abs(x1 - x2)), CSng(Math.Abs(y1 - y2)), CSng(開始角度), CSng(描画角度)) '(円)輪郭 
                             i0 = 12
                         End If
-                    Case 13.0F  '弧( グラデ) 
+                    Case 13  '弧( グラデ) 
                         If (data(5, suu + 1) = 2) Then
                             x1 = data(1, suu) + ずらしX '開始X座標 
                             y1 = data(2, suu) + ずらしY '開始Y座標 
@@ -532,7 +532,7 @@ saisyo15101:
                             g.DrawArc(rpen001, x1, y1, Math.Abs(x1 - x2), Math.Abs(y1 - y2), CSng(開始角度), CSng(描画角度)) '(円)輪郭 
                             i0 = 13
                         End If
-                    Case 14.0F  '楕円(塗) 
+                    Case 14  '楕円(塗) 
                         If (data(5, suu + 1) = 2) Then
                             x1 = data(1, suu) + ずらしX '開始X座標 
                             y1 = data(2, suu) + ずらしY '開始Y座標 
@@ -561,7 +561,7 @@ saisyo15101:
                             g.FillPie(myBrush, CSng(x1), CSng(y1), CSng(Math.Abs(x1 - x2)), CSng(Math.Abs(y1 - y2)), 0, 360) '楕円輪郭  
                             i0 = 14
                         End If
-                    Case 15.0F  '楕円(グランデーション)   
+                    Case 15  '楕円(グランデーション)   
                         '-----------------------------------------------------------------------------------------------
                         If (data(5, suu + 1) = 2) Then
                             x1 = data(1, suu) + ずらしX '開始X座標 
@@ -600,7 +600,7 @@ saisyo15101:
                             g.FillEllipse(tbrush001, x1, y1, Math.Abs(x1 - x2), Math.Abs(y1 - y2)) '楕円輪郭  
                             i0 = 15
                         End If   'data(5,suu + 1) = 2 
-                    Case 20.0F  '長方形(線) 
+                    Case 20  '長方形(線) 
                         '-----------------------------------------------------------------------------------------------
                         If (data(5, suu + 1) = 2) Then
                             x1 = data(1, suu) + ずらしX '開始X座標 
@@ -631,7 +631,7 @@ saisyo15101:
                             g.DrawRectangle(myPen, CSng(x1), CSng(y1), CSng(Math.Abs(x1 - x2)), CSng(Math.Abs(y1 - y2))) '長方形描画  
                             i0 = 20
                         End If
-                    Case 21.0F  '長方形(塗) 
+                    Case 21  '長方形(塗) 
                         '-----------------------------------------------------------------------------------------------
                         If (data(5, suu + 1) = 2) Then
                             x1 = data(1, suu) + ずらしX '開始X座標 
@@ -661,7 +661,7 @@ saisyo15101:
                             g.FillRectangle(myBrush, CSng(x1), CSng(y1), CSng(Math.Abs(x1 - x2)), CSng(Math.Abs(y1 - y2))) '長方形描画  
                             i0 = 21
                         End If
-                    Case 22.0F  '長方形（塗) 
+                    Case 22  '長方形（塗) 
                         '-----------------------------------------------------------------------------------------------
                         If (data(5, suu + 1) = 2) Then
                             x1 = data(1, suu) + ずらしX '開始X座標 
@@ -701,7 +701,7 @@ saisyo15101:
                             i0 = 22
                         End If
                         '-----------------------------------------------------------------------------------------------
-                    Case 23.0F  '長方形(グラデーション)  
+                    Case 23  '長方形(グラデーション)  
                         If (data(5, suu + 1) = 2) Then
                             x1 = data(1, suu) + ずらしX '開始X座標 
                             y1 = data(2, suu) + ずらしY '開始Y座標 
@@ -732,7 +732,7 @@ saisyo15101:
                             g.DrawRectangle(rpen001, CSng(x1), CSng(y1), CSng(Math.Abs(x1 - x2)), CSng(Math.Abs(y1 - y2))) '長方形描画  
                             i0 = 23
                         End If
-                    Case 24.0F  '長方形(塗) 
+                    Case 24  '長方形(塗) 
                         '-----------------------------------------------------------------------------------------------
                         If (data(5, suu + 1) = 2) Then
                             x1 = data(1, suu) + ずらしX '開始X座標 
@@ -762,7 +762,7 @@ saisyo15101:
                             g.FillRectangle(myBrush, CSng(x1), CSng(y1), CSng(Math.Abs(x1 - x2)), CSng(Math.Abs(y1 - y2)))   '長方形描画  
                             i0 = 24
                         End If
-                    Case 30.0F  '長方形(塗) 
+                    Case 30  '長方形(塗) 
                         '-----------------------------------------------------------------------------------------------
                         If (data(5, suu + 1) = 2) Then
                             x1 = data(1, suu) + ずらしX '開始X座標 
@@ -804,7 +804,7 @@ saisyo15101:
                     ' A plain line uses rows 3 and 4 of both records, not rows 1 and 2. Mode 2
                     ' records after it continue the line as a polyline, as described in the mode 2
                     ' branch.
-                    Case 40.0F  '通常線 
+                    Case 40  '通常線 
                         If (data(5, suu + 1) = 2) Then
                             x1 = data(3, suu) + ずらしX '開始X座標 
                             y1 = data(4, suu) + ずらしY '開始Y座標 
@@ -817,7 +817,7 @@ saisyo15101:
                         End If
                     ' This is the same as mode 40, but drawn with the repeating
                     ' shadow-to-LightGray gradient pen.
-                    Case 41.0F    '通常線
+                    Case 41    '通常線
                         If (data(5, suu + 1) = 2) Then
                             x1 = data(3, suu) + ずらしX '開始X座標 
                             y1 = data(4, suu) + ずらしY '開始Y座標 
@@ -829,7 +829,7 @@ saisyo15101:
                             g.DrawLine(rpen001, x1, y1, x2, y2)
                             i0 = 41
                         End If
-                    Case 50.0F  '---文字描画 
+                    Case 50  '---文字描画 
                         ' i0 is set before the check, so even when no end record follows, a later
                         ' mode 2 record is not drawn as a stroke.
                         i0 = 50
@@ -857,44 +857,44 @@ saisyo15101:
                             g.RotateTransform(CSng(kakudo)) '回転 
                             '---------------------------------------------------------------------------------
                             Select Case data(1, suu + 1)
-                                Case 0.0F   '標準 
+                                Case 0   '標準 
                                     Dim フォント務 As New Font(フォント(suu + 1), data(6, suu + 1))
                                     g.DrawString(文字(suu), フォント務, myBrush, 0, 0)
-                                Case 1.0F   '太文字 
+                                Case 1   '太文字 
                                     Dim フォント務 As New Font(フォント(suu + 1), data(6, suu + 1), FontStyle.Bold)
                                     g.DrawString(文字(suu), フォント務, myBrush, 0, 0)
-                                Case 2.0F   'イタリック 
+                                Case 2   'イタリック 
                                     Dim フォント務 As New Font(フォント(suu + 1), data(6, suu + 1), FontStyle.Italic)
                                     g.DrawString(文字(suu), フォント務, myBrush, 0, 0)
-                                Case 3.0F   '太文字イタリック 
+                                Case 3   '太文字イタリック 
                                     Dim フォント務 As New Font(フォント(suu + 1), data(6, suu + 1), FontStyle.Bold Or FontStyle.Italic)
                                     g.DrawString(文字(suu), フォント務, myBrush, 0, 0)
-                                Case 4.0F   'アンダーライン 
+                                Case 4   'アンダーライン 
                                     Dim フォント務 As New Font(フォント(suu + 1), data(6, suu + 1), FontStyle.Underline)
                                     g.DrawString(文字(suu), フォント務, myBrush, 0, 0)
-                                Case 5.0F   '太文字アンダーライン 
+                                Case 5   '太文字アンダーライン 
                                     Dim フォント務 As New Font(フォント(suu + 1), data(6, suu + 1), FontStyle.Bold Or FontStyle.Underline)
                                     g.DrawString(文字(suu), フォント務, myBrush, 0, 0)
-                                Case 6.0F   'イタリックアンダーライン 
+                                Case 6   'イタリックアンダーライン 
                                     Dim フォント務 As New Font(フォント(suu + 1), data(6, suu + 1), FontStyle.Italic Or FontStyle.Underline)
                                     g.DrawString(文字(suu), フォント務, myBrush, 0, 0)
-                                Case 7.0F   '太文字イタリックアンダーライン 
+                                Case 7   '太文字イタリックアンダーライン 
                                     Dim フォント務 As New Font(フォント(suu + 1), data(6, suu + 1), FontStyle.Bold Or FontStyle.Italic Or FontStyle.Underline)
                                     g.DrawString(文字(suu), フォント務, myBrush, 0, 0)
-                                Case 8.0F   '打消し線 
+                                Case 8   '打消し線 
                                     Dim フォント務 As New Font(フォント(suu + 1), data(6, suu + 1), FontStyle.Strikeout)
                                     g.DrawString(文字(suu), フォント務, myBrush, 0, 0)
-                                Case 9.0F   '太文字打消し線 
+                                Case 9   '太文字打消し線 
                                     Dim フォント務 As New Font(フォント(suu + 1), data(6, suu + 1), FontStyle.Bold Or FontStyle.Strikeout)
                                     g.DrawString(文字(suu), フォント務, myBrush, 0, 0)
-                                Case 10.0F  'イタリック打消し線 
+                                Case 10  'イタリック打消し線 
                                     Dim フォント務 As New Font(フォント(suu + 1), data(6, suu + 1), FontStyle.Italic Or FontStyle.Strikeout)
                                     g.DrawString(文字(suu), フォント務, myBrush, 0, 0)
-                                Case 11.0F  '太文字イタリック打消し線 
+                                Case 11  '太文字イタリック打消し線 
                                     Dim フォント務 As New Font(フォント(suu + 1), data(6, suu + 1), FontStyle.Bold Or FontStyle.Italic Or FontStyle.Strikeout)
                                     g.DrawString(文字(suu), フォント務, myBrush, 0, 0)
                                 ' Vertical text is always bold.
-                                Case 12.0F '縦書き 
+                                Case 12 '縦書き 
                                     Dim sf As New StringFormat(StringFormatFlags.DirectionVertical)
                                     Dim フォント務 As New Font(フォント(suu + 1), data(6, suu + 1), FontStyle.Bold)
                                     g.DrawString(文字(suu), フォント務, myBrush, 0, 0, sf)
@@ -906,9 +906,9 @@ saisyo15101:
                         End If
                     ' Mode 60 opens a polygon. Its vertices are the records after it, read at rows
                     ' 3 and 4, up to the record just before the mode 61 record.
-                    Case 60.0F '-開始 
+                    Case 60 '-開始 
                         n = suu + 1
-                    Case 61.0F '-終了 
+                    Case 61 '-終了 
                         ' When ペイント描画 is 1, the polygon is not drawn.
                         If ペイント描画 <> 1 Then
                             ' bx and by run from 0 to 角max, and the points built below read
