@@ -242,14 +242,14 @@ saisyo15101:
                             y1 = data(4, suu - 1) + ずらしY '開始Y座標 
                             x2 = data(3, suu) + ずらしX '終了X座標 
                             y2 = data(4, suu) + ずらしY '終了Y座標 
-                            Dim rbrush001 As Drawing2D.LinearGradientBrush
+                            Dim LGB1 As Drawing2D.LinearGradientBrush
                             ' The gradient runs from the shadow colour to LightGray between (0, 0)
                             ' and (10, 10) in drawing coordinates and repeats beyond that. The
                             ' bands therefore stay fixed to the canvas rather than following the
                             ' line.
-                            rbrush001 = New Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(10, 10), Color.FromArgb(M2赤, M2緑, M2青), Color.LightGray)
-                            Dim rpen001 As New Pen(rbrush001, data(6, suu))
-                            g.DrawLine(rpen001, x1, y1, x2, y2) '描画(線) 
+                            LGB1 = New Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(10, 10), Color.FromArgb(M2赤, M2緑, M2青), Color.LightGray)
+                            Dim pen1 As New Pen(LGB1, data(6, suu))
+                            g.DrawLine(pen1, x1, y1, x2, y2) '描画(線) 
                         End If
                     Case 3  '点 
                         myBrush.Color = Color.FromArgb(M2赤, M2緑, M2青)
@@ -359,10 +359,10 @@ saisyo15101:
                             y1 = data(4, suu - 1) + ずらしY '開始Y座標 
                             x2 = data(3, suu) + ずらしX '終了X座標 
                             y2 = data(4, suu) + ずらしY '終了Y座標 
-                            Dim rbrush001 As Drawing2D.LinearGradientBrush
-                            rbrush001 = New Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(10, 10), Color.FromArgb(M2赤, M2緑, M2青), Color.LightGray)
-                            Dim rpen001 As New Pen(rbrush001, data(6, suu))
-                            g.DrawLine(rpen001, x1, y1, x2, y2) '描画(線) 
+                            Dim LGB1 As Drawing2D.LinearGradientBrush
+                            LGB1 = New Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(10, 10), Color.FromArgb(M2赤, M2緑, M2青), Color.LightGray)
+                            Dim pen1 As New Pen(LGB1, data(6, suu))
+                            g.DrawLine(pen1, x1, y1, x2, y2) '描画(線) 
                         End If
                     ' Arcs, ellipses, rectangles and text each take two records. One corner is at
                     ' rows 1 and 2 of this record, and the opposite corner is at rows 3 and 4 of
@@ -487,11 +487,11 @@ saisyo15101:
                                 x2 = xx
                             End If
 
-                            Dim hbrush001 As Drawing2D.HatchBrush
+                            Dim HB1 As Drawing2D.HatchBrush
                             ' Both hatch colours are the shadow colour, so the weave pattern fills
                             ' as one solid colour.
-                            hbrush001 = New Drawing2D.HatchBrush(Drawing2D.HatchStyle.Weave, Color.FromArgb(M2赤, M2緑, M2青), Color.FromArgb(M2赤, M2緑, M2青))
-                            g.FillPie(hbrush001, CSng(x1), CSng(y1), CSng(Math.Abs(x1 - x2)), CSng(Math.Abs(y1 - y2)), CSng(開始角度), CSng(描画角度)) '(円)輪郭 
+                            HB1 = New Drawing2D.HatchBrush(Drawing2D.HatchStyle.Weave, Color.FromArgb(M2赤, M2緑, M2青), Color.FromArgb(M2赤, M2緑, M2青))
+                            g.FillPie(HB1, CSng(x1), CSng(y1), CSng(Math.Abs(x1 - x2)), CSng(Math.Abs(y1 - y2)), CSng(開始角度), CSng(描画角度)) '(円)輪郭 
                             i0 = 12
                         End If
                     Case 13  '弧( グラデ) 
@@ -524,12 +524,12 @@ saisyo15101:
                                 x1 = x2
                                 x2 = xx
                             End If
-                            Dim rbrush001 As Drawing2D.LinearGradientBrush
-                            rbrush001 = New Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(10, 10), Color.FromArgb(M2赤, M2緑, M2青), Color.LightGray)
-                            Dim rpen001 As New Pen(rbrush001, data(6, suu))
+                            Dim LGB1 As Drawing2D.LinearGradientBrush
+                            LGB1 = New Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(10, 10), Color.FromArgb(M2赤, M2緑, M2青), Color.LightGray)
+                            Dim pen1 As New Pen(LGB1, data(6, suu))
                             ' The outline uses the same repeating gradient as the gradient lines,
                             ' tied to the canvas and not to the arc's box.
-                            g.DrawArc(rpen001, x1, y1, Math.Abs(x1 - x2), Math.Abs(y1 - y2), CSng(開始角度), CSng(描画角度)) '(円)輪郭 
+                            g.DrawArc(pen1, x1, y1, Math.Abs(x1 - x2), Math.Abs(y1 - y2), CSng(開始角度), CSng(描画角度)) '(円)輪郭 
                             i0 = 13
                         End If
                     Case 14  '楕円(塗) 
@@ -593,11 +593,11 @@ saisyo15101:
                                 x1 = x2
                                 x2 = xx
                             End If
-                            Dim tbrush001 As Drawing2D.LinearGradientBrush
+                            Dim LGB1 As Drawing2D.LinearGradientBrush
                             ' Both gradient colours are the shadow colour, so the ellipse fills as
                             ' one colour.
-                            tbrush001 = New Drawing2D.LinearGradientBrush(New Point(x1, y1), New Point(x2, y2), Color.FromArgb(M2赤, M2緑, M2青), Color.FromArgb(M2赤, M2緑, M2青))
-                            g.FillEllipse(tbrush001, x1, y1, Math.Abs(x1 - x2), Math.Abs(y1 - y2)) '楕円輪郭  
+                            LGB1 = New Drawing2D.LinearGradientBrush(New Point(x1, y1), New Point(x2, y2), Color.FromArgb(M2赤, M2緑, M2青), Color.FromArgb(M2赤, M2緑, M2青))
+                            g.FillEllipse(LGB1, x1, y1, Math.Abs(x1 - x2), Math.Abs(y1 - y2)) '楕円輪郭  
                             i0 = 15
                         End If   'data(5,suu + 1) = 2 
                     Case 20  '長方形(線) 
@@ -693,11 +693,11 @@ saisyo15101:
                                 x1 = x2
                                 x2 = xx
                             End If
-                            Dim hbrush001 As Drawing2D.HatchBrush
-                            hbrush001 = New Drawing2D.HatchBrush(Drawing2D.HatchStyle.Weave, Color.FromArgb(M2赤, M2緑, M2青), Color.FromArgb(M2赤, M2緑, M2青))
+                            Dim HB1 As Drawing2D.HatchBrush
+                            HB1 = New Drawing2D.HatchBrush(Drawing2D.HatchStyle.Weave, Color.FromArgb(M2赤, M2緑, M2青), Color.FromArgb(M2赤, M2緑, M2青))
                             ' Both hatch colours match, so the rectangle fills solid in the shadow
                             ' colour.
-                            g.FillRectangle(hbrush001, CSng(x1), CSng(y1), CSng(Math.Abs(x1 - x2)), CSng(Math.Abs(y1 - y2))) '長方形描画  
+                            g.FillRectangle(HB1, CSng(x1), CSng(y1), CSng(Math.Abs(x1 - x2)), CSng(Math.Abs(y1 - y2))) '長方形描画  
                             i0 = 22
                         End If
                         '-----------------------------------------------------------------------------------------------
@@ -726,10 +726,10 @@ saisyo15101:
                                 x1 = x2
                                 x2 = xx
                             End If
-                            Dim rbrush001 As Drawing2D.LinearGradientBrush
-                            rbrush001 = New Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(10, 10), Color.FromArgb(M2赤, M2緑, M2青), Color.LightGray)
-                            Dim rpen001 As New Pen(rbrush001, data(6, suu))
-                            g.DrawRectangle(rpen001, CSng(x1), CSng(y1), CSng(Math.Abs(x1 - x2)), CSng(Math.Abs(y1 - y2))) '長方形描画  
+                            Dim LGB1 As Drawing2D.LinearGradientBrush
+                            LGB1 = New Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(10, 10), Color.FromArgb(M2赤, M2緑, M2青), Color.LightGray)
+                            Dim pen1 As New Pen(LGB1, data(6, suu))
+                            g.DrawRectangle(pen1, CSng(x1), CSng(y1), CSng(Math.Abs(x1 - x2)), CSng(Math.Abs(y1 - y2))) '長方形描画  
                             i0 = 23
                         End If
                     Case 24  '長方形(塗) 
@@ -794,11 +794,11 @@ saisyo15101:
                                 x1 = x2
                                 x2 = xx
                             End If
-                            Dim rbrush001 As Drawing2D.LinearGradientBrush
+                            Dim LGB1 As Drawing2D.LinearGradientBrush
                             ' The gradient spans the full canvas height, but its end colours are
                             ' equal.
-                            rbrush001 = New Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(0, PictureBox1.Height), Color.FromArgb(M2赤, M2緑, M2青), Color.FromArgb(M2赤, M2緑, M2青))
-                            g.FillRectangle(rbrush001, CSng(x1), CSng(y1), CSng(Math.Abs(x1 - x2)), CSng(Math.Abs(y1 - y2)))   '長方形描画  
+                            LGB1 = New Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(0, PictureBox1.Height), Color.FromArgb(M2赤, M2緑, M2青), Color.FromArgb(M2赤, M2緑, M2青))
+                            g.FillRectangle(LGB1, CSng(x1), CSng(y1), CSng(Math.Abs(x1 - x2)), CSng(Math.Abs(y1 - y2)))   '長方形描画  
                             i0 = 30
                         End If
                     ' A plain line uses rows 3 and 4 of both records, not rows 1 and 2. Mode 2
@@ -823,10 +823,10 @@ saisyo15101:
                             y1 = data(4, suu) + ずらしY '開始Y座標 
                             x2 = data(3, suu + 1) + ずらしX '終了X座標 
                             y2 = data(4, suu + 1) + ずらしY '終了Y座標
-                            Dim rbrush001 As Drawing2D.LinearGradientBrush
-                            rbrush001 = New Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(10, 10), Color.FromArgb(M2赤, M2緑, M2青), Color.LightGray)
-                            Dim rpen001 As New Pen(rbrush001, data(6, suu))
-                            g.DrawLine(rpen001, x1, y1, x2, y2)
+                            Dim LGB1 As Drawing2D.LinearGradientBrush
+                            LGB1 = New Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(10, 10), Color.FromArgb(M2赤, M2緑, M2青), Color.LightGray)
+                            Dim pen1 As New Pen(LGB1, data(6, suu))
+                            g.DrawLine(pen1, x1, y1, x2, y2)
                             i0 = 41
                         End If
                     Case 50  '---文字描画 
