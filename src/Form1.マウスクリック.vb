@@ -737,8 +737,8 @@ Partial Public Class Form1
 
                         Cursor.Position = PictureBox1.PointToScreen(pp)
 
-                        Dim [myclass] As Class1 = New Class1
-                        [myclass].発射音(stCurrentDir)
+                        Dim 効果音 As Class1 = New Class1
+                        効果音.発射音(stCurrentDir)
 
                     Else
 
