@@ -410,7 +410,7 @@ saisyo15101:
                             myPen.Color = Color.FromArgb(M2赤, M2緑, M2青)
                             myPen.Width = data(6, suu)
 
-                            g.DrawArc(myPen, x1, y1, Math.Abs(x1 - x2), Math.Abs(y1 - y2), CSng(開始角度), CSng(描画角度)) '(円)輪郭
+                            g.DrawArc(myPen, x1, y1, Math.Abs(x1 - x2), Math.Abs(y1 - y2), 開始角度, 描画角度) '(円)輪郭
                             ' Setting i0 here, as every two-record shape does, keeps the pass over
                             ' the end record in the mode 2 branch from drawing anything.
                             i0 = 10
@@ -447,7 +447,7 @@ saisyo15101:
                             End If
                             myBrush.Color = Color.FromArgb(M2赤, M2緑, M2青)
                             myPen.Width = data(6, suu)
-                            g.FillPie(myBrush, CSng(x1), CSng(y1), CSng(Math.Abs(x1 - x2)), CSng(Math.Abs(y1 - y2)), CSng(開始角度), CSng(描画角度)) '(円)輪郭 
+                            g.FillPie(myBrush, x1, y1, Math.Abs(x1 - x2), Math.Abs(y1 - y2), 開始角度, 描画角度) '(円)輪郭 
                             i0 = 11
                         End If
                     Case 12  '弧( 塗)
@@ -491,7 +491,7 @@ saisyo15101:
                             ' Both hatch colours are the shadow colour, so the weave pattern fills
                             ' as one solid colour.
                             HB1 = New Drawing2D.HatchBrush(Drawing2D.HatchStyle.Weave, Color.FromArgb(M2赤, M2緑, M2青), Color.FromArgb(M2赤, M2緑, M2青))
-                            g.FillPie(HB1, CSng(x1), CSng(y1), CSng(Math.Abs(x1 - x2)), CSng(Math.Abs(y1 - y2)), CSng(開始角度), CSng(描画角度)) '(円)輪郭 
+                            g.FillPie(HB1, x1, y1, Math.Abs(x1 - x2), Math.Abs(y1 - y2), 開始角度, 描画角度) '(円)輪郭 
                             i0 = 12
                         End If
                     Case 13  '弧( グラデ) 
@@ -529,7 +529,7 @@ saisyo15101:
                             Dim pen1 As New Pen(LGB1, data(6, suu))
                             ' The outline uses the same repeating gradient as the gradient lines,
                             ' tied to the canvas and not to the arc's box.
-                            g.DrawArc(pen1, x1, y1, Math.Abs(x1 - x2), Math.Abs(y1 - y2), CSng(開始角度), CSng(描画角度)) '(円)輪郭 
+                            g.DrawArc(pen1, x1, y1, Math.Abs(x1 - x2), Math.Abs(y1 - y2), 開始角度, 描画角度) '(円)輪郭 
                             i0 = 13
                         End If
                     Case 14  '楕円(塗) 
@@ -558,7 +558,7 @@ saisyo15101:
                                 x2 = xx
                             End If
                             myBrush.Color = Color.FromArgb(M2赤, M2緑, M2青)
-                            g.FillPie(myBrush, CSng(x1), CSng(y1), CSng(Math.Abs(x1 - x2)), CSng(Math.Abs(y1 - y2)), 0, 360) '楕円輪郭  
+                            g.FillPie(myBrush, x1, y1, Math.Abs(x1 - x2), Math.Abs(y1 - y2), 0, 360) '楕円輪郭  
                             i0 = 14
                         End If
                     Case 15  '楕円(グランデーション)   
@@ -628,7 +628,7 @@ saisyo15101:
                             End If
                             myPen.Color = Color.FromArgb(M2赤, M2緑, M2青)
                             myPen.Width = data(6, suu)
-                            g.DrawRectangle(myPen, CSng(x1), CSng(y1), CSng(Math.Abs(x1 - x2)), CSng(Math.Abs(y1 - y2))) '長方形描画  
+                            g.DrawRectangle(myPen, x1, y1, Math.Abs(x1 - x2), Math.Abs(y1 - y2)) '長方形描画  
                             i0 = 20
                         End If
                     Case 21  '長方形(塗) 
@@ -658,7 +658,7 @@ saisyo15101:
                                 x2 = xx
                             End If
                             myBrush.Color = Color.FromArgb(M2赤, M2緑, M2青)
-                            g.FillRectangle(myBrush, CSng(x1), CSng(y1), CSng(Math.Abs(x1 - x2)), CSng(Math.Abs(y1 - y2))) '長方形描画  
+                            g.FillRectangle(myBrush, x1, y1, Math.Abs(x1 - x2), Math.Abs(y1 - y2)) '長方形描画  
                             i0 = 21
                         End If
                     Case 22  '長方形（塗) 
@@ -697,7 +697,7 @@ saisyo15101:
                             HB1 = New Drawing2D.HatchBrush(Drawing2D.HatchStyle.Weave, Color.FromArgb(M2赤, M2緑, M2青), Color.FromArgb(M2赤, M2緑, M2青))
                             ' Both hatch colours match, so the rectangle fills solid in the shadow
                             ' colour.
-                            g.FillRectangle(HB1, CSng(x1), CSng(y1), CSng(Math.Abs(x1 - x2)), CSng(Math.Abs(y1 - y2))) '長方形描画  
+                            g.FillRectangle(HB1, x1, y1, Math.Abs(x1 - x2), Math.Abs(y1 - y2)) '長方形描画  
                             i0 = 22
                         End If
                         '-----------------------------------------------------------------------------------------------
@@ -729,7 +729,7 @@ saisyo15101:
                             Dim LGB1 As Drawing2D.LinearGradientBrush
                             LGB1 = New Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(10, 10), Color.FromArgb(M2赤, M2緑, M2青), Color.LightGray)
                             Dim pen1 As New Pen(LGB1, data(6, suu))
-                            g.DrawRectangle(pen1, CSng(x1), CSng(y1), CSng(Math.Abs(x1 - x2)), CSng(Math.Abs(y1 - y2))) '長方形描画  
+                            g.DrawRectangle(pen1, x1, y1, Math.Abs(x1 - x2), Math.Abs(y1 - y2)) '長方形描画  
                             i0 = 23
                         End If
                     Case 24  '長方形(塗) 
@@ -759,7 +759,7 @@ saisyo15101:
                                 x2 = xx
                             End If
                             myBrush.Color = Color.FromArgb(M2赤, M2緑, M2青)
-                            g.FillRectangle(myBrush, CSng(x1), CSng(y1), CSng(Math.Abs(x1 - x2)), CSng(Math.Abs(y1 - y2)))   '長方形描画  
+                            g.FillRectangle(myBrush, x1, y1, Math.Abs(x1 - x2), Math.Abs(y1 - y2))   '長方形描画  
                             i0 = 24
                         End If
                     Case 30  '長方形(塗) 
@@ -798,7 +798,7 @@ saisyo15101:
                             ' The gradient spans the full canvas height, but its end colours are
                             ' equal.
                             LGB1 = New Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(0, PictureBox1.Height), Color.FromArgb(M2赤, M2緑, M2青), Color.FromArgb(M2赤, M2緑, M2青))
-                            g.FillRectangle(LGB1, CSng(x1), CSng(y1), CSng(Math.Abs(x1 - x2)), CSng(Math.Abs(y1 - y2)))   '長方形描画  
+                            g.FillRectangle(LGB1, x1, y1, Math.Abs(x1 - x2), Math.Abs(y1 - y2))   '長方形描画  
                             i0 = 30
                         End If
                     ' A plain line uses rows 3 and 4 of both records, not rows 1 and 2. Mode 2
@@ -812,7 +812,7 @@ saisyo15101:
                             y2 = data(4, suu + 1) + ずらしY '終了Y座標 
                             myPen.Width = data(6, suu)
                             myPen.Color = Color.FromArgb(M2赤, M2緑, M2青)
-                            g.DrawLine(myPen, CSng(x1), CSng(y1), CSng(x2), CSng(y2))  '直線描画  
+                            g.DrawLine(myPen, x1, y1, x2, y2)  '直線描画  
                             i0 = 40
                         End If
                     ' This is the same as mode 40, but drawn with the repeating
