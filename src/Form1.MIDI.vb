@@ -20,7 +20,7 @@ Partial Public Class Form1
         midiOutOpen(hMidi, -1, 0, 0, 0)
         Dim 和音音程() As UInteger, 音程1, 音程2, 音程3, 音程4, 音程5, 音程6, 音程7 As String
 
-        ' Held as a String, so the arithmetic below runs through late-bound conversion back to a
+        ' Held as a String, so the arithmetic below runs through run-time conversion back to a
         ' number.
         Dim 長さ As String
         If オカリナ = 1 Then

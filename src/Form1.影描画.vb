@@ -20,7 +20,7 @@ Partial Public Class Form1
         '-----------------------------------------------------------------------------------------------------
         '影描画のデータ作成 
         Dim 回転max As Integer
-        ' 影 = 1 and 影 = 2 both give a single pass. 影 is also added into the size of the mode 80
+        ' 影 = 1 and 影 = 2 both give a single pass. 影 is also added into the offset of the mode 80
         ' circles, so the two values still differ there.
         If 影 = 1 Or 影 = 2 Then
             回転max = 1
