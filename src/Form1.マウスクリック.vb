@@ -644,7 +644,7 @@ Partial Public Class Form1
 
                             suu = suu + 1
                         Else
-                            data(2, CInt(最終行)) = Val(Label5.Text)
+                            data(2, 最終行) = Val(Label5.Text)
 
                         End If
 
