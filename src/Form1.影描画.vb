@@ -141,7 +141,7 @@ Partial Public Class Form1
                                 GoTo saisyo15101
                             End If
                             '---直線座標 
-                            a = CSng(Int(Math.Sqrt(x ^ 2 + y ^ 2)))
+                            a = Int(Math.Sqrt(x ^ 2 + y ^ 2))
                             ' a is the length rounded down to whole pixels and is the number of
                             ' circles stamped. xx and yy are the move per step along x and y.
                             ' Example: from (0, 0) to (30, 40) gives a = 50, xx = 0.6 and yy =
@@ -158,7 +158,7 @@ saisyo15101:
                             Else
                                 k = CInt(太2)
                             End If
-                            k = CInt(Int((k / 3) + 0.5))
+                            k = Int((k / 3) + 0.5)
                             If k < 1 Then
                                 k = 1
                             End If
@@ -172,9 +172,9 @@ saisyo15101:
                             ' step 15 is 7 wide and the last one is 10.
                             For s = 1 To a
                                 i = CInt(s)
-                                赤2 = CInt(Int(R1 - 赤調整 * i))
-                                緑2 = CInt(Int(G1 - 緑調整 * i))
-                                青2 = CInt(Int(B1 - 青調整 * i))
+                                赤2 = Int(R1 - 赤調整 * i)
+                                緑2 = Int(G1 - 緑調整 * i)
+                                青2 = Int(B1 - 青調整 * i)
                                 ' All six end colours were set to 0 above, so the colour change
                                 ' per step is 0 and every channel stays at 0. The clamps hold each
                                 ' value to 0 through 255. The fill itself uses the shadow colour.
@@ -282,7 +282,7 @@ saisyo15101:
                                 GoTo 細矢印saisyo15101
                             End If
                             '---直線座標 
-                            a = CSng(Int(Math.Sqrt(x ^ 2 + y ^ 2)))
+                            a = Int(Math.Sqrt(x ^ 2 + y ^ 2))
                             xx = x / a
                             yy = y / a
 細矢印saisyo15101:
@@ -292,7 +292,7 @@ saisyo15101:
                             Else
                                 k = CInt(太2)
                             End If
-                            k = CInt(Int((k / 3) + 0.5))
+                            k = Int((k / 3) + 0.5)
                             If k < 1 Then
                                 k = 1
                             End If
@@ -302,9 +302,9 @@ saisyo15101:
                             青調整 = (B1 - B2) / a
                             For s = 1 To a
                                 i = CInt(s)
-                                赤2 = CInt(Int(R1 - 赤調整 * i))
-                                緑2 = CInt(Int(G1 - 緑調整 * i))
-                                青2 = CInt(Int(B1 - 青調整 * i))
+                                赤2 = Int(R1 - 赤調整 * i)
+                                緑2 = Int(G1 - 緑調整 * i)
+                                青2 = Int(B1 - 青調整 * i)
                                 If 赤2 > 255 Then
                                     赤2 = 255
                                 End If
