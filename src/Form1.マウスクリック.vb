@@ -644,7 +644,7 @@ Partial Public Class Form1
 
                             suu = suu + 1
                         Else
-                            data(2, CInt(最終行)) = Val(Label5.Text)
+                            data(2, 最終行) = Val(Label5.Text)
 
                         End If
 
@@ -737,8 +737,8 @@ Partial Public Class Form1
 
                         Cursor.Position = PictureBox1.PointToScreen(pp)
 
-                        Dim [myclass] As Class1 = New Class1
-                        [myclass].発射音(stCurrentDir)
+                        Dim 効果音 As Class1 = New Class1
+                        効果音.発射音(stCurrentDir)
 
                     Else
 

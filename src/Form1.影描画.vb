@@ -20,7 +20,7 @@ Partial Public Class Form1
         '-----------------------------------------------------------------------------------------------------
         '影描画のデータ作成 
         Dim 回転max As Integer
-        ' 影 = 1 and 影 = 2 both give a single pass. 影 is also added into the size of the mode 80
+        ' 影 = 1 and 影 = 2 both give a single pass. 影 is also added into the offset of the mode 80
         ' circles, so the two values still differ there.
         If 影 = 1 Or 影 = 2 Then
             回転max = 1
@@ -83,7 +83,7 @@ Partial Public Class Form1
                     ' loop. Each record is drawn as a circle of diameter row 6 at rows 3 and 4,
                     ' and these circles ignore the pass shift. suu then steps back, so the step
                     ' after the Select lands on the 0.
-                    Case 80.0F  '-影描 
+                    Case 80  '-影描 
                         While data(5, suu) <> 0 'インデックス 
                             ' i4 pulls the top-left corner back by half the width plus 影, which
                             ' moves the circle's centre up and left by 影. Example: width 10 with 影
@@ -92,12 +92,12 @@ Partial Public Class Form1
                             ' and then 6.
                             i4 = CInt(data(6, suu) / 2 + 影)
                             myBrush.Color = Color.FromArgb(M2赤, M2緑, M2青)
-                            g.FillPie(myBrush, data(3, suu) - i4, data(4, suu) - i4, data(6, suu), data(6, suu), CSng(0), CSng(360))
+                            g.FillPie(myBrush, data(3, suu) - i4, data(4, suu) - i4, data(6, suu), data(6, suu), 0, 360)
                             myPen.Color = Color.FromArgb(M2赤, M2緑, M2青)
                             ' The pen width here is the Label5 value itself, without the 3 that is
                             ' added to the shift.
                             myPen.Width = Val(Label5.Text)
-                            g.DrawArc(myPen, data(3, suu) - i4, data(4, suu) - i4, data(6, suu), data(6, suu), CSng(0), CSng(360))
+                            g.DrawArc(myPen, data(3, suu) - i4, data(4, suu) - i4, data(6, suu), data(6, suu), 0, 360)
                             suu = suu + 1
                         End While
                         suu = suu - 1
@@ -105,14 +105,14 @@ Partial Public Class Form1
                     ' diameter row 6, centred on the point. Setting i0 = 1 makes the mode 2
                     ' records that follow draw as a tapered stroke, starting from rows 3 and 4 of
                     ' the record before each of them.
-                    Case 1.0F '丸 
+                    Case 1 '丸 
                         myBrush.Color = Color.FromArgb(M2赤, M2緑, M2青)
-                        g.FillPie(myBrush, data(1, suu) - data(6, suu) / 2 + ずらしX, data(2, suu) - data(6, suu) / 2 + ずらしY, data(6, suu), data(6, suu), CSng(0), CSng(360))
+                        g.FillPie(myBrush, data(1, suu) - data(6, suu) / 2 + ずらしX, data(2, suu) - data(6, suu) / 2 + ずらしY, data(6, suu), data(6, suu), 0, 360)
                         i0 = 1
                     ' Mode 2 is a continuation record. What it draws depends on i0 and on the
                     ' record before it, which it reads at suu − 1, so a mode 2 record relies on
                     ' having a record in front of it.
-                    Case 2.0F  '線 
+                    Case 2  '線 
                         If (i0 = 1) Then
                             x1 = data(3, suu - 1) + ずらしX '開始X座標 
                             y1 = data(4, suu - 1) + ずらしY '開始Y座標 
@@ -141,7 +141,7 @@ Partial Public Class Form1
                                 GoTo saisyo15101
                             End If
                             '---直線座標 
-                            a = CSng(Int(Math.Sqrt(x ^ 2 + y ^ 2)))
+                            a = Int(Math.Sqrt(x ^ 2 + y ^ 2))
                             ' a is the length rounded down to whole pixels and is the number of
                             ' circles stamped. xx and yy are the move per step along x and y.
                             ' Example: from (0, 0) to (30, 40) gives a = 50, xx = 0.6 and yy =
@@ -158,7 +158,7 @@ saisyo15101:
                             Else
                                 k = CInt(太2)
                             End If
-                            k = CInt(Int((k / 3) + 0.5))
+                            k = Int((k / 3) + 0.5)
                             If k < 1 Then
                                 k = 1
                             End If
@@ -172,9 +172,9 @@ saisyo15101:
                             ' step 15 is 7 wide and the last one is 10.
                             For s = 1 To a
                                 i = CInt(s)
-                                赤2 = CInt(Int(R1 - 赤調整 * i))
-                                緑2 = CInt(Int(G1 - 緑調整 * i))
-                                青2 = CInt(Int(B1 - 青調整 * i))
+                                赤2 = Int(R1 - 赤調整 * i)
+                                緑2 = Int(G1 - 緑調整 * i)
+                                青2 = Int(B1 - 青調整 * i)
                                 ' All six end colours were set to 0 above, so the colour change
                                 ' per step is 0 and every channel stays at 0. The clamps hold each
                                 ' value to 0 through 255. The fill itself uses the shadow colour.
@@ -200,7 +200,7 @@ saisyo15101:
                                 ' point, so the stroke begins there rather than one step along.
                                 If i = 1 Then
                                     myBrush.Color = Color.FromArgb(M2赤, M2緑, M2青)
-                                    g.FillPie(myBrush, CSng(x1 - 太1 / 2), CSng(y1 - 太1 / 2), CSng(太1), CSng(太1), CSng(0), CSng(360))
+                                    g.FillPie(myBrush, CSng(x1 - 太1 / 2), CSng(y1 - 太1 / 2), CSng(太1), CSng(太1), 0, 360)
                                 End If
                                 myBrush.Color = Color.FromArgb(M2赤, M2緑, M2青)
                                 ' The quadrant names follow screen rows: y1 > y2 means the end
@@ -208,17 +208,17 @@ saisyo15101:
                                 ' one going down, falls through to the last branch, which steps in
                                 ' +x and +y; the zero step keeps it on its line.
                                 If x1 < x2 And y1 > y2 Then
-                                    g.FillPie(myBrush, CSng(x1 + xx * i - (太1 + 太さ調整 * i) / 2), CSng(y1 - yy * i - (太1 + 太さ調整 * i) / 2), CSng(太1 + 太さ調整 * i), CSng(太1 + 太さ調整 * i), CSng(0), CSng(360)) '第1象限(右上)
+                                    g.FillPie(myBrush, CSng(x1 + xx * i - (太1 + 太さ調整 * i) / 2), CSng(y1 - yy * i - (太1 + 太さ調整 * i) / 2), CSng(太1 + 太さ調整 * i), CSng(太1 + 太さ調整 * i), 0, 360) '第1象限(右上)
                                 ElseIf x1 > x2 And y1 > y2 Then
-                                    g.FillPie(myBrush, CSng(x1 - xx * i - (太1 + 太さ調整 * i) / 2), CSng(y1 - yy * i - (太1 + 太さ調整 * i) / 2), CSng(太1 + 太さ調整 * i), CSng(太1 + 太さ調整 * i), CSng(0), CSng(360)) '第2象限(左上)
+                                    g.FillPie(myBrush, CSng(x1 - xx * i - (太1 + 太さ調整 * i) / 2), CSng(y1 - yy * i - (太1 + 太さ調整 * i) / 2), CSng(太1 + 太さ調整 * i), CSng(太1 + 太さ調整 * i), 0, 360) '第2象限(左上)
                                 ElseIf x1 > x2 And y1 < y2 Then
-                                    g.FillPie(myBrush, CSng(x1 - xx * i - (太1 + 太さ調整 * i) / 2), CSng(y1 + yy * i - (太1 + 太さ調整 * i) / 2), CSng(太1 + 太さ調整 * i), CSng(太1 + 太さ調整 * i), CSng(0), CSng(360)) '第3象限(左下)
+                                    g.FillPie(myBrush, CSng(x1 - xx * i - (太1 + 太さ調整 * i) / 2), CSng(y1 + yy * i - (太1 + 太さ調整 * i) / 2), CSng(太1 + 太さ調整 * i), CSng(太1 + 太さ調整 * i), 0, 360) '第3象限(左下)
                                 ElseIf y1 = y2 And x1 > x2 Then '第x軸
-                                    g.FillPie(myBrush, CSng(x1 - xx * i - (太1 + 太さ調整 * i) / 2), CSng(y1 - yy * i - (太1 + 太さ調整 * i) / 2), CSng(太1 + 太さ調整 * i), CSng(太1 + 太さ調整 * i), CSng(0), CSng(360)) '第x軸
+                                    g.FillPie(myBrush, CSng(x1 - xx * i - (太1 + 太さ調整 * i) / 2), CSng(y1 - yy * i - (太1 + 太さ調整 * i) / 2), CSng(太1 + 太さ調整 * i), CSng(太1 + 太さ調整 * i), 0, 360) '第x軸
                                 ElseIf x1 = x2 And y1 > y2 Then '第y軸
-                                    g.FillPie(myBrush, CSng(x1 - (太1 + 太さ調整 * i) / 2), CSng(y1 - yy * i - (太1 + 太さ調整 * i) / 2), CSng(太1 + 太さ調整 * i), CSng(太1 + 太さ調整 * i), CSng(0), CSng(360)) '第y軸
+                                    g.FillPie(myBrush, CSng(x1 - (太1 + 太さ調整 * i) / 2), CSng(y1 - yy * i - (太1 + 太さ調整 * i) / 2), CSng(太1 + 太さ調整 * i), CSng(太1 + 太さ調整 * i), 0, 360) '第y軸
                                 Else
-                                    g.FillPie(myBrush, CSng(x1 + xx * i - (太1 + 太さ調整 * i) / 2), CSng(y1 + yy * i - (太1 + 太さ調整 * i) / 2), CSng(太1 + 太さ調整 * i), CSng(太1 + 太さ調整 * i), CSng(0), CSng(360)) '第4象限(右下)
+                                    g.FillPie(myBrush, CSng(x1 + xx * i - (太1 + 太さ調整 * i) / 2), CSng(y1 + yy * i - (太1 + 太さ調整 * i) / 2), CSng(太1 + 太さ調整 * i), CSng(太1 + 太さ調整 * i), 0, 360) '第4象限(右下)
                                 End If
                             Next
                             '-----------------------------------------------------------------------------------------------------
@@ -242,23 +242,23 @@ saisyo15101:
                             y1 = data(4, suu - 1) + ずらしY '開始Y座標 
                             x2 = data(3, suu) + ずらしX '終了X座標 
                             y2 = data(4, suu) + ずらしY '終了Y座標 
-                            Dim rbrush001 As Drawing2D.LinearGradientBrush
+                            Dim LGB1 As Drawing2D.LinearGradientBrush
                             ' The gradient runs from the shadow colour to LightGray between (0, 0)
                             ' and (10, 10) in drawing coordinates and repeats beyond that. The
                             ' bands therefore stay fixed to the canvas rather than following the
                             ' line.
-                            rbrush001 = New Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(10, 10), Color.FromArgb(M2赤, M2緑, M2青), Color.LightGray)
-                            Dim rpen001 As New Pen(rbrush001, data(6, suu))
-                            g.DrawLine(rpen001, x1, y1, x2, y2) '描画(線) 
+                            LGB1 = New Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(10, 10), Color.FromArgb(M2赤, M2緑, M2青), Color.LightGray)
+                            Dim pen1 As New Pen(LGB1, data(6, suu))
+                            g.DrawLine(pen1, x1, y1, x2, y2) '描画(線) 
                         End If
-                    Case 3.0F  '点 
+                    Case 3  '点 
                         myBrush.Color = Color.FromArgb(M2赤, M2緑, M2青)
-                        g.FillPie(myBrush, data(1, suu) - data(6, suu) / 2 + ずらしX, data(2, suu) - data(6, suu) / 2 + ずらしY, data(6, suu), data(6, suu), CSng(0), CSng(360))
+                        g.FillPie(myBrush, data(1, suu) - data(6, suu) / 2 + ずらしX, data(2, suu) - data(6, suu) / 2 + ずらしY, data(6, suu), data(6, suu), 0, 360)
                         i0 = 1
                     ' Mode 4 follows the same rules as mode 2. i0 = 1 gives a tapered stroke from
                     ' the previous record, and i0 = 40 or 41 gives a straight segment when the
                     ' previous record is mode 2.
-                    Case 4.0F  '細矢印 
+                    Case 4  '細矢印 
                         If (i0 = 1) Then
                             x1 = data(3, suu - 1) + ずらしX '開始X座標 
                             y1 = data(4, suu - 1) + ずらしY '開始Y座標 
@@ -282,7 +282,7 @@ saisyo15101:
                                 GoTo 細矢印saisyo15101
                             End If
                             '---直線座標 
-                            a = CSng(Int(Math.Sqrt(x ^ 2 + y ^ 2)))
+                            a = Int(Math.Sqrt(x ^ 2 + y ^ 2))
                             xx = x / a
                             yy = y / a
 細矢印saisyo15101:
@@ -292,7 +292,7 @@ saisyo15101:
                             Else
                                 k = CInt(太2)
                             End If
-                            k = CInt(Int((k / 3) + 0.5))
+                            k = Int((k / 3) + 0.5)
                             If k < 1 Then
                                 k = 1
                             End If
@@ -302,9 +302,9 @@ saisyo15101:
                             青調整 = (B1 - B2) / a
                             For s = 1 To a
                                 i = CInt(s)
-                                赤2 = CInt(Int(R1 - 赤調整 * i))
-                                緑2 = CInt(Int(G1 - 緑調整 * i))
-                                青2 = CInt(Int(B1 - 青調整 * i))
+                                赤2 = Int(R1 - 赤調整 * i)
+                                緑2 = Int(G1 - 緑調整 * i)
+                                青2 = Int(B1 - 青調整 * i)
                                 If 赤2 > 255 Then
                                     赤2 = 255
                                 End If
@@ -325,21 +325,21 @@ saisyo15101:
                                 End If
                                 If i = 1 Then
                                     myBrush.Color = Color.FromArgb(M2赤, M2緑, M2青)
-                                    g.FillPie(myBrush, CSng(x1 - 太1 / 2), CSng(y1 - 太1 / 2), CSng(太1), CSng(太1), CSng(0), CSng(360))
+                                    g.FillPie(myBrush, CSng(x1 - 太1 / 2), CSng(y1 - 太1 / 2), CSng(太1), CSng(太1), 0, 360)
                                 End If
                                 myBrush.Color = Color.FromArgb(M2赤, M2緑, M2青)
                                 If x1 < x2 And y1 > y2 Then
-                                    g.FillPie(myBrush, CSng(x1 + xx * i - (太1 + 太さ調整 * i) / 2), CSng(y1 - yy * i - (太1 + 太さ調整 * i) / 2), CSng(太1 + 太さ調整 * i), CSng(太1 + 太さ調整 * i), CSng(0), CSng(360)) '第1象限(右上)
+                                    g.FillPie(myBrush, CSng(x1 + xx * i - (太1 + 太さ調整 * i) / 2), CSng(y1 - yy * i - (太1 + 太さ調整 * i) / 2), CSng(太1 + 太さ調整 * i), CSng(太1 + 太さ調整 * i), 0, 360) '第1象限(右上)
                                 ElseIf x1 > x2 And y1 > y2 Then
-                                    g.FillPie(myBrush, CSng(x1 - xx * i - (太1 + 太さ調整 * i) / 2), CSng(y1 - yy * i - (太1 + 太さ調整 * i) / 2), CSng(太1 + 太さ調整 * i), CSng(太1 + 太さ調整 * i), CSng(0), CSng(360)) '第2象限(左上)
+                                    g.FillPie(myBrush, CSng(x1 - xx * i - (太1 + 太さ調整 * i) / 2), CSng(y1 - yy * i - (太1 + 太さ調整 * i) / 2), CSng(太1 + 太さ調整 * i), CSng(太1 + 太さ調整 * i), 0, 360) '第2象限(左上)
                                 ElseIf x1 > x2 And y1 < y2 Then
-                                    g.FillPie(myBrush, CSng(x1 - xx * i - (太1 + 太さ調整 * i) / 2), CSng(y1 + yy * i - (太1 + 太さ調整 * i) / 2), CSng(太1 + 太さ調整 * i), CSng(太1 + 太さ調整 * i), CSng(0), CSng(360)) '第3象限(左下)
+                                    g.FillPie(myBrush, CSng(x1 - xx * i - (太1 + 太さ調整 * i) / 2), CSng(y1 + yy * i - (太1 + 太さ調整 * i) / 2), CSng(太1 + 太さ調整 * i), CSng(太1 + 太さ調整 * i), 0, 360) '第3象限(左下)
                                 ElseIf y1 = y2 And x1 > x2 Then '第x軸
-                                    g.FillPie(myBrush, CSng(x1 - xx * i - (太1 + 太さ調整 * i) / 2), CSng(y1 - yy * i - (太1 + 太さ調整 * i) / 2), CSng(太1 + 太さ調整 * i), CSng(太1 + 太さ調整 * i), CSng(0), CSng(360)) '第x軸
+                                    g.FillPie(myBrush, CSng(x1 - xx * i - (太1 + 太さ調整 * i) / 2), CSng(y1 - yy * i - (太1 + 太さ調整 * i) / 2), CSng(太1 + 太さ調整 * i), CSng(太1 + 太さ調整 * i), 0, 360) '第x軸
                                 ElseIf x1 = x2 And y1 > y2 Then '第y軸
-                                    g.FillPie(myBrush, CSng(x1 - (太1 + 太さ調整 * i) / 2), CSng(y1 - yy * i - (太1 + 太さ調整 * i) / 2), CSng(太1 + 太さ調整 * i), CSng(太1 + 太さ調整 * i), CSng(0), CSng(360)) '第y軸
+                                    g.FillPie(myBrush, CSng(x1 - (太1 + 太さ調整 * i) / 2), CSng(y1 - yy * i - (太1 + 太さ調整 * i) / 2), CSng(太1 + 太さ調整 * i), CSng(太1 + 太さ調整 * i), 0, 360) '第y軸
                                 Else
-                                    g.FillPie(myBrush, CSng(x1 + xx * i - (太1 + 太さ調整 * i) / 2), CSng(y1 + yy * i - (太1 + 太さ調整 * i) / 2), CSng(太1 + 太さ調整 * i), CSng(太1 + 太さ調整 * i), CSng(0), CSng(360)) '第4象限(右下)
+                                    g.FillPie(myBrush, CSng(x1 + xx * i - (太1 + 太さ調整 * i) / 2), CSng(y1 + yy * i - (太1 + 太さ調整 * i) / 2), CSng(太1 + 太さ調整 * i), CSng(太1 + 太さ調整 * i), 0, 360) '第4象限(右下)
                                 End If
                             Next
                         End If
@@ -359,16 +359,16 @@ saisyo15101:
                             y1 = data(4, suu - 1) + ずらしY '開始Y座標 
                             x2 = data(3, suu) + ずらしX '終了X座標 
                             y2 = data(4, suu) + ずらしY '終了Y座標 
-                            Dim rbrush001 As Drawing2D.LinearGradientBrush
-                            rbrush001 = New Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(10, 10), Color.FromArgb(M2赤, M2緑, M2青), Color.LightGray)
-                            Dim rpen001 As New Pen(rbrush001, data(6, suu))
-                            g.DrawLine(rpen001, x1, y1, x2, y2) '描画(線) 
+                            Dim LGB1 As Drawing2D.LinearGradientBrush
+                            LGB1 = New Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(10, 10), Color.FromArgb(M2赤, M2緑, M2青), Color.LightGray)
+                            Dim pen1 As New Pen(LGB1, data(6, suu))
+                            g.DrawLine(pen1, x1, y1, x2, y2) '描画(線) 
                         End If
                     ' Arcs, ellipses, rectangles and text each take two records. One corner is at
                     ' rows 1 and 2 of this record, and the opposite corner is at rows 3 and 4 of
                     ' the next record, which must be mode 2. If it is not, nothing is drawn and i0
                     ' keeps its earlier value.
-                    Case 10.0F  '弧(線) 
+                    Case 10  '弧(線) 
                         '-----------------------------------------------------------------------------------------------
                         If data(5, suu + 1) = 2 Then
                             x1 = data(1, suu) + ずらしX '開始X座標 
@@ -410,12 +410,12 @@ saisyo15101:
                             myPen.Color = Color.FromArgb(M2赤, M2緑, M2青)
                             myPen.Width = data(6, suu)
 
-                            g.DrawArc(myPen, x1, y1, Math.Abs(x1 - x2), Math.Abs(y1 - y2), CSng(開始角度), CSng(描画角度)) '(円)輪郭
+                            g.DrawArc(myPen, x1, y1, Math.Abs(x1 - x2), Math.Abs(y1 - y2), 開始角度, 描画角度) '(円)輪郭
                             ' Setting i0 here, as every two-record shape does, keeps the pass over
                             ' the end record in the mode 2 branch from drawing anything.
                             i0 = 10
                         End If 'data(5,suu+1)=2
-                    Case 11.0F  '弧(塗) 
+                    Case 11  '弧(塗) 
                         If (data(5, suu + 1) = 2) Then
                             x1 = data(1, suu) + ずらしX '開始X座標 
                             y1 = data(2, suu) + ずらしY '開始Y座標 
@@ -447,10 +447,10 @@ saisyo15101:
                             End If
                             myBrush.Color = Color.FromArgb(M2赤, M2緑, M2青)
                             myPen.Width = data(6, suu)
-                            g.FillPie(myBrush, CSng(x1), CSng(y1), CSng(Math.Abs(x1 - x2)), CSng(Math.Abs(y1 - y2)), CSng(開始角度), CSng(描画角度)) '(円)輪郭 
+                            g.FillPie(myBrush, x1, y1, Math.Abs(x1 - x2), Math.Abs(y1 - y2), 開始角度, 描画角度) '(円)輪郭 
                             i0 = 11
                         End If
-                    Case 12.0F  '弧( 塗)
+                    Case 12  '弧( 塗)
                         If (data(5, suu + 1) = 2) Then
                             x1 = data(1, suu) + ずらしX '開始X座標 
                             y1 = data(2, suu) + ずらしY '開始Y座標 
@@ -487,14 +487,14 @@ saisyo15101:
                                 x2 = xx
                             End If
 
-                            Dim hbrush001 As Drawing2D.HatchBrush
+                            Dim HB1 As Drawing2D.HatchBrush
                             ' Both hatch colours are the shadow colour, so the weave pattern fills
                             ' as one solid colour.
-                            hbrush001 = New Drawing2D.HatchBrush(Drawing2D.HatchStyle.Weave, Color.FromArgb(M2赤, M2緑, M2青), Color.FromArgb(M2赤, M2緑, M2青))
-                            g.FillPie(hbrush001, CSng(x1), CSng(y1), CSng(Math.Abs(x1 - x2)), CSng(Math.Abs(y1 - y2)), CSng(開始角度), CSng(描画角度)) '(円)輪郭 
+                            HB1 = New Drawing2D.HatchBrush(Drawing2D.HatchStyle.Weave, Color.FromArgb(M2赤, M2緑, M2青), Color.FromArgb(M2赤, M2緑, M2青))
+                            g.FillPie(HB1, x1, y1, Math.Abs(x1 - x2), Math.Abs(y1 - y2), 開始角度, 描画角度) '(円)輪郭 
                             i0 = 12
                         End If
-                    Case 13.0F  '弧( グラデ) 
+                    Case 13  '弧( グラデ) 
                         If (data(5, suu + 1) = 2) Then
                             x1 = data(1, suu) + ずらしX '開始X座標 
                             y1 = data(2, suu) + ずらしY '開始Y座標 
@@ -524,15 +524,15 @@ saisyo15101:
                                 x1 = x2
                                 x2 = xx
                             End If
-                            Dim rbrush001 As Drawing2D.LinearGradientBrush
-                            rbrush001 = New Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(10, 10), Color.FromArgb(M2赤, M2緑, M2青), Color.LightGray)
-                            Dim rpen001 As New Pen(rbrush001, data(6, suu))
+                            Dim LGB1 As Drawing2D.LinearGradientBrush
+                            LGB1 = New Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(10, 10), Color.FromArgb(M2赤, M2緑, M2青), Color.LightGray)
+                            Dim pen1 As New Pen(LGB1, data(6, suu))
                             ' The outline uses the same repeating gradient as the gradient lines,
                             ' tied to the canvas and not to the arc's box.
-                            g.DrawArc(rpen001, x1, y1, Math.Abs(x1 - x2), Math.Abs(y1 - y2), CSng(開始角度), CSng(描画角度)) '(円)輪郭 
+                            g.DrawArc(pen1, x1, y1, Math.Abs(x1 - x2), Math.Abs(y1 - y2), 開始角度, 描画角度) '(円)輪郭 
                             i0 = 13
                         End If
-                    Case 14.0F  '楕円(塗) 
+                    Case 14  '楕円(塗) 
                         If (data(5, suu + 1) = 2) Then
                             x1 = data(1, suu) + ずらしX '開始X座標 
                             y1 = data(2, suu) + ずらしY '開始Y座標 
@@ -558,10 +558,10 @@ saisyo15101:
                                 x2 = xx
                             End If
                             myBrush.Color = Color.FromArgb(M2赤, M2緑, M2青)
-                            g.FillPie(myBrush, CSng(x1), CSng(y1), CSng(Math.Abs(x1 - x2)), CSng(Math.Abs(y1 - y2)), CSng(0), CSng(360)) '楕円輪郭  
+                            g.FillPie(myBrush, x1, y1, Math.Abs(x1 - x2), Math.Abs(y1 - y2), 0, 360) '楕円輪郭  
                             i0 = 14
                         End If
-                    Case 15.0F  '楕円(グランデーション)   
+                    Case 15  '楕円(グランデーション)   
                         '-----------------------------------------------------------------------------------------------
                         If (data(5, suu + 1) = 2) Then
                             x1 = data(1, suu) + ずらしX '開始X座標 
@@ -593,14 +593,14 @@ saisyo15101:
                                 x1 = x2
                                 x2 = xx
                             End If
-                            Dim tbrush001 As Drawing2D.LinearGradientBrush
+                            Dim LGB1 As Drawing2D.LinearGradientBrush
                             ' Both gradient colours are the shadow colour, so the ellipse fills as
                             ' one colour.
-                            tbrush001 = New Drawing2D.LinearGradientBrush(New Point(x1, y1), New Point(x2, y2), Color.FromArgb(M2赤, M2緑, M2青), Color.FromArgb(M2赤, M2緑, M2青))
-                            g.FillEllipse(tbrush001, x1, y1, Math.Abs(x1 - x2), Math.Abs(y1 - y2)) '楕円輪郭  
+                            LGB1 = New Drawing2D.LinearGradientBrush(New Point(x1, y1), New Point(x2, y2), Color.FromArgb(M2赤, M2緑, M2青), Color.FromArgb(M2赤, M2緑, M2青))
+                            g.FillEllipse(LGB1, x1, y1, Math.Abs(x1 - x2), Math.Abs(y1 - y2)) '楕円輪郭  
                             i0 = 15
                         End If   'data(5,suu + 1) = 2 
-                    Case 20.0F  '長方形(線) 
+                    Case 20  '長方形(線) 
                         '-----------------------------------------------------------------------------------------------
                         If (data(5, suu + 1) = 2) Then
                             x1 = data(1, suu) + ずらしX '開始X座標 
@@ -628,10 +628,10 @@ saisyo15101:
                             End If
                             myPen.Color = Color.FromArgb(M2赤, M2緑, M2青)
                             myPen.Width = data(6, suu)
-                            g.DrawRectangle(myPen, CSng(x1), CSng(y1), CSng(Math.Abs(x1 - x2)), CSng(Math.Abs(y1 - y2))) '長方形描画  
+                            g.DrawRectangle(myPen, x1, y1, Math.Abs(x1 - x2), Math.Abs(y1 - y2)) '長方形描画  
                             i0 = 20
                         End If
-                    Case 21.0F  '長方形(塗) 
+                    Case 21  '長方形(塗) 
                         '-----------------------------------------------------------------------------------------------
                         If (data(5, suu + 1) = 2) Then
                             x1 = data(1, suu) + ずらしX '開始X座標 
@@ -658,10 +658,10 @@ saisyo15101:
                                 x2 = xx
                             End If
                             myBrush.Color = Color.FromArgb(M2赤, M2緑, M2青)
-                            g.FillRectangle(myBrush, CSng(x1), CSng(y1), CSng(Math.Abs(x1 - x2)), CSng(Math.Abs(y1 - y2))) '長方形描画  
+                            g.FillRectangle(myBrush, x1, y1, Math.Abs(x1 - x2), Math.Abs(y1 - y2)) '長方形描画  
                             i0 = 21
                         End If
-                    Case 22.0F  '長方形（塗) 
+                    Case 22  '長方形（塗) 
                         '-----------------------------------------------------------------------------------------------
                         If (data(5, suu + 1) = 2) Then
                             x1 = data(1, suu) + ずらしX '開始X座標 
@@ -693,15 +693,15 @@ saisyo15101:
                                 x1 = x2
                                 x2 = xx
                             End If
-                            Dim hbrush001 As Drawing2D.HatchBrush
-                            hbrush001 = New Drawing2D.HatchBrush(Drawing2D.HatchStyle.Weave, Color.FromArgb(M2赤, M2緑, M2青), Color.FromArgb(M2赤, M2緑, M2青))
+                            Dim HB1 As Drawing2D.HatchBrush
+                            HB1 = New Drawing2D.HatchBrush(Drawing2D.HatchStyle.Weave, Color.FromArgb(M2赤, M2緑, M2青), Color.FromArgb(M2赤, M2緑, M2青))
                             ' Both hatch colours match, so the rectangle fills solid in the shadow
                             ' colour.
-                            g.FillRectangle(hbrush001, CSng(x1), CSng(y1), CSng(Math.Abs(x1 - x2)), CSng(Math.Abs(y1 - y2))) '長方形描画  
+                            g.FillRectangle(HB1, x1, y1, Math.Abs(x1 - x2), Math.Abs(y1 - y2)) '長方形描画  
                             i0 = 22
                         End If
                         '-----------------------------------------------------------------------------------------------
-                    Case 23.0F  '長方形(グラデーション)  
+                    Case 23  '長方形(グラデーション)  
                         If (data(5, suu + 1) = 2) Then
                             x1 = data(1, suu) + ずらしX '開始X座標 
                             y1 = data(2, suu) + ずらしY '開始Y座標 
@@ -726,13 +726,13 @@ saisyo15101:
                                 x1 = x2
                                 x2 = xx
                             End If
-                            Dim rbrush001 As Drawing2D.LinearGradientBrush
-                            rbrush001 = New Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(10, 10), Color.FromArgb(M2赤, M2緑, M2青), Color.LightGray)
-                            Dim rpen001 As New Pen(rbrush001, data(6, suu))
-                            g.DrawRectangle(rpen001, CSng(x1), CSng(y1), CSng(Math.Abs(x1 - x2)), CSng(Math.Abs(y1 - y2))) '長方形描画  
+                            Dim LGB1 As Drawing2D.LinearGradientBrush
+                            LGB1 = New Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(10, 10), Color.FromArgb(M2赤, M2緑, M2青), Color.LightGray)
+                            Dim pen1 As New Pen(LGB1, data(6, suu))
+                            g.DrawRectangle(pen1, x1, y1, Math.Abs(x1 - x2), Math.Abs(y1 - y2)) '長方形描画  
                             i0 = 23
                         End If
-                    Case 24.0F  '長方形(塗) 
+                    Case 24  '長方形(塗) 
                         '-----------------------------------------------------------------------------------------------
                         If (data(5, suu + 1) = 2) Then
                             x1 = data(1, suu) + ずらしX '開始X座標 
@@ -759,10 +759,10 @@ saisyo15101:
                                 x2 = xx
                             End If
                             myBrush.Color = Color.FromArgb(M2赤, M2緑, M2青)
-                            g.FillRectangle(myBrush, CSng(x1), CSng(y1), CSng(Math.Abs(x1 - x2)), CSng(Math.Abs(y1 - y2)))   '長方形描画  
+                            g.FillRectangle(myBrush, x1, y1, Math.Abs(x1 - x2), Math.Abs(y1 - y2))   '長方形描画  
                             i0 = 24
                         End If
-                    Case 30.0F  '長方形(塗) 
+                    Case 30  '長方形(塗) 
                         '-----------------------------------------------------------------------------------------------
                         If (data(5, suu + 1) = 2) Then
                             x1 = data(1, suu) + ずらしX '開始X座標 
@@ -794,17 +794,17 @@ saisyo15101:
                                 x1 = x2
                                 x2 = xx
                             End If
-                            Dim rbrush001 As Drawing2D.LinearGradientBrush
+                            Dim LGB1 As Drawing2D.LinearGradientBrush
                             ' The gradient spans the full canvas height, but its end colours are
                             ' equal.
-                            rbrush001 = New Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(0, PictureBox1.Height), Color.FromArgb(M2赤, M2緑, M2青), Color.FromArgb(M2赤, M2緑, M2青))
-                            g.FillRectangle(rbrush001, CSng(x1), CSng(y1), CSng(Math.Abs(x1 - x2)), CSng(Math.Abs(y1 - y2)))   '長方形描画  
+                            LGB1 = New Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(0, PictureBox1.Height), Color.FromArgb(M2赤, M2緑, M2青), Color.FromArgb(M2赤, M2緑, M2青))
+                            g.FillRectangle(LGB1, x1, y1, Math.Abs(x1 - x2), Math.Abs(y1 - y2))   '長方形描画  
                             i0 = 30
                         End If
                     ' A plain line uses rows 3 and 4 of both records, not rows 1 and 2. Mode 2
                     ' records after it continue the line as a polyline, as described in the mode 2
                     ' branch.
-                    Case 40.0F  '通常線 
+                    Case 40  '通常線 
                         If (data(5, suu + 1) = 2) Then
                             x1 = data(3, suu) + ずらしX '開始X座標 
                             y1 = data(4, suu) + ずらしY '開始Y座標 
@@ -812,24 +812,24 @@ saisyo15101:
                             y2 = data(4, suu + 1) + ずらしY '終了Y座標 
                             myPen.Width = data(6, suu)
                             myPen.Color = Color.FromArgb(M2赤, M2緑, M2青)
-                            g.DrawLine(myPen, CSng(x1), CSng(y1), CSng(x2), CSng(y2))  '直線描画  
+                            g.DrawLine(myPen, x1, y1, x2, y2)  '直線描画  
                             i0 = 40
                         End If
                     ' This is the same as mode 40, but drawn with the repeating
                     ' shadow-to-LightGray gradient pen.
-                    Case 41.0F    '通常線
+                    Case 41    '通常線
                         If (data(5, suu + 1) = 2) Then
                             x1 = data(3, suu) + ずらしX '開始X座標 
                             y1 = data(4, suu) + ずらしY '開始Y座標 
                             x2 = data(3, suu + 1) + ずらしX '終了X座標 
                             y2 = data(4, suu + 1) + ずらしY '終了Y座標
-                            Dim rbrush001 As Drawing2D.LinearGradientBrush
-                            rbrush001 = New Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(10, 10), Color.FromArgb(M2赤, M2緑, M2青), Color.LightGray)
-                            Dim rpen001 As New Pen(rbrush001, data(6, suu))
-                            g.DrawLine(rpen001, x1, y1, x2, y2)
+                            Dim LGB1 As Drawing2D.LinearGradientBrush
+                            LGB1 = New Drawing2D.LinearGradientBrush(New Point(0, 0), New Point(10, 10), Color.FromArgb(M2赤, M2緑, M2青), Color.LightGray)
+                            Dim pen1 As New Pen(LGB1, data(6, suu))
+                            g.DrawLine(pen1, x1, y1, x2, y2)
                             i0 = 41
                         End If
-                    Case 50.0F  '---文字描画 
+                    Case 50  '---文字描画 
                         ' i0 is set before the check, so even when no end record follows, a later
                         ' mode 2 record is not drawn as a stroke.
                         i0 = 50
@@ -853,48 +853,48 @@ saisyo15101:
                             End If
                             '------------------------------------------------------------------------------------------
                             g.TranslateTransform(x1, y1)  '基点を開始座標に移動 
-                            g.ScaleTransform(1.0F, 1.0F)    'スケール変更（じゃないと文字列が長方形になる） 
+                            g.ScaleTransform(1, 1)    'スケール変更（じゃないと文字列が長方形になる） 
                             g.RotateTransform(CSng(kakudo)) '回転 
                             '---------------------------------------------------------------------------------
                             Select Case data(1, suu + 1)
-                                Case 0.0F   '標準 
+                                Case 0   '標準 
                                     Dim フォント務 As New Font(フォント(suu + 1), data(6, suu + 1))
                                     g.DrawString(文字(suu), フォント務, myBrush, 0, 0)
-                                Case 1.0F   '太文字 
+                                Case 1   '太文字 
                                     Dim フォント務 As New Font(フォント(suu + 1), data(6, suu + 1), FontStyle.Bold)
                                     g.DrawString(文字(suu), フォント務, myBrush, 0, 0)
-                                Case 2.0F   'イタリック 
+                                Case 2   'イタリック 
                                     Dim フォント務 As New Font(フォント(suu + 1), data(6, suu + 1), FontStyle.Italic)
                                     g.DrawString(文字(suu), フォント務, myBrush, 0, 0)
-                                Case 3.0F   '太文字イタリック 
+                                Case 3   '太文字イタリック 
                                     Dim フォント務 As New Font(フォント(suu + 1), data(6, suu + 1), FontStyle.Bold Or FontStyle.Italic)
                                     g.DrawString(文字(suu), フォント務, myBrush, 0, 0)
-                                Case 4.0F   'アンダーライン 
+                                Case 4   'アンダーライン 
                                     Dim フォント務 As New Font(フォント(suu + 1), data(6, suu + 1), FontStyle.Underline)
                                     g.DrawString(文字(suu), フォント務, myBrush, 0, 0)
-                                Case 5.0F   '太文字アンダーライン 
+                                Case 5   '太文字アンダーライン 
                                     Dim フォント務 As New Font(フォント(suu + 1), data(6, suu + 1), FontStyle.Bold Or FontStyle.Underline)
                                     g.DrawString(文字(suu), フォント務, myBrush, 0, 0)
-                                Case 6.0F   'イタリックアンダーライン 
+                                Case 6   'イタリックアンダーライン 
                                     Dim フォント務 As New Font(フォント(suu + 1), data(6, suu + 1), FontStyle.Italic Or FontStyle.Underline)
                                     g.DrawString(文字(suu), フォント務, myBrush, 0, 0)
-                                Case 7.0F   '太文字イタリックアンダーライン 
+                                Case 7   '太文字イタリックアンダーライン 
                                     Dim フォント務 As New Font(フォント(suu + 1), data(6, suu + 1), FontStyle.Bold Or FontStyle.Italic Or FontStyle.Underline)
                                     g.DrawString(文字(suu), フォント務, myBrush, 0, 0)
-                                Case 8.0F   '打消し線 
+                                Case 8   '打消し線 
                                     Dim フォント務 As New Font(フォント(suu + 1), data(6, suu + 1), FontStyle.Strikeout)
                                     g.DrawString(文字(suu), フォント務, myBrush, 0, 0)
-                                Case 9.0F   '太文字打消し線 
+                                Case 9   '太文字打消し線 
                                     Dim フォント務 As New Font(フォント(suu + 1), data(6, suu + 1), FontStyle.Bold Or FontStyle.Strikeout)
                                     g.DrawString(文字(suu), フォント務, myBrush, 0, 0)
-                                Case 10.0F  'イタリック打消し線 
+                                Case 10  'イタリック打消し線 
                                     Dim フォント務 As New Font(フォント(suu + 1), data(6, suu + 1), FontStyle.Italic Or FontStyle.Strikeout)
                                     g.DrawString(文字(suu), フォント務, myBrush, 0, 0)
-                                Case 11.0F  '太文字イタリック打消し線 
+                                Case 11  '太文字イタリック打消し線 
                                     Dim フォント務 As New Font(フォント(suu + 1), data(6, suu + 1), FontStyle.Bold Or FontStyle.Italic Or FontStyle.Strikeout)
                                     g.DrawString(文字(suu), フォント務, myBrush, 0, 0)
                                 ' Vertical text is always bold.
-                                Case 12.0F '縦書き 
+                                Case 12 '縦書き 
                                     Dim sf As New StringFormat(StringFormatFlags.DirectionVertical)
                                     Dim フォント務 As New Font(フォント(suu + 1), data(6, suu + 1), FontStyle.Bold)
                                     g.DrawString(文字(suu), フォント務, myBrush, 0, 0, sf)
@@ -906,9 +906,9 @@ saisyo15101:
                         End If
                     ' Mode 60 opens a polygon. Its vertices are the records after it, read at rows
                     ' 3 and 4, up to the record just before the mode 61 record.
-                    Case 60.0F '-開始 
+                    Case 60 '-開始 
                         n = suu + 1
-                    Case 61.0F '-終了 
+                    Case 61 '-終了 
                         ' When ペイント描画 is 1, the polygon is not drawn.
                         If ペイント描画 <> 1 Then
                             ' bx and by run from 0 to 角max, and the points built below read
