@@ -574,13 +574,13 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Toggles freehand mode. Turning it off drops the last two records when more than two exist
-    ''' and writes a terminator there; the blue tint on PictureBox7 marks the mode as on.
+    ''' Toggles freehand mode. Turning it off drops the last two records when a drag left them (types
+    ''' 3 and 4) and writes a terminator there; the blue tint on PictureBox7 marks the mode as on.
     ''' </summary>
     Private Sub 自由曲線ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 自由曲線ToolStripMenuItem.Click
         If free = 1 Then
             free = 0
-            If suu > 2 Then
+            If suu > 2 And (data(5, suu - 1) = 3 Or data(5, suu - 1) = 4) Then
                 suu -= 2
                 data(5, suu) = 0
             End If

@@ -609,6 +609,8 @@ Partial Public Class Form1
     End Sub
     Private Sub 自由曲線()
         If suu = 0 Then suu = 1
+        ' A drag that follows clicks starts after their last record; within a drag suu is already past it.
+        If data(5, suu) <> 0 Then suu += 1
         開始 = suu
         data(1, suu) = mou_x
         data(2, suu) = mou_y

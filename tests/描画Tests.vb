@@ -107,6 +107,7 @@ Public Class 描画Tests
     End Sub
 
     ' In 自由曲線 mode a drag with the left button leaves a trail of dots; a plain move does not.
+    ' A stroke by clicks keeps its points when the mode goes on and off, and a drag after it.
     <Fact>
     Public Sub 自由曲線()
         Dim f = 起動()
@@ -121,6 +122,21 @@ Public Class 描画Tests
         Assert.Equal(Color.Black.ToArgb(), 画素(f, 121, 100))
         f.自由曲線ToolStripMenuItem.PerformClick()
         Assert.Equal(0, f.free)
+        f.描画データ初期化()
+        For x = 100 To 400 Step 100
+            クリック(f, x, 300)
+        Next
+        クリック(f, 400, 300, MouseButtons.Right)
+        f.自由曲線ToolStripMenuItem.PerformClick()
+        f.自由曲線ToolStripMenuItem.PerformClick()
+        f.自由曲線ToolStripMenuItem.PerformClick()
+        For x = 500 To 540 Step 20
+            呼ぶ(f.PictureBox1, "OnMouseMove", New MouseEventArgs(MouseButtons.Left, 0, x, 300, 0))
+        Next
+        クリック(f, 540, 300)
+        f.自由曲線ToolStripMenuItem.PerformClick()
+        Assert.Equal("2 400,300 10 0,0,0", 記録(f, 4))
+        Assert.Equal("3 500,300 10 0,0,0", 記録(f, 5))
         f.Close()
     End Sub
 
