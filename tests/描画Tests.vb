@@ -208,6 +208,15 @@ Public Class 描画Tests
         f.ToolStripMenuItem1.PerformClick()
         Assert.Equal("30 30", f.data(6, 1) & " " & f.data(6, 2))
         Assert.Equal(Color.Black.ToArgb(), 画素(f, 150, 112))
+        ' A polygon closed by a right click ends the drawing; its last width is the current one.
+        答える("OK")
+        f.多角形塗りつぶしToolStripMenuItem.PerformClick()
+        クリック(f, 300, 100)
+        クリック(f, 400, 200)
+        クリック(f, 300, 200, MouseButtons.Right)
+        f.NumericUpDown1.Value = 5
+        f.最後の太さを取得ToolStripMenuItem1.PerformClick()
+        Assert.Equal(30D, f.NumericUpDown1.Value)
         f.Close()
     End Sub
 
