@@ -18,9 +18,9 @@ Partial Public Class Form1
 
     Private Sub クリップボードより張り付けToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles クリップボードより張り付けToolStripMenuItem.Click
         Dim ido1 As IDataObject = Clipboard.GetDataObject()
-        ' Only bitmap data is taken; otherwise the current image stays, but the drawing is still
-        ' repainted.
-        If (ido1.GetDataPresent(DataFormats.Bitmap)) Then
+        ' Only bitmap data is taken; otherwise, or with an empty clipboard (Nothing), the current
+        ' image stays, but the drawing is still repainted.
+        If (ido1 IsNot Nothing AndAlso ido1.GetDataPresent(DataFormats.Bitmap)) Then
             PictureBox1.Image = CType(ido1.GetData(DataFormats.Bitmap), Image)
         End If
         paint描画()

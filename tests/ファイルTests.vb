@@ -242,7 +242,7 @@ Public Class ファイルTests
         f.Close()
     End Sub
 
-    ' 左右反転 mirrors the picture, ネガティブイメージ inverts its pixels.
+    ' 左右反転 mirrors the picture, ネガティブイメージ inverts its pixels; a paste from an empty clipboard keeps it.
     <Fact>
     Public Sub 左右反転とネガ()
         Dim f = 起動()
@@ -254,6 +254,10 @@ Public Class ファイルTests
         Assert.Equal(Color.Red.ToArgb(), CType(f.PictureBox1.Image, Bitmap).GetPixel(39, 0).ToArgb())
         f.ネガティブイメージToolStripMenuItem.PerformClick()
         Assert.Equal(Color.Cyan.ToArgb(), CType(f.PictureBox1.Image, Bitmap).GetPixel(39, 0).ToArgb())
+        Dim 絵 = f.PictureBox1.Image
+        Clipboard.Clear()
+        f.クリップボードより張り付けToolStripMenuItem.PerformClick()
+        Assert.Same(絵, f.PictureBox1.Image)
         f.Close()
     End Sub
 
