@@ -76,12 +76,12 @@ Partial Public Class Form1
             ずれ量 = data(3, i + 基準ポイント - 1) - Jj
             For Pm = 0 To サイクル - 1
                 ' Type 2 rows use only their second pair, so only column 3 moves. Other points
-                ' move column 1 and copy it into column 3.
+                ' move both pairs.
                 If data(5, i + Pm) = 2 Then            ' 終点
                     data(3, i + Pm) = data(3, i + Pm) - ずれ量
                 ElseIf data(5, i + Pm) < 50 Then    ' 通常
                     data(1, i + Pm) = data(1, i + Pm) - ずれ量
-                    data(3, i + Pm) = data(1, i + Pm)
+                    data(3, i + Pm) = data(3, i + Pm) - ずれ量
                 End If
             Next
             i = i + サイクル + 1
@@ -90,8 +90,7 @@ Partial Public Class Form1
         描画()
     End Sub
     ''' <summary>
-    ''' Same layout as X軸固定 but on the vertical centre. Both pairs are shifted instead of copied,
-    ''' and the result is then re-centred.
+    ''' Same layout as X軸固定 but on the vertical centre, and the result is then re-centred.
     ''' </summary>
     Sub Y軸固定(ByVal 基準ポイント)
         Dim ずれ量 As Single

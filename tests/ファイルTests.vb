@@ -287,7 +287,8 @@ Public Class ファイルTests
     End Sub
 
     ' スティックピクチャー呼出 loads the cycles (header 回転角,サイクル), and マニュアル設定 gives point Label5
-    ' of every cycle the current colour.
+    ' of every cycle the current colour; after 線種変更 makes point 2 a line (40), X軸固定 on point 1 moves
+    ' each figure whole.
     <Fact>
     Public Sub スティックピクチャー()
         Dim f = 起動()
@@ -300,6 +301,13 @@ Public Class ファイルTests
         答える("OK")
         f.マニュアル設定ToolStripMenuItem.PerformClick()
         Assert.Equal({0F, 255.0F, 0F, 255.0F}, {f.data(7, 1), f.data(7, 2), f.data(7, 4), f.data(7, 5)})
+        f.NumericUpDown1.Value = 40
+        答える("OK")
+        f.線種変更ToolStripMenuItem.PerformClick()
+        f.Label5.Text = "1"
+        答える("OK")
+        f.X軸固定ToolStripMenuItem.PerformClick()
+        Assert.Equal({40.0F, CInt(f.PictureBox1.Width / 2), 50, 50}, {f.data(5, 2), f.data(3, 1), f.data(3, 2) - f.data(3, 1), f.data(3, 5) - f.data(3, 4)})
         f.Close()
     End Sub
 
