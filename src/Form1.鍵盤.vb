@@ -362,6 +362,7 @@ Partial Public Class Form1
                 Exit For
             End If
         Next i
+        描画データ = 0
         For i = 1 To 10000
             If data(5, i) = 1 Or data(5, i) = 2 Then
                 描画データ = 1

@@ -194,6 +194,13 @@ Public Class 遊びTests
         Assert.Equal({100.0F, 0, 0}, {f.data(5, 10001), f.data(5, 10002), f.data(5, 10003)})
         キー(f, Keys.C Or Keys.Alt)
         Assert.Equal({0.0F, 0, 100}, {f.data(5, 10000), f.data(5, 10001), f.data(5, 20001)})
+        ' Opened again it finds the drawing (描画データ有り); after 描画データ初期化 it opens to play again.
+        答える(ピアノ, ピアノ, "OK", "OK")
+        f.鍵盤ToolStripMenuItem.PerformClick()
+        f.描画データ初期化ToolStripMenuItem.PerformClick()
+        答える(ピアノ, ピアノ)
+        f.鍵盤ToolStripMenuItem.PerformClick()
+        Assert.Contains("MIDI 144,48,96", 演奏(Sub() キー(f, Keys.Z)))
         f.Close()
     End Sub
 
