@@ -505,7 +505,6 @@ aaa:
         ' CreateGraphics draws straight onto the control, so the next repaint of PictureBox1
         ' erases these labels.
         g = PictureBox1.CreateGraphics
-        myBrush.Color = Color.FromArgb(0, 0, 0)
         ' Entries are listed in columns of 35 rows, 20 px apart. Entry 40 goes to x 780, y
         ' (40-36)*20+1 = 81. From entry 211 on, no translation or text is applied.
         If suu < 36 Then
@@ -532,9 +531,9 @@ aaa:
         If suu < 211 Then
             ' Single-digit numbers get a leading space so they line up with two-digit ones.
             If suu > 9 Then
-                g.DrawString(CStr(suu) + " " + 文字(suu), f, myBrush, 0, 0)
+                g.DrawString(CStr(suu) + " " + 文字(suu), f, Brushes.Black, 0, 0)
             Else
-                g.DrawString(" " + CStr(suu) + " " + 文字(suu), f, myBrush, 0, 0)
+                g.DrawString(" " + CStr(suu) + " " + 文字(suu), f, Brushes.Black, 0, 0)
             End If
         End If
         f.Dispose()

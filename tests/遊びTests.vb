@@ -86,6 +86,7 @@ Public Class 遊びTests
     End Sub
 
     ' The board is laid from 10000; a click puts a stone on the nearest point and writes the move in the list.
+    ' Label1 replays the game, each stone in its own colour.
     <Fact>
     Public Sub 碁盤に石を置く()
         Dim f = 起動()
@@ -100,6 +101,10 @@ Public Class 遊びTests
         色(Color.FromArgb(222, 184, 110), b, 40, 300)
         色(Color.Black, b, 90, 94)
         Assert.True(濃い点(b, 670, (手 - 1) * 20 + 1, 90, 20) > 20)
+        クリック(f, 200, 100)
+        クリック(f, 300, 100)
+        呼ぶ(f.Label1, "OnClick", EventArgs.Empty)
+        色(Color.Black, 画面(f), CInt(f.data(1, 3)), CInt(f.data(2, 3)))
         f.枠線ToolStripMenuItem.PerformClick()
         Assert.Equal(3.0F, f.data(1, 10002))
         f.Close()
