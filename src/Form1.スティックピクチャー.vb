@@ -230,8 +230,9 @@ Partial Public Class Form1
             センタリング()
             センタリング()
             描画タイプ = 3
-            ' Refresh repaints at once, so what 描画 draws afterwards is not wiped by a pending
-            ' repaint.
+            ' The pending repaints (the dialog's area) run first and Refresh repaints at once, so
+            ' what 描画 draws afterwards is not wiped by them.
+            Application.DoEvents()
             Refresh()
             描画()
         End If

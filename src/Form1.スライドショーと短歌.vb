@@ -228,6 +228,7 @@ Partial Public Class Form1
                 Next k
             End If
         End If
+        Application.DoEvents()
         Me.Refresh()
         描画タイプ = 2
         描画()
