@@ -574,15 +574,19 @@ Partial Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Toggles freehand mode. Turning it off drops the last two records when a drag left them (types
-    ''' 3 and 4) and writes a terminator there; the blue tint on PictureBox7 marks the mode as on.
+    ''' Toggles freehand mode. Turning it off after a drag leaves suu on the drag's last full 3/4
+    ''' pair: a release click on the canvas left an unpaired 3 and its own record, and both go. The
+    ''' blue tint on PictureBox7 marks the mode as on.
     ''' </summary>
     Private Sub 自由曲線ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 自由曲線ToolStripMenuItem.Click
         If free = 1 Then
             free = 0
-            If suu > 2 And (data(5, suu - 1) = 3 Or data(5, suu - 1) = 4) Then
-                suu -= 2
+            If suu > 2 AndAlso data(5, suu - 1) = 3 Then
                 data(5, suu) = 0
+                data(5, suu - 1) = 0
+                suu -= 2
+            ElseIf suu > 2 AndAlso data(5, suu - 1) = 4 Then
+                suu -= 1
             End If
             PictureBox7.BackColor = Color.Empty
         Else

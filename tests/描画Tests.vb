@@ -107,7 +107,9 @@ Public Class 描画Tests
     End Sub
 
     ' In 自由曲線 mode a drag with the left button leaves a trail of dots; a plain move does not.
-    ' A stroke by clicks keeps its points when the mode goes on and off, and a drag after it.
+    ' A stroke by clicks keeps its points when the mode goes on and off, and a drag after it. Off, with
+    ' the drag released on the canvas or not, the drawing ends in the drag's last pair, and the next
+    ' stroke follows it; on and off with nothing drawn is no error.
     <Fact>
     Public Sub 自由曲線()
         Dim f = 起動()
@@ -122,7 +124,11 @@ Public Class 描画Tests
         Assert.Equal(Color.Black.ToArgb(), 画素(f, 121, 100))
         f.自由曲線ToolStripMenuItem.PerformClick()
         Assert.Equal(0, f.free)
+        クリック(f, 200, 200)
+        Assert.Equal({"3 140,100 10 0,0,0", "1 200,200 10 0,0,0"}, {記録(f, 41), 記録(f, 43)})
         f.描画データ初期化()
+        f.自由曲線ToolStripMenuItem.PerformClick()
+        f.自由曲線ToolStripMenuItem.PerformClick()
         For x = 100 To 400 Step 100
             クリック(f, x, 300)
         Next
@@ -137,6 +143,8 @@ Public Class 描画Tests
         f.自由曲線ToolStripMenuItem.PerformClick()
         Assert.Equal("2 400,300 10 0,0,0", 記録(f, 4))
         Assert.Equal("3 500,300 10 0,0,0", 記録(f, 5))
+        クリック(f, 600, 400)
+        Assert.Equal({"4 521,300 10 0,0,0", "1 600,400 10 0,0,0"}, {記録(f, 8), 記録(f, 9)})
         f.Close()
     End Sub
 
