@@ -69,11 +69,13 @@ Partial Public Class Form1
                         If 多角形 = 1 Then
                             suu = suu + 1
                             data(5, suu) = 61  '閉じた多角形発生コード
+                            data(6, suu) = 太さ
                             data(7, suu) = 赤
                             data(8, suu) = 緑
                             data(9, suu) = 青
                             suu = suu + 1
                             data(5, suu) = 60
+                            data(6, suu) = 太さ
                             data(7, suu) = 赤
                             data(8, suu) = 緑
                             data(9, suu) = 青
