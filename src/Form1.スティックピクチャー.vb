@@ -613,7 +613,12 @@ Partial Public Class Form1
                         If wk = ii Then
                             ' Column 5 holds the line type. A thickness of 0 written here would
                             ' end every scan loop at this row, since type 0 marks the end of the
-                            ' data.
+                            ' data. An end point (type 2) gets its point in both pairs, as the
+                            ' other point rows hold it.
+                            If data(5, i - 1 + ii) = 2 Then
+                                data(1, i - 1 + ii) = data(3, i - 1 + ii)
+                                data(2, i - 1 + ii) = data(4, i - 1 + ii)
+                            End If
                             data(5, i - 1 + ii) = 太さ
                         End If
                     Next
@@ -621,6 +626,10 @@ Partial Public Class Form1
                 End While
             Else
                 MessageBox.Show("現在サイクルは設定されていませんので No" & Label5.Text & " のみ変更します", "ガイド", MessageBoxButtons.OKCancel, MessageBoxIcon.Information)
+                If data(5, wk) = 2 Then
+                    data(1, wk) = data(3, wk)
+                    data(2, wk) = data(4, wk)
+                End If
                 data(5, wk) = 太さ
             End If
             Refresh()

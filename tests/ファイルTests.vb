@@ -288,7 +288,7 @@ Public Class ファイルTests
 
     ' スティックピクチャー呼出 loads the cycles (header 回転角,サイクル), and マニュアル設定 gives point Label5
     ' of every cycle the current colour; after 線種変更 makes point 2 a line (40), X軸固定 on point 1 moves
-    ' each figure whole.
+    ' each figure whole, and Y軸固定 leaves the figures centred.
     <Fact>
     Public Sub スティックピクチャー()
         Dim f = 起動()
@@ -308,6 +308,9 @@ Public Class ファイルTests
         答える("OK")
         f.X軸固定ToolStripMenuItem.PerformClick()
         Assert.Equal({40.0F, CInt(f.PictureBox1.Width / 2), 50, 50}, {f.data(5, 2), f.data(3, 1), f.data(3, 2) - f.data(3, 1), f.data(3, 5) - f.data(3, 4)})
+        答える("OK")
+        f.Y軸固定ToolStripMenuItem.PerformClick()
+        Assert.Equal({CSng(f.PictureBox1.Width), CSng(f.PictureBox1.Height)}, {f.data(3, 1) + f.data(3, 2), f.data(4, 1) + f.data(4, 2)})
         f.Close()
     End Sub
 
