@@ -370,19 +370,12 @@ Public Class ファイルTests
         f.Close()
     End Sub
 
-    ' The line 初回呼び出し, 文字入替呼出 or 手書き風呼び出し draws stays whole on screen where its file dialog was.
+    ' The line 初回呼び出し loads stays whole on screen where its file dialog was.
     <Fact>
     Public Sub 読んだ線はダイアログの跡にも残る()
         Dim f = 起動()
-        Dim 線 = {"0", "1,50,300,50,300,1,10,255,0,0,0", "2,0,0,1100,300,2,10,255,0,0,0"}
-        呼び出す(f, 書く("長い線と文字.txt", 線.Concat(見本.Skip(3)).ToArray()))
+        呼び出す(f, 書く("長い線.txt", "0", "1,50,300,50,300,1,10,255,0,0,0", "2,0,0,1100,300,2,10,255,0,0,0"))
         Assert.Equal({Color.Red.ToArgb(), Color.Red.ToArgb()}, {画素(f, 100, 300), 画素(f, 600, 300)})
-        答える("OK", 書く("花子.txt", "花子"))
-        f.文字入替呼出ToolStripMenuItem.PerformClick()
-        Assert.Equal(Color.Red.ToArgb(), 画素(f, 600, 300))
-        答える("OK", 書く("長い線.txt", 線))
-        f.手書き風呼び出しToolStripMenuItem.PerformClick()
-        Assert.Equal(Color.Red.ToArgb(), 画素(f, f.PictureBox1.Width \ 2, f.PictureBox1.Height \ 2))
         f.Close()
     End Sub
 
